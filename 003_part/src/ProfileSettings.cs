@@ -71,7 +71,7 @@ public sealed class ProfileSettings
     internal static string ReadIniValue(string File, string Section, string Key, string Default)
     {
         System.Array Temp = Array.CreateInstance(typeof(byte), 512);
-        int nChars = NativeMethods.GetPrivateProfileString(Section, Key, Default, (byte[])Temp, 512, File);
+        int nChars = TelvoTra.Utils.CWin32.GetPrivateProfileStringW(Section, Key, Default, (byte[])Temp, 512, File);
 
         string result = new string(Encoding.Unicode.GetChars((byte[])Temp));
         return result.Substring(0, nChars);

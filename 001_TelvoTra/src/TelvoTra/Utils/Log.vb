@@ -10,7 +10,7 @@ Namespace TelvoTra.Utils
 ''' off. The process shares one appender, so the last file and level set by any instance apply to
 ''' all of them.
 ''' </summary>
-Public Class Log
+Partial Public Class Log
 
     Protected m_nLogLevel As Integer
     Protected m_sLogFile As String
@@ -68,7 +68,7 @@ Public Class Log
     Private Sub SetLoggerOptions(ByVal nLevel As Integer, ByVal sFile As String)
         Dim repository = log4net.LogManager.GetRepository()
         Dim appenders = repository.GetAppenders()
-        For Each appender In appenders
+        For Each appender As log4net.Appender.IAppender In appenders
             Try
                 Dim fileAppender As FileAppender = CType(appender, FileAppender)
                 fileAppender.File = sFile
@@ -124,7 +124,6 @@ Public Class Log
             Exit Sub
 
         Dim logger As ILog = log4net.LogManager.GetLogger(m_sPrefix)
-        sExpression = sExpression.Replace("}", "|")
         Try
             ' An nLevel outside 1 to 3 logs nothing.
             Select Case nLevel
