@@ -8,11 +8,9 @@ Public Class FastOdbcWordsDataSource
     Protected connectionManager As FastOdbcConnectionManager
 
     ''' <summary>
-    ''' Me.New runs first, so the table checks in it use the default table and column names. The
-    ''' names given here only apply to commands built after construction.
+    ''' The table checks run after the names are set, so they use the names given here.
     ''' </summary>
     Public Sub New(ByVal conMgr As IDbConnectionManager, ByVal aTableName As String, ByVal aWordColumn As String, ByVal aCategoryColumn As String, ByVal aMatchCountColumn As String, ByVal aNonMatchCountColumn As String)
-        Me.New(conMgr)
         ' CType throws InvalidCastException unless conMgr is a FastOdbcConnectionManager.
         connectionManager = CType(conMgr, FastOdbcConnectionManager)
         tableName = aTableName
@@ -20,6 +18,8 @@ Public Class FastOdbcWordsDataSource
         categoryColumn = aCategoryColumn
         matchCountColumn = aMatchCountColumn
         nonMatchCountColumn = aNonMatchCountColumn
+        CreateWordsIfNeeded()
+        CreateClassifierIfNeeded()
     End Sub
 
     Dim log As DiagnosticLog = New DiagnosticLog("NClassifier", "FastOdbcWordsDataSource")
@@ -61,9 +61,9 @@ Public Class FastOdbcWordsDataSource
     End Sub
 
     ''' <summary>
-    ''' When no row matches, counts of 0 and 0 are returned instead of Nothing. DirectCast needs
-    ''' each count to come back as a boxed Integer. Any other type, or DBNull, throws and is wrapped
-    ''' in WordsDataSourceException.
+    ''' When no row matches, counts of 0 and 0 are returned instead of Nothing. Counts are read as
+    ''' numbers or as the text the created varchar columns hold. DBNull throws and is wrapped in
+    ''' WordsDataSourceException.
     ''' </summary>
     Public Function GetWordProbability(ByVal category As String, ByVal word As String) As WordProbability Implements ICategorizedWordsDataSource.GetWordProbability
         Dim wp As WordProbability = Nothing
@@ -74,8 +74,8 @@ Public Class FastOdbcWordsDataSource
             Dim command As IDbCommand = GetClassifierCommand(category, word)
             Dim dr As IDataReader = command.ExecuteReader
             If dr.Read Then
-                matchCount = DirectCast(dr(matchCountColumn), Integer)
-                nonMatchCount = DirectCast(dr(nonMatchCountColumn), Integer)
+                matchCount = CInt(dr(matchCountColumn))
+                nonMatchCount = CInt(dr(nonMatchCountColumn))
             End If
 
             dr.Close()
@@ -120,13 +120,12 @@ Public Class FastOdbcWordsDataSource
     Dim wordsTrans As IDbTransaction
     Private insertCommand As OdbcCommand
     ''' <summary>
-    ''' Only word and category are supplied, so the count columns start at whatever the table gives
-    ''' them. The primary key on (word, category) makes a second insert of the same pair fail.
+    ''' A new word starts with counts of 0. The primary key on (word, category) makes a second insert of the same pair fail.
     ''' </summary>
     Private Sub _DoInsertWord(ByVal category As String, ByVal word As String)
         If insertCommand Is Nothing Then
             Dim conn As OdbcConnection = CType(connectionManager.GetConnection, OdbcConnection)
-            insertCommand = New OdbcCommand("insert into " + tableName + " (" + wordColumn + "," + categoryColumn + ") values(?,?)", conn)
+            insertCommand = New OdbcCommand("insert into " + tableName + " (" + wordColumn + "," + categoryColumn + "," + matchCountColumn + "," + nonMatchCountColumn + ") values(?,?,0,0)", conn)
             insertCommand.Parameters.Add(New OdbcParameter("word", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, word))
             insertCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 20, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
             insertCommand.Prepare()

@@ -24,14 +24,13 @@ Public Class FastSQLiteWordsDataSource
     ''' The values for these columns need to reflect the table layout in the database.
     ''' </summary>
     Public Sub New(ByVal conMgr As IDbConnectionManager, ByVal aTableName As String, ByVal aWordColumn As String, ByVal aCategoryColumn As String, ByVal aMatchCountColumn As String, ByVal aNonMatchCountColumn As String)
-        Me.New(conMgr)
-
         connectionManager = CType(conMgr, FastSQLiteConnectionManager)
         tableName = aTableName
         wordColumn = aWordColumn
         categoryColumn = aCategoryColumn
         matchCountColumn = aMatchCountColumn
         nonMatchCountColumn = aNonMatchCountColumn
+        CreateWordsIfNeeded()
     End Sub
 
     ''' <summary>
@@ -236,8 +235,8 @@ Public Class FastSQLiteWordsDataSource
             Dim command As IDbCommand = GetClassifierCommand(category, word)
             Dim dr As IDataReader = command.ExecuteReader()
             If dr.Read() Then
-                matchCount = DirectCast(dr(matchCountColumn), Integer)
-                nonMatchCount = DirectCast(dr(nonMatchCountColumn), Integer)
+                matchCount = CInt(dr(matchCountColumn))
+                nonMatchCount = CInt(dr(nonMatchCountColumn))
             End If
             dr.Close()
 
@@ -253,7 +252,7 @@ Public Class FastSQLiteWordsDataSource
         ' NOTE: I was getting a PRIMARY KEY missing exception, so I decided to make the select/insert atomic with a transaction.
         Dim IDbConnection As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
         If sqlCommandInsertClassifier Is Nothing Then
-            sqlCommandInsertClassifier = New SQLiteCommand("insert into " + tableName + " (" + wordColumn + "," + categoryColumn + ") values(?,?)", IDbConnection)
+            sqlCommandInsertClassifier = New SQLiteCommand("insert into " + tableName + " (" + wordColumn + "," + categoryColumn + "," + matchCountColumn + "," + nonMatchCountColumn + ") values(?,?,0,0)", IDbConnection)
             sqlCommandInsertClassifier.Parameters.Add(New SQLiteParameter("word"))
             sqlCommandInsertClassifier.Parameters.Add(New SQLiteParameter("category"))
             sqlCommandInsertClassifier.Prepare()
