@@ -2,6 +2,10 @@ Imports System.Data.SQLite
 Imports NClassifier.Bayesian
 
 Public Class FastSQLiteWordsDataSourceTests
+    Public Sub New()
+        Environment.SetEnvironmentVariable("ALLUSERSPROFILE", Path.GetTempPath())
+    End Sub
+
     Private Shared Function NewManager(ByVal file As String) As FastSQLiteConnectionManager
         Return New FastSQLiteConnectionManager(New SQLiteConnection("Data Source=" & file), False)
     End Function

@@ -71,11 +71,11 @@ Namespace NClassifier.Bayesian
 
             Dim ratio As Double
 
-            If (totalNumberOfWords > 0) Then
+            If (totalNumberOfWords > 0 AndAlso numberOfWordsLoaded > 0) Then
                 ratio = totalNumberOfWords / numberOfWordsLoaded
                 ' Worked example: 10000 rows expected, 2500 read, 4000 ms elapsed gives ratio 4,
                 ' so (16000 - 4000) / 1000 = 12 seconds. The floor of 1 keeps a running load from
-                ' reporting 0, and -1 means the expected total is unknown.
+                ' reporting 0, and -1 means the expected total or the rate is not known yet.
                 remaining = CInt(Fix(((ratio * sw.ElapsedMilliseconds) - sw.ElapsedMilliseconds) / 1000))
                 remaining = System.Math.Max(remaining, 1)
             End If
@@ -142,8 +142,8 @@ Namespace NClassifier.Bayesian
                 ' runs.
                 bStopped = False
                 InitializeWordsTable()
-                LoadCacheProgress()
                 InitializeCountCacheTable()
+                LoadCacheProgress()
                 LoadWordFrequencies()
             Catch ex As Exception
                 logger.Log(1, "Exception: ", ex)
@@ -205,6 +205,11 @@ Namespace NClassifier.Bayesian
                     cmd = New Data.SQLite.SQLiteCommand("CREATE TABLE [NClassifier_WordCount_Cache] ([Words] INTEGER  NULL, FOREIGN KEY (Words) REFERENCES NClassifier_Cache_History(Progress))", conn)
                     cmd.ExecuteNonQuery()
                 End If
+                ' The load history and the per-folder classifiable flags are kept beside it.
+                cmd = New Data.SQLite.SQLiteCommand("CREATE TABLE IF NOT EXISTS [NClassifier_Cache_History] ([Progress] INTEGER NULL, [Count] INTEGER NULL)", conn)
+                cmd.ExecuteNonQuery()
+                cmd = New Data.SQLite.SQLiteCommand("CREATE TABLE IF NOT EXISTS [NClassifier_SelectedCategories] ([CategoryId] INTEGER NOT NULL PRIMARY KEY, [Classifiable] INTEGER NOT NULL DEFAULT 0)", conn)
+                cmd.ExecuteNonQuery()
 
 
             Catch ex As Exception

@@ -281,14 +281,17 @@ Public Class FastOdbcWordsDataSource
         Try
             conn = CType(connectionManager.GetConnection, OdbcConnection)
             Dim CreateClassifierCommand As OdbcCommand = Nothing
-            ' The schema lookup matches the fixed name 'classifier', not tableName.
-            Dim rows() As DataRow = conn.GetSchema("TABLES").Select("TABLE_NAME='classifier'")
-
-            If rows Is Nothing OrElse rows.Length = 0 Then
+            ' The probe reads the fixed name 'classifier', not tableName. It selects, as
+            ' CreateWordsIfNeeded does, because Mono's ODBC provider has no schema metadata
+            ' (GetSchema throws there).
+            Try
+                CreateClassifierCommand = New OdbcCommand("select count(*) from classifier", conn)
+                CreateClassifierCommand.ExecuteNonQuery()
+            Catch
                 log.Log(2, "curl --- create classifier")
                 CreateClassifierCommand = New OdbcCommand("create table classifier (folder_id INT NOT NULL PRIMARY KEY, ischangeclassifier INT)", conn)
                 CreateClassifierCommand.ExecuteNonQuery()
-            End If
+            End Try
         Catch ex As Exception
             log.Log(1, "curl --- error creating classifier tables", ex)
             Throw New WordsDataSourceException("error creating classifier tables", ex)
