@@ -8,7 +8,7 @@ Public Class Encryption
         ReDim btTemp(btA.GetUpperBound(0))
 
         For i = 0 To btA.GetUpperBound(0)
-            btTemp(i) = Convert.ToByte((btA(i) - btOldPwd - (i * 3) + &H6400) Mod &H100)
+            btTemp(i) = Convert.ToByte(((btA(i) - btOldPwd - (i * 3)) Mod &H100 + &H100) Mod &H100)
             btOldPwd = btTemp(i)
         Next
 
