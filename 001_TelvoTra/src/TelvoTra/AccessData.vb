@@ -178,6 +178,7 @@ Public Class AccessData
 #End Region
 
 #Region "Instance variables"
+        Private Shared ReadOnly Log As TelvoTra.Utils.Log = AppLog2.Log
         Private _useOwnConnection As Boolean
         Private _connection As OleDbConnection
         Private _port As Integer

@@ -77,7 +77,7 @@ Public Class Admin
                 Return New UserGroup(0, "Public", deleteFlag:=True)
             End If
 
-            Using userReader As IDataReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.GetUserGroupQ2, nGroupId.ToString)
+            Using userReader As IDataReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.GetUserGroups02, nGroupId.ToString)
                 If (userReader.Read()) Then
                     ' A group fetched on its own is editable (deleteFlag False), unlike the same
                     ' group in the GetUserGroups list.
@@ -127,10 +127,10 @@ Public Class Admin
                 If (String.IsNullOrEmpty(sUserName)) Then
                     _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery02)
                 Else
-                    _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery03, sUserName)
+                    _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery01, sUserName)
                 End If
             ElseIf (sUserName.Equals(_docs.Cache.Database.UserName)) Then
-                _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery03, sUserName)
+                _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery01, sUserName)
             Else
                 AppLog2.Logger.LogMessage(1, "Database access error")
             End If
@@ -151,7 +151,7 @@ Public Class Admin
                     _bIsAdmin = _userGroupIds.Contains(0)
                     FlagParser.GetIgnoreAppLockDetails(DataReaderHelpers.ReadStringOrEmpty(10, _userReader), sUserName, _ignoreIpAdd, _ignoreMacAdd)
                     Dim _webSession As String = DataReaderHelpers.ReadStringOrEmpty(9, _userReader)
-                    Dim _lockIpAddress As String = DataReaderHelpers.ReadStringOrEmpty(3, _userReader)
+                    Dim _lockIpAddress As String = DataReaderHelpers.ReadStringOrEmpty(7, _userReader)
                     Dim _lockUserName As String = DataReaderHelpers.ReadStringOrEmpty(5, _userReader)
                     Dim _lockHostName As String = DataReaderHelpers.ReadStringOrEmpty(6, _userReader)
 
@@ -237,7 +237,7 @@ Public Class Admin
 
                 ' The cached address changes only when exactly one row is updated. Otherwise the
                 ' old value stays, the failure is logged and no exception is raised.
-                If (_docs.Cache.Database.ExecuteNonQuery(GlobalNonQueryEnum.UpdateUserEmail, _username, value) = 1) Then
+                If (_docs.Cache.Database.ExecuteNonQuery(GlobalNonQueryEnum.UpdateUserEmail01, _username, value) = 1) Then
                     _email = value
                 Else
                     AppLog2.Logger.LogMessage(1, "Error updating email address for '{0}'", _username)
