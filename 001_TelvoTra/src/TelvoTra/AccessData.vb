@@ -316,6 +316,8 @@ Public Class AccessData
         End Function
 
         Private Shared Function getConnection(ByVal dbName As String, ByVal dbPassword As String) As OleDbConnection
+            ' Jet runs on Windows only; elsewhere (Mono) a failed OleDbConnection aborts the process from its finalizer
+            If Environment.OSVersion.Platform <> PlatformID.Win32NT Then Throw New PlatformNotSupportedException("Microsoft.Jet.OLEDB.4.0 needs Windows")
             Dim openCon As OleDbConnection = New OleDbConnection(getConnectionString(dbName, dbPassword))
             openCon.Open()
             Return openCon
