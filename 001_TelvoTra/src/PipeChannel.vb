@@ -6,7 +6,7 @@ Imports System.Threading
 ''' One pipe handle is served by one thread-pool worker. Each round connects, reads one request,
 ''' writes one reply and disconnects.
 ''' </summary>
-Friend NotInheritable Class PipeChannel
+Friend NotInheritable Class PipeClient
     'API functions
     Private Declare Auto Function CreateNamedPipe Lib "kernel32" (
                                                                   ByVal lpName As String,
@@ -69,29 +69,19 @@ Friend NotInheritable Class PipeChannel
 
     Private serverPipeName As String = String.Empty
 
-    Private messageHandlers As MessageHandler
-
     ''' <summary>
-    ''' Synchronized keeps concurrent add and remove calls from losing each other's combination.
+    ''' Adding and removing handlers is synchronized, and RaiseEvent invokes a copy of the handlers.
     ''' </summary>
-    <MethodImpl(MethodImplOptions.Synchronized)>
-    Public Sub AddMessageHandler(ByVal value As MessageHandler)
-        messageHandlers = CType([Delegate].Combine(Me.messageHandlers, value), MessageHandler)
-    End Sub
-
-    <MethodImpl(MethodImplOptions.Synchronized)>
-    Public Sub RemoveMessageHandler(ByVal value As MessageHandler)
-        messageHandlers = CType([Delegate].Remove(Me.messageHandlers, value), MessageHandler)
-    End Sub
+    Public Event CallbackReceived As MessageHandler
 
     ''' <summary>
-    ''' Returns the pipe name set by OpenPipe, not a received message, and is empty before OpenPipe.
+    ''' Returns the pipe name set by SendMessage, not a received message, and is empty before SendMessage.
     ''' </summary>
     Public Function GetLastMessage() As String
         Return serverPipeName
     End Function
 
-    Friend Sub OpenPipe(ByVal pipeName As String)
+    Friend Sub SendMessage(ByVal pipeName As String)
         AppLog2.Log.LogMessage(2, Language.logServerStart, pipeName, Thread.CurrentThread.Priority.ToString)
         serverPipeName = pipeName
 
@@ -100,10 +90,10 @@ Friend NotInheritable Class PipeChannel
     End Sub
 
     ''' <summary>
-    ''' OpenPipe must run first so pipeHandle is set. This returns at once while the loop runs on a
+    ''' SendMessage must run first so pipeHandle is set. This returns at once while the loop runs on a
     ''' pool thread.
     ''' </summary>
-    Friend Sub StartServer()
+    Friend Sub StartListening()
         Dim cb = New WaitCallback(AddressOf Me.ServerLoop)
         ThreadPool.QueueUserWorkItem(cb)
     End Sub
@@ -115,7 +105,7 @@ Friend NotInheritable Class PipeChannel
         listening = True
         Try
             While listening
-                ' Blocks until a client connects. Stop relies on this by connecting with "exit".
+                ' Blocks until a client connects. StopListening relies on this by connecting with "exit".
                 Dim bRet As Boolean = ConnectNamedPipe(pipeHandle, IntPtr.Zero)
 
                 Dim nBytesRead As Integer = recvBuffer.Length
@@ -126,12 +116,7 @@ Friend NotInheritable Class PipeChannel
                 Try
                     'Nur aufrufen wenn geforderte Funktion nicht der Exit-Befehl ist
                     If Not receivedData.ToLower.Equals("exit") Then
-                        ' The local copy keeps a concurrent RemoveMessageHandler from making the
-                        ' delegate Nothing between the check and the call.
-                        Dim handler As MessageHandler = messageHandlers
-                        If handler IsNot Nothing Then
-                            handler.Invoke(receivedData, output)
-                        End If
+                        RaiseEvent CallbackReceived(receivedData, output)
                     Else
                         output = Language.httpCmdOK
                     End If
@@ -159,10 +144,10 @@ Friend NotInheritable Class PipeChannel
     ''' The flag is cleared before "exit" is sent, so the woken loop ends after replying. The handle
     ''' is closed only after that call, because the call needs the open pipe.
     ''' </summary>
-    Friend Sub [Stop]()
+    Friend Sub StopListening()
         If listening Then
             listening = False
-            CallPipe(serverPipeName, "exit")
+            SendAndReceive(serverPipeName, "exit")
             CloseHandle(pipeHandle)
         End If
     End Sub
@@ -171,7 +156,7 @@ Friend NotInheritable Class PipeChannel
     ''' Waits up to 30000 ms. Replies longer than 257 bytes are cut. An empty command is sent as
     ''' "empty", so the server always receives at least one byte.
     ''' </summary>
-    Friend Shared Function CallPipe(ByVal pipeName As String, ByVal p_sCmd As String) As String
+    Friend Shared Function SendAndReceive(ByVal pipeName As String, ByVal p_sCmd As String) As String
         Dim sndBuffer(256) As Byte
         Dim recvBuffer(256) As Byte
         If p_sCmd.Length = 0 Then

@@ -166,6 +166,54 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend ReadOnly Property TRUE_STRING_VALUE() As String
+            Get
+                Return ResourceManager.GetString("TRUE_STRING_VALUE")
+            End Get
+        End Property
+
+        Friend ReadOnly Property FALSE_STRING_VALUE() As String
+            Get
+                Return ResourceManager.GetString("FALSE_STRING_VALUE")
+            End Get
+        End Property
+
+        Friend ReadOnly Property String_Comma() As String
+            Get
+                Return ResourceManager.GetString("String_Comma")
+            End Get
+        End Property
+
+        Friend ReadOnly Property CLEANUP_SERIALS() As String
+            Get
+                Return ResourceManager.GetString("CLEANUP_SERIALS")
+            End Get
+        End Property
+
+        Friend ReadOnly Property COMMAND_RESULT() As String
+            Get
+                Return ResourceManager.GetString("COMMAND_RESULT")
+            End Get
+        End Property
+
+        Friend ReadOnly Property PERCENTAGE_DONE() As String
+            Get
+                Return ResourceManager.GetString("PERCENTAGE_DONE")
+            End Get
+        End Property
+
+        Friend ReadOnly Property CLASSIFIER_DEFAULT_LOG_FILE() As String
+            Get
+                Return ResourceManager.GetString("CLASSIFIER_DEFAULT_LOG_FILE")
+            End Get
+        End Property
+
+        Friend ReadOnly Property CLASSIFIER_DEFAULT_LANGUAGE_AND_CODEPAGE() As String
+            Get
+                Return ResourceManager.GetString("CLASSIFIER_DEFAULT_LANGUAGE_AND_CODEPAGE")
+            End Get
+        End Property
+
     End Module
 
 End Namespace

@@ -24,7 +24,7 @@ Namespace TelvoTra.RsInterop
             Try
                 ' Log is a field initializer, which runs before this body, so it is already usable
                 ' here.
-                Log.LogMessage(2, "Creating RsInteropClassifier; {0}", Log.LogLevel, ApplicationInformation.VersionInfoText)
+                Log.LogMessage(2, "Creating RsInteropClassifier; {0}", Log.LogLevel, BuildInfo.GetVersionString())
                 m_bIsExpert = False
                 If RegistryHelper.GetProductEdition().Equals("WebServices") = True Then
 
