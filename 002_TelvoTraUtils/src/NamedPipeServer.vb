@@ -32,7 +32,7 @@ Public Class NamedPipeServer
     ByVal nInBufferSize As Int32, _
     ByVal lpOutBuffer As Byte(), _
     ByVal nOutBufferSize As Int32, _
-    ByVal lpBytesRead As Int32, _
+    ByRef lpBytesRead As Int32, _
     ByVal nTimeOut As Int32 _
     ) As Boolean
 
@@ -130,8 +130,9 @@ Public Class NamedPipeServer
         Dim retVal As Integer
         ' sMessage.Length equals the byte count only because ASCII uses one byte per
         ' character. CallNamedPipe waits up to 30000 ms for a free instance.
-        retVal = CallNamedPipe(NAME_PIPE_PREFIX & sPipename, Msg, sMessage.Length, Response, Nothing, Nothing, 30000)
-        Return System.Text.Encoding.ASCII.GetString(Response, 0, Nothing)
+        Dim nBytesRead As Integer
+        retVal = CallNamedPipe(NAME_PIPE_PREFIX & sPipename, Msg, sMessage.Length, Response, Response.Length, nBytesRead, 30000)
+        Return System.Text.Encoding.ASCII.GetString(Response, 0, nBytesRead)
     End Function
 
 End Class
