@@ -224,6 +224,7 @@ Public Class CFileHelper
                             sResult = ""
                             Exit For
                         End If
+                        sResult = sFilename
                         If (Path.GetExtension(sResult).ToLower.Equals(".dat")) Then
                             sResult = Path.GetFileName(sResult)
                             ' Do not put database to a subdir

@@ -15,16 +15,12 @@ Public Class Progress
         lblMessage.Dock = DockStyle.Fill
         lblMessage.TextAlign = ContentAlignment.MiddleCenter
         Me.Controls.Add(lblMessage)
-        ' The receiver window must exist so that the linker finds it by its title.
+        ' The receiver window belongs to this form, and its handle must exist so that the linker
+        ' finds it by its title.
         receiver = New WindowMessageReceiver(Me)
-        receiver.CreateControl()
+        receiver.Owner = Me
+        Dim receiverHandle As IntPtr = receiver.Handle
     End Sub
-
-    Public ReadOnly Property MessageText() As String
-        Get
-            Return lblMessage.Text
-        End Get
-    End Property
 
     Public Sub NotifyProgress(ByVal message As Object) Implements Target.NotifyProgress
         Me.Invoke(New Action(Sub() lblMessage.Text = CStr(message)))
