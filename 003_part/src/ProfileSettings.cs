@@ -71,7 +71,7 @@ public sealed class ProfileSettings
     internal static string ReadIniValue(string File, string Section, string Key, string Default)
     {
         System.Array Temp = Array.CreateInstance(typeof(byte), 512);
-        int nChars = TelvoTra.Utils.CWin32.GetPrivateProfileStringW(Section, Key, Default, (byte[])Temp, 512, File);
+        int nChars = TelvoTra.Utils.CWin32.GetPrivateProfileStringW(Section, Key, Default, (byte[])Temp, Temp.Length / 2, File);
 
         string result = new string(Encoding.Unicode.GetChars((byte[])Temp));
         return result.Substring(0, nChars);
