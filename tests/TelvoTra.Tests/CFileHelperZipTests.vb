@@ -3,8 +3,8 @@ Imports TelvoTra.Utils
 Public Class CFileHelperZipTests
     <Fact>
     Public Sub PacksTwoFilesAndExtractsThemWithTheName()
-        Dim src As String = CFileHelper.GetRsTempRandomDirectory()
-        Dim dest As String = CFileHelper.GetRsTempRandomDirectory()
+        Dim src As String = CFileHelper002.GetRsTempRandomDirectory()
+        Dim dest As String = CFileHelper002.GetRsTempRandomDirectory()
         Dim a As String = Path.Combine(src, "a.txt")
         Dim b As String = Path.Combine(src, "b.bin")
         File.WriteAllText(a, "first file")
@@ -14,10 +14,9 @@ Public Class CFileHelperZipTests
         Next
         File.WriteAllBytes(b, data)
         Dim archive As String = Path.Combine(src, "pack.gz")
-        Dim helper As New CFileHelper()
 
-        Assert.True(helper.CompressFiles(archive, New String() {a, b}))
-        Assert.Equal("b.bin", helper.ExtractZipFile("x_", archive, dest))
+        Assert.True(CFileHelper002.CompressFiles(archive, New String() {a, b}))
+        Assert.Equal("b.bin", CFileHelper002.ExtractZipFile("x_", archive, dest))
         Assert.Equal("first file", File.ReadAllText(Path.Combine(dest, "x_a.txt")))
         Assert.Equal(data, File.ReadAllBytes(Path.Combine(dest, "x_b.bin")))
     End Sub

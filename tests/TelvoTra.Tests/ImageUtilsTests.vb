@@ -17,7 +17,7 @@ Public Class ImageUtilsTests
         Dim color As String = MakeImage(PixelFormat.Format24bppRgb, ".tif", ImageFormat.Tiff)
         Dim png As String = ImageUtils.ConvertImageFileForImport(bilevel, 1)
         Dim jpg As String = ImageUtils.ConvertImageFileForImport(color, 0)
-        Assert.StartsWith(CFileHelper.GetRsTempPath(), png)
+        Assert.StartsWith(CFileHelper002.GetRsTempPath(), png)
         Assert.Equal(Path.GetFileNameWithoutExtension(bilevel) & ".PNG", Path.GetFileName(png))
         Assert.Equal(Path.GetFileNameWithoutExtension(color) & ".JPG", Path.GetFileName(jpg))
         Using img As Image = Image.FromFile(png)
