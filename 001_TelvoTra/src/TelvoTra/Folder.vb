@@ -277,7 +277,7 @@ Namespace TelvoTra
         Public Overrides Function ToString() As String
             ToString = String.Empty
             For i As Integer = 0 To Count - 1
-                ToString &= Item(i).ToString() & ","
+                ToString &= m_Dict.Values.ElementAt(i).ToString() & ","
             Next
             If ToString.Length > 0 Then
                 ToString = ToString.Substring(0, ToString.Length - 1)
@@ -376,7 +376,7 @@ Namespace TelvoTra
                     sba.SetSortBy(0, sortBy)
                 End If
                 If sortBy <> SortByEnum.SortByNothing Then
-                    sba.SetSortOrder(1, sortOrder)
+                    sba.SetSortOrder(0, sortOrder)
                 End If
                 AppLog2.Logger.LogMessage(Log.MessageType.Info, "Array size: {0}", nCount.ToString)
                 m_Dict.Values.CopyTo(appo, 0)
