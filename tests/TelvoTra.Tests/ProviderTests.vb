@@ -1,3 +1,5 @@
+Imports System.Reflection
+Imports System.Resources
 Imports TelvoTra
 Imports TelvoTra.Data
 
@@ -53,5 +55,24 @@ Public Class ProviderTests
         Dim db As New AccessData()
         Assert.Throws(Of NotImplementedException)(Function() db.RunQuery(GlobalQueryEnum.UsersQuery02))
         Assert.Equal("Admin", db.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub EveryPredefinedQueryRunsOnTheShippedSchema()
+        Dim texts As New List(Of String)
+        For Each field As FieldInfo In GetType(MsSQLData).GetFields(BindingFlags.NonPublic Or BindingFlags.Static)
+            If field.IsLiteral AndAlso field.Name.StartsWith("SQL_") Then texts.Add(CStr(field.GetValue(Nothing)))
+        Next
+        Assert.Equal(55, texts.Count)
+        Dim resources As New ResourceManager("Resources", GetType(AccessData).Assembly)
+        For Each entry As DictionaryEntry In resources.GetResourceSet(Globalization.CultureInfo.InvariantCulture, True, True)
+            If Not CStr(entry.Key).StartsWith("s") OrElse CStr(entry.Key).StartsWith("sGet") Then texts.Add(CStr(entry.Value))
+        Next
+        Assert.Equal(55 + 23, texts.Count)
+        Dim db As New ArchiveTestDatabase()
+        For Each sql As String In texts
+            db.RunQuery(String.Format(sql, "1", "2", "3", "4")).Dispose()
+        Next
+        db.Disconnect()
     End Sub
 End Class
