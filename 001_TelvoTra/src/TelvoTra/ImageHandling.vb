@@ -255,6 +255,9 @@ Namespace TelvoTra
 			End Function
 
 			Public Sub SetSourceImage(ByVal sFileName As String) Implements IImageScaler.SetSourceImage
+				Using bmp As New Bitmap(sFileName)
+					SetSourceImage(bmp)
+				End Using
 			End Sub
 
 			Public Sub SetSourceImage(ByVal bitmap As Bitmap) Implements IImageScaler.SetSourceImage
@@ -294,7 +297,7 @@ Namespace TelvoTra
 					infoHeader._planes = 1
 					bmpData = bmp.LockBits(New Rectangle(0, 0, bmp.Width, bmp.Height), ImageLockMode.ReadOnly, bmp.PixelFormat)
 					infoHeader._imageSize = bmpData.Stride * bmpData.Height
-					infoHeader._headerSize = Marshal.SizeOf(GetType(BitmapInfoHeader)) + infoHeader._imageSize + bmp.Palette.Entries.Length * 4
+					infoHeader._headerSize = Marshal.SizeOf(GetType(BitmapInfoHeader))
 					' Converts dots per inch to pels per meter (1 inch = 0.0254 m) and rounds to
 					' nearest. For example, 300 dpi gives 300 * 10000 / 254 = 11811.02, which
 					' becomes 11811.
@@ -466,7 +469,7 @@ Namespace TelvoTra
 				_scaledImage = New Bitmap(clipRect.Width, clipRect.Height, _sourceImage.PixelFormat)
 				Using g As Graphics = Graphics.FromImage(_scaledImage)
 					g.InterpolationMode = _interpolationMode
-					g.DrawImage(_sourceImage, clipRect.Left, clipRect.Top, clipRect.Width, clipRect.Height)
+					g.DrawImage(_sourceImage, -clipRect.Left, -clipRect.Top, newSize.Width, newSize.Height)
 				End Using
 			End Sub
 
@@ -510,7 +513,10 @@ Namespace TelvoTra
 			End Sub
 
 			Public Sub SetSourceImage(ByVal sFileName As String) Implements IImageScaler.SetSourceImage
-				_sourceImage = New Bitmap(sFileName)
+				' A copy drawn from the file is 32-bit, never indexed, and leaves the file unlocked.
+				Using bmp As New Bitmap(sFileName)
+					_sourceImage = New Bitmap(bmp)
+				End Using
 			End Sub
 
 			Public Sub SetSourceImage(ByVal bitmap As Bitmap) Implements IImageScaler.SetSourceImage
@@ -878,6 +884,10 @@ Namespace TelvoTra
 				' All frames are re-saved into the working copy, and pageCount is taken from the
 				' same image.
 				img.Save(tempFileName, codecInfo, encParamsMulti)
+				For page As Integer = 1 To pageCount - 1
+					img.SelectActiveFrame(FrameDimension.Page, page)
+					img.SaveAdd(img, encParamsPage)
+				Next
 				Return img
 			End Function
 
