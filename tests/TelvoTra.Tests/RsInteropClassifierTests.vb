@@ -52,6 +52,8 @@ Public Class RsInteropClassifierTests
         Assert.False(client.RenameDB("archive", "archive3"))
         client.Disconnect()
         Assert.Equal(0, client.GetClassifierState)
+        client.LanguageAndCodepage = "040704B0"
+        Assert.Equal("de-DE", client.LanguageAndCodepage)
     End Sub
 
     <Fact>
