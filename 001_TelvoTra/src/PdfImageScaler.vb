@@ -39,7 +39,7 @@ Friend NotInheritable Class PdfImageScaler
     End Sub
 
     Public Sub SetSourceImage(ByVal filePath As String) Implements TelvoTra.RsPDFAnalyser.IImageScaler.SetSourceImage
-        m_srcImage = New System.Drawing.Bitmap(filePath)
+        SetSourceImage(New System.Drawing.Bitmap(filePath))
     End Sub
 
     Public Sub SetSourceImage(ByVal bm As System.Drawing.Bitmap) Implements TelvoTra.RsPDFAnalyser.IImageScaler.SetSourceImage
