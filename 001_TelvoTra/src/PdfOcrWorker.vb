@@ -27,7 +27,7 @@ Partial Friend NotInheritable Class PdfOcrWorker
     Private m_iBasicSkipPagesNum As Integer = -1
     Private mCDU As PdfContentAnalyzer
     'Deserialized content and PDF info
-    Private m_DeSerializedContent As TelvoTra.RsPDFAnalyser.PDFContent
+    Private m_DeSerializedContent As TelvoTra.FTR.PDFContent
     'An operation that can be invoked on a particular SynchronizationContext.
     Private _asyncOp As System.ComponentModel.AsyncOperation
 
