@@ -322,3 +322,38 @@ EXPORT int CallNamedPipeA(const char *name, const void *in, int inSize, void *ou
     close(fd);
     return ok;
 }
+
+/* ---------------------------------------------------------------- modules (added for issue 7) */
+/* LoadLibraryW, GetProcAddress and FreeLibrary over dlopen, dlsym and dlclose. The path arrives
+   as UTF-16 (CharSet.Unicode) and is passed on as UTF-8; a name that no library answers gives 0,
+   as on Windows. */
+#include <dlfcn.h>
+
+EXPORT intptr_t LoadLibraryW(const uint16_t *path)
+{
+    char name[4096];
+    size_t n = 0;
+    if (!path) return 0;
+    while (*path && n + 4 < sizeof name) {
+        uint32_t c = *path++;
+        if (c >= 0xD800 && c < 0xDC00 && *path >= 0xDC00 && *path < 0xE000)
+            c = 0x10000 + ((c - 0xD800) << 10) + (*path++ - 0xDC00);
+        if (c < 0x80) name[n++] = (char)c;
+        else if (c < 0x800) { name[n++] = (char)(0xC0 | (c >> 6)); name[n++] = (char)(0x80 | (c & 0x3F)); }
+        else if (c < 0x10000) { name[n++] = (char)(0xE0 | (c >> 12)); name[n++] = (char)(0x80 | ((c >> 6) & 0x3F)); name[n++] = (char)(0x80 | (c & 0x3F)); }
+        else { name[n++] = (char)(0xF0 | (c >> 18)); name[n++] = (char)(0x80 | ((c >> 12) & 0x3F)); name[n++] = (char)(0x80 | ((c >> 6) & 0x3F)); name[n++] = (char)(0x80 | (c & 0x3F)); }
+    }
+    name[n] = 0;
+    return (intptr_t)dlopen(name, RTLD_NOW | RTLD_LOCAL);
+}
+
+EXPORT intptr_t GetProcAddress(intptr_t module, const char *name)
+{
+    if (!module || !name) return 0;
+    return (intptr_t)dlsym((void *)module, name);
+}
+
+EXPORT int FreeLibrary(intptr_t module)
+{
+    return module && dlclose((void *)module) == 0;
+}
