@@ -27,7 +27,6 @@ Namespace hv
             Public Widths As New Dictionary(Of Integer, Double)
         End Class
 
-        Private ReadOnly m_libraryPath As String
         Private m_locked As Boolean = False
         Private m_lastError As String = String.Empty
         Private ReadOnly m_info As New Dictionary(Of Integer, String)
@@ -43,8 +42,8 @@ Namespace hv
         Private m_font As FontEntry
         Private m_textSize As Double = 12
 
+        ''' <summary>libraryPath names the toolkit's DLL, which nothing here loads.</summary>
         Public Sub New(ByVal libraryPath As String)
-            m_libraryPath = libraryPath
         End Sub
 
         ''' <summary>Unlock: the licence check. No key is valid here, so it always refuses.</summary>
@@ -54,7 +53,8 @@ Namespace hv
             Return 0
         End Function
 
-        ''' <summary>Document information entry n (1 Author, 2 Title, 3 Subject, 4 Keywords, 5 Creator, 6 Producer).</summary>
+        ''' <summary>Document information entry n (1 Author, 2 Title, 3 Subject, 4 Keywords, 5 Creator,
+        ''' 6 Producer), set on each document opened later. PDFsharp writes its own Producer on save.</summary>
         Public Function fjc(ByVal n As Integer, ByVal text As String) As Integer
             If n < 1 OrElse n > 6 Then Return 0
             m_info(n) = text
