@@ -66,7 +66,7 @@ Public Class ProviderTests
         Assert.Equal(55, texts.Count)
         Dim resources As New ResourceManager("Resources", GetType(AccessData).Assembly)
         For Each entry As DictionaryEntry In resources.GetResourceSet(Globalization.CultureInfo.InvariantCulture, True, True)
-            If Not CStr(entry.Key).StartsWith("s") OrElse CStr(entry.Key).StartsWith("sGet") Then texts.Add(CStr(entry.Value))
+            If Text.RegularExpressions.Regex.IsMatch(CStr(entry.Value), "^(SELECT|UPDATE|INSERT|DELETE) ") Then texts.Add(CStr(entry.Value))
         Next
         Assert.Equal(55 + 23, texts.Count)
         Dim db As New ArchiveTestDatabase()
