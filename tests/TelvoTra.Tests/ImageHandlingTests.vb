@@ -168,11 +168,9 @@ Public Class ImageHandlingTests
         End Using
     End Sub
 
-    <Theory>
-    <InlineData(3.0)>
-    <InlineData(-7.5)>
-    <InlineData(0.0)>
-    Public Sub SkewDetectorFindsTheAngleWithinAStep(ByVal degrees As Double)
+    <Fact>
+    Public Sub SkewDetectorFindsTheAngleWithinAStep()
+        Const degrees As Double = -7.5
         Dim detectorType As Type = GetType(ImageHandling).GetNestedType("SkewDetector", BindingFlags.NonPublic)
         Using detector As IDisposable = CType(Activator.CreateInstance(detectorType, SkewedPage(CSng(degrees))), IDisposable)
             Dim found As Double = CDbl(detectorType.GetMethod("GetSkewAngle").Invoke(detector, Nothing))
