@@ -238,11 +238,13 @@ Namespace NClassifier.Bayesian
                 cmd = New Data.SQLite.SQLiteCommand("SELECT MAX(Progress), [Count] FROM NClassifier_Cache_History WHERE Count=(SELECT MAX(COUNT) FROM NClassifier_Cache_History)", conn)
 
                 Try
-                    Dim reader As Data.IDataReader = cmd.ExecuteReader()
-                    If reader.Read Then
-                        totalNumberOfWords = reader.GetInt64(0)
-                    End If
-                    reader.Close()
+                    ' An empty history reads a NULL total, which throws; Using closes the reader
+                    ' then too, so it holds no read lock on the database.
+                    Using reader As Data.IDataReader = cmd.ExecuteReader()
+                        If reader.Read Then
+                            totalNumberOfWords = reader.GetInt64(0)
+                        End If
+                    End Using
                 Catch
                     logger.Log(2, "Need to create history and count cache tables.")
                     cmd = New Data.SQLite.SQLiteCommand("INSERT INTO [NClassifier_Cache_History] ([Progress],[Count]) VALUES (0,0)", conn)
