@@ -8,7 +8,9 @@
  * standard bottom-up DIB. The DIB that GetImageDest hands out is plain
  * malloc memory, which the kernel32 stand-in's GlobalLock/GlobalUnlock/GlobalFree take as fixed
  * memory. A HDC and a HBITMAP are what Mono's System.Drawing uses for them on libgdiplus: a
- * GpGraphics and a GpBitmap, so drawing and bitmap making are handed on to libgdiplus.
+ * GpGraphics and a GpBitmap, so drawing and bitmap making are handed on to libgdiplus. The
+ * GpGraphics behind a HDC stays busy until the HDC is released, so painting goes through a second
+ * Graphics that GdipCreateFromHDC makes on the same surface, as GDI paints on a device context.
  */
 #include <stdint.h>
 #include <stdlib.h>
@@ -35,6 +37,8 @@ extern int GdipSetImagePalette(void *, const color_palette *);
 extern int GdipCloneImage(void *, void **);
 extern int GdipDisposeImage(void *);
 extern int GdipDrawImageI(void *, void *, int, int);
+extern int GdipCreateFromHDC(void *, void **);
+extern int GdipDeleteGraphics(void *);
 
 typedef struct {
     info_header header;      /* of the source */
@@ -146,12 +150,12 @@ static void *make_bitmap(int width, int height, int stride, uint8_t *rows, const
     return bitmap;
 }
 
-/* Draws the last result at the origin of the Graphics behind hdc. */
+/* Draws the last result at the origin of the surface behind hdc. */
 EXPORT int PaintImageDest(instance *in, void *hdc)
 {
     info_header *h;
     uint8_t *rows, *top_down;
-    void *bitmap;
+    void *bitmap, *graphics = NULL;
     int height, stride, y;
     if (!in || !in->dest || !hdc) return 0;
     h = (info_header *)in->dest;
@@ -164,7 +168,11 @@ EXPORT int PaintImageDest(instance *in, void *hdc)
     bitmap = make_bitmap(h->width, height, stride, top_down, (uint32_t *)(in->dest + sizeof(info_header)));
     free(top_down);
     if (!bitmap) return 0;
-    y = GdipDrawImageI(hdc, bitmap, 0, 0);
+    y = GdipCreateFromHDC(hdc, &graphics);
+    if (y == 0) {
+        y = GdipDrawImageI(graphics, bitmap, 0, 0);
+        GdipDeleteGraphics(graphics);
+    }
     GdipDisposeImage(bitmap);
     return y == 0;
 }

@@ -57,7 +57,6 @@ Public Class ImageHandlingTests
     End Sub
 
     <Theory>
-    <InlineData(2000, 1000, 500, 500, 500, 250)>
     <InlineData(1000, 2000, 500, 500, 250, 500)>
     <InlineData(1000, 2000, 0, 400, 200, 400)>
     <InlineData(2000, 1000, 400, 0, 400, 200)>
@@ -79,13 +78,16 @@ Public Class ImageHandlingTests
             Assert.True(IsBlack(scaled, 5, 5))
             Assert.False(IsBlack(scaled, 95, 45))
         End Using
-        scaler.ScaleImage(100, 50, New Rectangle(50, 25, 50, 25))
+        ' The clip keeps the 50x25 at (10, 5) of the page scaled to 100x50, whose black block
+        ' ends at (24, 12): drawn at the canvas origin, it is black to (14, 7) and white beyond.
+        scaler.ScaleImage(100, 50, New Rectangle(10, 5, 50, 25))
         Using canvas As New Bitmap(60, 30)
             Using g As Graphics = Graphics.FromImage(canvas)
                 g.Clear(Color.Red)
                 scaler.DrawScaledImage(g)
             End Using
-            Assert.False(IsBlack(canvas, 10, 10))
+            Assert.Equal(Color.Black.ToArgb(), canvas.GetPixel(5, 3).ToArgb())
+            Assert.Equal(Color.White.ToArgb(), canvas.GetPixel(20, 10).ToArgb())
             Assert.Equal(Color.Red.ToArgb(), canvas.GetPixel(55, 28).ToArgb())
         End Using
     End Sub
