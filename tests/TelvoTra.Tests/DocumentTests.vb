@@ -50,7 +50,7 @@ Public Class DocumentTests
         Dim db As ArchiveTestDatabase = NewDatabase()
         Dim letter As Document = Document.Load(New Archive(db), 10)
         Using icon As Drawing.Image = letter.GetAssociatedIcon(Data.IconSizeEnum.Icon32x32)
-            Assert.NotNull(icon)
+            Assert.Equal(New Drawing.Size(32, 32), icon.Size)
         End Using
         db.Disconnect()
     End Sub

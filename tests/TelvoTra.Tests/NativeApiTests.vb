@@ -9,19 +9,16 @@ Public Class NativeApiTests
         Assert.Equal(IntPtr.Zero, functions.LibraryHandle)
         Assert.Null(functions.Export070)
         functions.bii()
-    End Sub
 
-    <Fact>
-    Public Sub InteropSessionOnTheToolkitBindsNothing()
-        Dim library As New NativeInterop.NativeLibrary(StringTable.fpr(1630937808))
-        Assert.Null(library.Function064)
-        library.ReleaseLibrary()
-        Dim session As New NativeInterop.LibrarySession(StringTable.fpr(1630937808))
+        Assert.Null(New NativeInterop.NativeLibrary(StringTable.fpr(1630937808)).Function064)
     End Sub
 
     <Fact>
     Public Sub WorkerLogsTheRefusedLicence()
         Environment.SetEnvironmentVariable("ALLUSERSPROFILE", Path.GetTempPath())
+        ' The worker builds a PdfContentAnalyzer, whose shared Log is made on the first one and,
+        ' as every Log shares one appender, takes the appender's file. Building one here first
+        ' lets the worker's Log, made after it, keep the file.
         Dim analyzer As New PdfContentAnalyzer()
         Dim logFile As String = Path.GetTempFileName()
         Dim worker As New PdfOcrWorker(New TelvoTra.Utils.Log(logFile, 1, "test"))

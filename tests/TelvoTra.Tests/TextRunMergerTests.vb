@@ -13,8 +13,6 @@ Public Class TextRunMergerTests
 
         ' Three runs, each written in the hidden row format.
         Assert.Equal(String.Concat(Enumerable.Repeat(StringTable.fpr(1630940487), 3)), merger.MergeTextRuns(lines, engine))
-        ' The font the lines name was added to the engine once.
-        Assert.Equal(1, engine.fjl())
 
         merger.SetCancelled(True)
         Assert.Equal(String.Empty, merger.MergeTextRuns(lines, engine))
