@@ -1,8 +1,8 @@
 Imports TelvoTra
 
 Public Class FolderTests
-    Private Shared Function NewDatabase() As ArchiveTestDatabase
-        Return New ArchiveTestDatabase(
+    Private Shared Function NewServer() As ArchiveServer
+        Return New ArchiveServer(
             "INSERT INTO folders VALUES (1, 0, 'Inbox', '20240101', 'mail', 0)",
             "INSERT INTO folders VALUES (2, 1, 'Beta', '20240305', '', 1)",
             "INSERT INTO folders VALUES (3, 1, 'Alpha', '20231224', '', 0)",
@@ -12,39 +12,39 @@ Public Class FolderTests
 
     <Fact>
     Public Sub LoadsAFolderWithItsParentSubfoldersAndDocuments()
-        Dim db As ArchiveTestDatabase = NewDatabase()
-        Dim archive As New Archive(db)
-        Assert.Null(Folder.Load(archive, 0))
-        Assert.Null(Folder.Load(archive, 99))
-        Dim beta As Folder = Folder.Load(archive, 2)
-        Assert.Equal("Beta", beta.Name)
-        Assert.True(beta.IsReadOnly)
-        Assert.Throws(Of ApplicationException)(Sub() beta.Name = "x")
-        Assert.Equal("Inbox", beta.Parent.Name)
-        Assert.Equal("mail", beta.Parent.Notes)
+        Using server As ArchiveServer = NewServer()
+            Dim archive As New Archive(server.Db)
+            Assert.Null(Folder.Load(archive, 0))
+            Assert.Null(Folder.Load(archive, 99))
+            Dim beta As Folder = Folder.Load(archive, 2)
+            Assert.Equal("Beta", beta.Name)
+            Assert.True(beta.IsReadOnly)
+            Assert.Throws(Of ApplicationException)(Sub() beta.Name = "x")
+            Assert.Equal("Inbox", beta.Parent.Name)
+            Assert.Equal("mail", beta.Parent.Notes)
 
-        Dim subfolders As FolderCollection = beta.Parent.SubFolders
-        Assert.Equal(3, subfolders.Count)
-        Assert.True(subfolders.Contains(3))
-        Assert.Equal("Alpha", subfolders(3).Name)
-        Assert.Equal("2,3,4", subfolders.Ids.ToString())
-        Assert.Equal("TelvoTra.Folder,TelvoTra.Folder,TelvoTra.Folder", subfolders.ToString())
-        Assert.True(subfolders.Remove(3))
-        Assert.Equal(2, subfolders.ToArray().Length)
-        Assert.Equal({10}, beta.Parent.Documents.Ids)
-        db.Disconnect()
+            Dim subfolders As FolderCollection = beta.Parent.SubFolders
+            Assert.Equal(3, subfolders.Count)
+            Assert.True(subfolders.Contains(3))
+            Assert.Equal("Alpha", subfolders(3).Name)
+            Assert.Equal("2,3,4", subfolders.Ids.ToString())
+            Assert.Equal("TelvoTra.Folder,TelvoTra.Folder,TelvoTra.Folder", subfolders.ToString())
+            Assert.True(subfolders.Remove(3))
+            Assert.Equal(2, subfolders.ToArray().Length)
+            Assert.Equal({10}, beta.Parent.Documents.Ids)
+        End Using
     End Sub
 
     <Fact>
     Public Sub SortsByNameAndDateInBothOrders()
-        Dim db As ArchiveTestDatabase = NewDatabase()
-        Dim subfolders As FolderCollection = Folder.Load(New Archive(db), 1).SubFolders
-        Dim names = Function(by As FolderCollection.SortByEnum, order As FolderCollection.SortOrderEnum) _
-            subfolders.SortedItems(by, order).Select(Function(f) f.Name).ToArray()
-        Assert.Equal({"Alpha", "Beta", "Gamma"}, names(FolderCollection.SortByEnum.SortByName, FolderCollection.SortOrderEnum.Ascending))
-        Assert.Equal({"Gamma", "Beta", "Alpha"}, names(FolderCollection.SortByEnum.SortByName, FolderCollection.SortOrderEnum.Descending))
-        Assert.Equal({"Beta", "Gamma", "Alpha"}, names(FolderCollection.SortByEnum.SortByDate, FolderCollection.SortOrderEnum.Descending))
-        Assert.Equal({4, 3, 2}, subfolders.SortedItems(FolderCollection.SortByEnum.SortById, FolderCollection.SortOrderEnum.Descending).Select(Function(f) f.Id))
-        db.Disconnect()
+        Using server As ArchiveServer = NewServer()
+            Dim subfolders As FolderCollection = Folder.Load(New Archive(server.Db), 1).SubFolders
+            Dim names = Function(by As FolderCollection.SortByEnum, order As FolderCollection.SortOrderEnum) _
+                subfolders.SortedItems(by, order).Select(Function(f) f.Name).ToArray()
+            Assert.Equal({"Alpha", "Beta", "Gamma"}, names(FolderCollection.SortByEnum.SortByName, FolderCollection.SortOrderEnum.Ascending))
+            Assert.Equal({"Gamma", "Beta", "Alpha"}, names(FolderCollection.SortByEnum.SortByName, FolderCollection.SortOrderEnum.Descending))
+            Assert.Equal({"Beta", "Gamma", "Alpha"}, names(FolderCollection.SortByEnum.SortByDate, FolderCollection.SortOrderEnum.Descending))
+            Assert.Equal({4, 3, 2}, subfolders.SortedItems(FolderCollection.SortByEnum.SortById, FolderCollection.SortOrderEnum.Descending).Select(Function(f) f.Id))
+        End Using
     End Sub
 End Class

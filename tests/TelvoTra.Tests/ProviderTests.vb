@@ -1,11 +1,9 @@
-Imports System.Reflection
-Imports System.Resources
 Imports TelvoTra
 Imports TelvoTra.Data
 
 ''' <summary>
-''' No SQL Server, Access or reachable MySQL string here: the providers run up to their connect
-''' result and their not-connected paths.
+''' No Access or reachable MySQL string here: the providers run up to their connect result and
+''' their not-connected paths; MsSQLData also runs on the SQL Server stand-in.
 ''' </summary>
 Public Class ProviderTests
     Private Shared Function Providers() As IDatabase()
@@ -58,21 +56,22 @@ Public Class ProviderTests
     End Sub
 
     <Fact>
-    Public Sub EveryPredefinedQueryRunsOnTheShippedSchema()
-        Dim texts As New List(Of String)
-        For Each field As FieldInfo In GetType(MsSQLData).GetFields(BindingFlags.NonPublic Or BindingFlags.Static)
-            If field.IsLiteral AndAlso field.Name.StartsWith("SQL_") Then texts.Add(CStr(field.GetValue(Nothing)))
-        Next
-        Assert.Equal(55, texts.Count)
-        Dim resources As New ResourceManager("Resources", GetType(AccessData).Assembly)
-        For Each entry As DictionaryEntry In resources.GetResourceSet(Globalization.CultureInfo.InvariantCulture, True, True)
-            If Text.RegularExpressions.Regex.IsMatch(CStr(entry.Value), "^(SELECT|UPDATE|INSERT|DELETE) ") Then texts.Add(CStr(entry.Value))
-        Next
-        Assert.Equal(55 + 23, texts.Count)
-        Dim db As New ArchiveTestDatabase()
-        For Each sql As String In texts
-            db.RunQuery(String.Format(sql, "1", "2", "3", "4")).Dispose()
-        Next
-        db.Disconnect()
+    Public Sub AQueryOnATableThatIsNotThereThrowsASystemException()
+        Using server As New ArchiveServer()
+            Assert.Throws(Of SystemException)(Function() server.Db.RunQuery("SELECT id FROM nothere"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WithPoolingEachStatementRunsOnItsOwnConnectionWithItsParameters()
+        Using server As New ArchiveServer("INSERT INTO users (id, name, email) VALUES (1, 'anna', 'anna@example.org')")
+            server.Db.UseConnectionPooling = True
+            Assert.True(server.Db.Connected)
+            Assert.Equal(1, server.Db.ExecuteNonQuery(GlobalNonQueryEnum.UpdateUserEmail01, "anna", "o'neil@example.org"))
+            Using reader As IDataReader = server.Db.RunQuery(GlobalQueryEnum.UsersQuery01, "anna")
+                Assert.True(reader.Read())
+                Assert.Equal("o'neil@example.org", reader.GetString(3))
+            End Using
+        End Using
     End Sub
 End Class

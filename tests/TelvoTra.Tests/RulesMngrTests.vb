@@ -40,27 +40,27 @@ Public Class RulesMngrTests
 
     <Fact>
     Public Sub FindsAndAppliesTheRuleForADocument()
-        Dim db As New ArchiveTestDatabase(
-            "INSERT INTO folders VALUES (1, 0, 'Inbox', '20240101', '', 0)",
-            "INSERT INTO documents VALUES (10, 1, 'Scan', '20240102', 2, 1, '.tif', 0)",
-            "INSERT INTO pages VALUES (100, 10, 1, 'Invoice 42 ', 'Scan 1', 0, 0, 0)",
-            "INSERT INTO pages VALUES (101, 10, 2, 'total due', '', 0, 0, 0)")
-        Dim doc As Document = Document.Load(New Archive(db), 10)
-        Dim manager As New RulesMngr()
-        manager.Rules.Add(Rule("Receipts", New ProcessingRule.Condition("receipt", False)))
-        Dim invoices As ProcessingRule = Rule("Invoices", New ProcessingRule.Condition("invoice \d+ paid", False))
-        invoices.VirtualPathFormat = "/Finance/Invoices"
-        manager.Rules.Add(invoices)
-        Assert.Null(manager.FindMatchingRule(doc))
-        invoices.Conditions(0).Argument = "invoice \d+ total"
-        Assert.Same(invoices, manager.FindMatchingRule(doc))
-        Dim result As RulesMngr.RuleResult = manager.ApplyRule(invoices, doc)
-        Assert.Equal("Scan 1", result.DocumentMetaData.Name)
-        Assert.Equal("/Finance/Invoices", result.VirtualPath)
-        Assert.Equal(2, result.PageCount)
-        invoices.NameFormat = "Invoice"
-        Assert.Equal("Invoice", manager.ApplyRule(invoices, doc).DocumentMetaData.Name)
-        db.Disconnect()
+        Using server As New ArchiveServer(
+                "INSERT INTO folders VALUES (1, 0, 'Inbox', '20240101', '', 0)",
+                "INSERT INTO documents VALUES (10, 1, 'Scan', '20240102', 2, 1, '.tif', 0)",
+                "INSERT INTO pages VALUES (100, 10, 1, 'Invoice 42 ', 'Scan 1', 0, 0, 0)",
+                "INSERT INTO pages VALUES (101, 10, 2, 'total due', '', 0, 0, 0)")
+            Dim doc As Document = Document.Load(New Archive(server.Db), 10)
+            Dim manager As New RulesMngr()
+            manager.Rules.Add(Rule("Receipts", New ProcessingRule.Condition("receipt", False)))
+            Dim invoices As ProcessingRule = Rule("Invoices", New ProcessingRule.Condition("invoice \d+ paid", False))
+            invoices.VirtualPathFormat = "/Finance/Invoices"
+            manager.Rules.Add(invoices)
+            Assert.Null(manager.FindMatchingRule(doc))
+            invoices.Conditions(0).Argument = "invoice \d+ total"
+            Assert.Same(invoices, manager.FindMatchingRule(doc))
+            Dim result As RulesMngr.RuleResult = manager.ApplyRule(invoices, doc)
+            Assert.Equal("Scan 1", result.DocumentMetaData.Name)
+            Assert.Equal("/Finance/Invoices", result.VirtualPath)
+            Assert.Equal(2, result.PageCount)
+            invoices.NameFormat = "Invoice"
+            Assert.Equal("Invoice", manager.ApplyRule(invoices, doc).DocumentMetaData.Name)
+        End Using
     End Sub
 
     <Fact>

@@ -4,6 +4,15 @@ Namespace TelvoTra
 
     Partial Public Class AccessData
 
+        ''' <summary>
+        ''' Binds args in their order to the query's ? parameters.
+        ''' </summary>
+        Private Shared Sub AddParameters(ByVal command As OleDbCommand, ByVal args() As Object)
+            For i As Integer = 0 To args.Length - 1
+                command.Parameters.AddWithValue("p" & i, If(args(i), DBNull.Value))
+            Next
+        End Sub
+
         Partial Private NotInheritable Class DataReaderAdapter
 
             ''' <summary>

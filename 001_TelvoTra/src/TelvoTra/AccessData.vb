@@ -187,7 +187,7 @@ Public Class AccessData
         Private _userName As String
         Private _password As String
         Private _sequential As Boolean
-        Private makeSingleLine As Boolean = True
+        Private makeSingleLine As Boolean = False
         Private _lastSystemError As String = String.Empty
 
 #End Region
@@ -425,7 +425,7 @@ Public Class AccessData
         ''' <summary>executes a select and returns a data reader</summary>
         ''' <param name="sSQL">the select statement</param>
         ''' <returns>a DataReader object</returns>
-        Private Function execute_strg_query(ByVal sSQL As String) As IDataReader
+        Private Function execute_strg_query(ByVal sSQL As String, ByVal ParamArray args() As Object) As IDataReader
             If Me.Connected = True Then
                 Dim dr As OleDbDataReader = Nothing
                 Try
@@ -433,6 +433,7 @@ Public Class AccessData
                     Dim command As OleDbCommand
 
                     command = New OleDbCommand(sSQL, Me._connection)
+                    AddParameters(command, args)
                     If Me._sequential = True Then
                         dr = command.ExecuteReader(CommandBehavior.SequentialAccess)
                     Else
@@ -498,6 +499,7 @@ Public Class AccessData
                 Case GlobalNonQueryEnum.UpdateWidthHeight
                     'if the fileinfo in the scaninfo table has not the correct width and height information, one can use this qerry to correct it
                     sSqlString = My.Resources.UpdateWidthHeightIntoPagesTable
+                    args = New Object() {args(1), args(2), args(0)} ' the ? bind by position: width, height, id
 
             End Select
             If [String].IsNullOrEmpty(sSqlString) Then
@@ -505,12 +507,12 @@ Public Class AccessData
                 Return rowsaffected
             End If
 
-            sSqlString = String.Format(sSqlString, args)
             Dim watch As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
 
             If Me.Connected = True Then
                 Try
                     Using mySQLCommand As OleDbCommand = New OleDbCommand(sSqlString, Me._connection)
+                        AddParameters(mySQLCommand, args)
                         rowsaffected = mySQLCommand.ExecuteNonQuery()
                     End Using
 
@@ -756,7 +758,7 @@ Public Class AccessData
             End If
 
             Dim watch As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
-            dr = Me.execute_strg_query(String.Format(sSqlString, args))
+            dr = Me.execute_strg_query(sSqlString, args)
             Log.LogMessage(2, String.Format("AccessData - Query successfully executed in {0}ms.", watch.ElapsedMilliseconds.ToString()))
 
             Return dr

@@ -7,15 +7,16 @@ Namespace TelvoTra
         Partial Private NotInheritable Class DataReaderWrapper
 
             ''' <summary>
-            ''' Runs sSQL on oConn. With bCloseConn the connection is closed with the reader.
+            ''' Runs sSQL with its parameters args on oConn. With bCloseConn the connection is closed with the reader.
             ''' </summary>
-            Public Sub Load(ByVal sSQL As String, ByVal oConn As SqlConnection, ByVal bSequential As Boolean, ByVal bCloseConn As Boolean)
+            Public Sub Load(ByVal sSQL As String, ByVal oConn As SqlConnection, ByVal bSequential As Boolean, ByVal bCloseConn As Boolean, ByVal args() As Object)
                 oConnection = oConn
                 bIsSequentialAccess = bSequential
                 bCloseConnection = bCloseConn
                 Dim behavior As CommandBehavior = If(bSequential, CommandBehavior.SequentialAccess, CommandBehavior.Default)
                 If bCloseConn Then behavior = behavior Or CommandBehavior.CloseConnection
                 Using oCmd As New SqlCommand(sSQL, oConn)
+                    AddParameters(oCmd, args)
                     oReader = oCmd.ExecuteReader(behavior)
                 End Using
             End Sub

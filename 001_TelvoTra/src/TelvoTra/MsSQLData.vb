@@ -17,7 +17,7 @@ Partial Public Class MsSQLData
     Private sUserName As String
     Private sPassword As String
     Private bIsSequentialAccess As Boolean
-    Private bReplaceSQLChars As Boolean = True
+    Private bReplaceSQLChars As Boolean = False
     ''' <summary>
     ''' Holds the last control error.
     ''' </summary>
@@ -331,7 +331,7 @@ Partial Public Class MsSQLData
     ''' <summary>
     ''' Runs a SQL Query against the database.
     ''' </summary>
-    Private Function RunQueryInternal(ByVal sSQL As String) As IDataReader
+    Private Function RunQueryInternal(ByVal sSQL As String, ByVal ParamArray args() As Object) As IDataReader
 
         If Me.bUseConnectionPooling Then
             Dim oDataReader As DataReaderWrapper = Nothing
@@ -347,7 +347,7 @@ Partial Public Class MsSQLData
                         Me.Password)
 
                 oDataReader.Load(sSQL, oCon, _
-                    Me.bIsSequentialAccess, True)
+                    Me.bIsSequentialAccess, True, args)
 
                 Return oDataReader
             Catch EX As Exception
@@ -368,6 +368,7 @@ Partial Public Class MsSQLData
                 Try
                     AppLog2.fny.LogMessage(2, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() Executing function.")
                     Dim oCmd As New SqlClient.SqlCommand(sSQL, Me.oConn)
+                    AddParameters(oCmd, args)
                     If Me.bIsSequentialAccess Then
                         oDR = oCmd.ExecuteReader(System.Data.CommandBehavior.SequentialAccess)
                     Else
@@ -439,8 +440,6 @@ Partial Public Class MsSQLData
             AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery( enum: {0} ) UNSUCCESSFUL. Function Declataion currently not supported, comming soon!", nonQuery.ToString)
 
         Else
-            sSql = String.Format(sSql, args)
-
             Dim oSWatch As Stopwatch = Stopwatch.StartNew
 
             If Me.bUseConnectionPooling Then
@@ -453,6 +452,7 @@ Partial Public Class MsSQLData
                             Me.Password)
 
                         Using oCmd As New SqlClient.SqlCommand(sSql, oConnection)
+                            AddParameters(oCmd, args)
                             iRecordsAffected = oCmd.ExecuteNonQuery
                         End Using
                         oConnection.Close()
@@ -468,6 +468,7 @@ Partial Public Class MsSQLData
                 If Me.Connected Then
                     Try
                         Using oCmd As New SqlClient.SqlCommand(sSql, Me.oConn)
+                            AddParameters(oCmd, args)
                             iRecordsAffected = oCmd.ExecuteNonQuery
                         End Using
                     Catch EX As Exception
@@ -672,7 +673,7 @@ Partial Public Class MsSQLData
             AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery [enum]: query {0} not support.", query.ToString)
         Else
             Dim oSWatch As Stopwatch = Stopwatch.StartNew
-            oDataReader = RunQueryInternal(String.Format(sSql, args))
+            oDataReader = RunQueryInternal(sSql, args)
             AppLog2.fny.LogMessage(2, String.Format("TelvoTra.DatabaseUtils.MsSQLData.RunQuery [runtime]: {0}", oSWatch.ElapsedMilliseconds.ToString))
         End If
 
