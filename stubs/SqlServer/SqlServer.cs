@@ -203,7 +203,7 @@ sealed class Session
             U32(0); U16(1);
             if (type == typeof(long) || type == typeof(int) || type == typeof(short) || type == typeof(byte) || type == typeof(bool))
             {
-                bool wide = rows.Any(row => !(row[i] is DBNull) && Math.Abs(Convert.ToInt64(row[i])) > int.MaxValue);
+                bool wide = rows.Any(row => !(row[i] is DBNull) && (Convert.ToInt64(row[i]) < int.MinValue || Convert.ToInt64(row[i]) > int.MaxValue));
                 U8(0x26); U8(kinds[i] = wide ? 8 : 4);
             }
             else if (type == typeof(double) || type == typeof(float) || type == typeof(decimal))

@@ -51,7 +51,7 @@ Public NotInheritable Class ArchiveServer
     Public Sub Dispose() Implements IDisposable.Dispose
         Db.Disconnect()
         SqlConnection.ClearAllPools()
-        Process.GetProcessById(m_server.Id).Kill()
+        m_server.Kill()
         m_server.WaitForExit()
         SQLiteConnection.ClearAllPools()
         File.Delete(DatabaseFile)
