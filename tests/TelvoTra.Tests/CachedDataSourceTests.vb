@@ -50,6 +50,40 @@ Public Class CachedDataSourceTests
     End Sub
 
     <Fact>
+    Public Sub FailedCommitIsReportedAndCanBeRolledBack()
+        Open().AddMatch("7", "kept")
+        Dim store As New CachedDataSource(New FastSQLiteConnectionManager(New SQLiteConnection("Data Source=" & file & ";Default Timeout=1"), False))
+        store.Init()
+        store.BeginTransaction()
+        store.AddMatch("7", "late")
+        Using reader As New SQLiteConnection("Data Source=" & file)
+            reader.Open()
+            Using cmd As New SQLiteCommand("SELECT * FROM NClassifier_Words", reader)
+                Using dr As SQLiteDataReader = cmd.ExecuteReader()
+                    Assert.True(dr.Read())
+                    Assert.Throws(Of WordsDataSourceException)(Sub() store.CommitTransaction())
+                End Using
+            End Using
+        End Using
+        store.RollbackTransaction()
+        Assert.Equal(0L, Open().GetWordProbability("7", "late").MatchingCount)
+    End Sub
+
+    <Fact>
+    Public Sub LoadThatFailsPartwayIsNotInitialized()
+        Open().AddMatch("7", "invoice")
+        Using conn As New SQLiteConnection("Data Source=" & file)
+            conn.Open()
+            Using cmd As New SQLiteCommand("INSERT INTO NClassifier_Words VALUES ('total', 7, 'many', 0)", conn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Dim store As CachedDataSource = Open()
+        Assert.False(store.IsInitialized())
+        Assert.Equal(0, store.GetCachedCategoryCount())
+    End Sub
+
+    <Fact>
     Public Sub ClassifiableFlagDropsAndReloadsTheCategory()
         Dim store As CachedDataSource = Open()
         store.AddMatch("5", "invoice")

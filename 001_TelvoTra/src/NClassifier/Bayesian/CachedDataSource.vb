@@ -89,12 +89,14 @@ Namespace NClassifier.Bayesian
 
             ' A transaction whose Connection is Nothing is treated as already finished. An open
             ' one is committed first, so calls never nest. If that commit fails, the error is
-            ' logged and a new transaction still begins.
+            ' logged and thrown, no new transaction begins, and the open one is left for
+            ' RollbackTransaction.
             If Not transaction Is Nothing AndAlso Not transaction.Connection Is Nothing Then
                 Try
                     transaction.Commit()
                 Catch ex As Exception
                     logger.Log(1, "Exception trying to commit: ", ex)
+                    Throw New WordsDataSourceException("Exception trying to commit: ", ex)
                 End Try
             End If
             transaction = connectionManager.BeginReadCommittedTransaction()
@@ -108,11 +110,13 @@ Namespace NClassifier.Bayesian
                     transaction.Commit()
                 Catch ex As Exception
                     logger.Log(1, "Exception trying to commit: ", ex)
+                    Throw New WordsDataSourceException("Exception trying to commit: ", ex)
                 End Try
             Else
                 logger.Log(1, "No transactions made.  Sure that's what you want?")
             End If
-            ' The field is cleared even when the commit failed or there was nothing to commit.
+            ' The field is cleared when the commit ran or there was nothing to commit. A failed
+            ' commit throws and leaves the transaction open for RollbackTransaction.
             transaction = Nothing
         End Sub
 
@@ -470,6 +474,8 @@ Namespace NClassifier.Bayesian
 
             Catch ex As Exception
                 logger.Log(1, "Exception: ", ex)
+                wordProbabilities.Clear()
+                Throw New WordsDataSourceException("Exception encountered while loading words into cache: ", ex)
             Finally
                 If Not reader Is Nothing Then
                     reader.Close()
@@ -477,9 +483,8 @@ Namespace NClassifier.Bayesian
 
             End Try
 
-            ' A cancelled load leaves nothing cached and IsInitialized false. An exception while
-            ' reading is only logged, and unless the load was cancelled the cache is then marked
-            ' initialized with the rows read so far.
+            ' A cancelled load, like one that fails while reading, leaves nothing cached and
+            ' IsInitialized false.
             If bStopped Then
                 logger.Log(2, "Cancelling load.")
                 initialized = False

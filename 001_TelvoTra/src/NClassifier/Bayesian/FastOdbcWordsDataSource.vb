@@ -25,7 +25,8 @@ Public Class FastOdbcWordsDataSource
     Dim log As DiagnosticLog = New DiagnosticLog("NClassifier", "FastOdbcWordsDataSource")
 
 
-    Protected tableName As String = "classifier"
+    ' The folder flags have the table 'classifier', so the words table takes another name.
+    Protected tableName As String = "words"
     Protected wordColumn As String = "word"
     Protected categoryColumn As String = "category"
     Protected matchCountColumn As String = "matchcount"
@@ -72,13 +73,12 @@ Public Class FastOdbcWordsDataSource
 
         Try
             Dim command As IDbCommand = GetClassifierCommand(category, word)
-            Dim dr As IDataReader = command.ExecuteReader
-            If dr.Read Then
-                matchCount = CInt(dr(matchCountColumn))
-                nonMatchCount = CInt(dr(nonMatchCountColumn))
-            End If
-
-            dr.Close()
+            Using dr As IDataReader = command.ExecuteReader
+                If dr.Read Then
+                    matchCount = CInt(dr(matchCountColumn))
+                    nonMatchCount = CInt(dr(nonMatchCountColumn))
+                End If
+            End Using
 
             wp = New WordProbability(word, matchCount, nonMatchCount)
         Catch ex As Exception
@@ -103,7 +103,7 @@ Public Class FastOdbcWordsDataSource
             Dim conn As OdbcConnection = CType(connectionManager.GetConnection, OdbcConnection)
             classifierCommand = New OdbcCommand("select " + matchCountColumn + ", " + nonMatchCountColumn + " from " + tableName + " where " + wordColumn + " = ? and " + categoryColumn + " = ?", conn)
             classifierCommand.Parameters.Add(New OdbcParameter("word", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, word))
-            classifierCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 20, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
+            classifierCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
             classifierCommand.Prepare()
         Else
             classifierCommand.Parameters(0).Value = word
@@ -127,7 +127,7 @@ Public Class FastOdbcWordsDataSource
             Dim conn As OdbcConnection = CType(connectionManager.GetConnection, OdbcConnection)
             insertCommand = New OdbcCommand("insert into " + tableName + " (" + wordColumn + "," + categoryColumn + "," + matchCountColumn + "," + nonMatchCountColumn + ") values(?,?,0,0)", conn)
             insertCommand.Parameters.Add(New OdbcParameter("word", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, word))
-            insertCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 20, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
+            insertCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
             insertCommand.Prepare()
         Else
             insertCommand.Parameters(0).Value = word
@@ -144,7 +144,7 @@ Public Class FastOdbcWordsDataSource
             ' The increment is done in SQL, so no count is read into code and written back.
             updateMatchCommand = New OdbcCommand("update " + tableName + " set " + matchCountColumn + "=" + matchCountColumn + "+1 where " + wordColumn + " = ? and " + categoryColumn + " = ?", conn)
             updateMatchCommand.Parameters.Add(New OdbcParameter("word", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, word))
-            updateMatchCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 20, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
+            updateMatchCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
             updateMatchCommand.Prepare()
         Else
             updateMatchCommand.Parameters(0).Value = word
@@ -160,7 +160,7 @@ Public Class FastOdbcWordsDataSource
             Dim conn As OdbcConnection = CType(connectionManager.GetConnection, OdbcConnection)
             updateNonMatchCommand = New OdbcCommand("update " + tableName + " set " + nonMatchCountColumn + "=" + nonMatchCountColumn + "+1 where " + wordColumn + " = ? and " + categoryColumn + " = ?", conn)
             updateNonMatchCommand.Parameters.Add(New OdbcParameter("word", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, word))
-            updateNonMatchCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 20, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
+            updateNonMatchCommand.Parameters.Add(New OdbcParameter("category", OdbcType.VarChar, 255, ParameterDirection.Input, True, CType(0, Byte), CType(0, Byte), String.Empty, DataRowVersion.Proposed, category))
             updateNonMatchCommand.Prepare()
         Else
             updateNonMatchCommand.Parameters(0).Value = word
@@ -205,12 +205,11 @@ Public Class FastOdbcWordsDataSource
             Else
                 _DoUpdateNonMatchCount(category, word)
             End If
-        Catch ex As Exception
-            Throw New WordsDataSourceException("error adding match/nonmatch", ex)
-        Finally
-            ' Commit is in Finally, so it runs even when a step has thrown. Whatever steps
-            ' finished before the exception are committed and never rolled back.
             wordsTrans.Commit()
+        Catch ex As Exception
+            ' A step that throws rolls back the steps before it.
+            wordsTrans.Rollback()
+            Throw New WordsDataSourceException("error adding match/nonmatch", ex)
         End Try
     End Sub
 
@@ -310,7 +309,8 @@ Public Class FastOdbcWordsDataSource
 
     ''' <summary>
     ''' Returns the stored flag when a row exists and 0 when none does. It returns 2 when the query
-    ''' throws; that error is logged and not rethrown. rownum &lt; 2 keeps at most one row.
+    ''' throws; that error is logged and not rethrown. TOP 1 or LIMIT 1, as UseTop chooses, keeps at
+    ''' most one row.
     ''' </summary>
     Public Function IsClassifiable(ByVal folderId As Integer) As Integer Implements IWordsDataSource.IsClassifiable
         Dim ret As Integer = 2
@@ -318,9 +318,12 @@ Public Class FastOdbcWordsDataSource
         Try
             conn = CType(connectionManager.GetConnection, OdbcConnection)
             Dim com As OdbcCommand = Nothing
-            ' folderId is an Integer, so the text concatenated into the SQL is only digits and an
-            ' optional sign.
-            com = New OdbcCommand("select ischangeclassifier from classifier where folder_id=" & folderId & " and rownum < 2", conn)
+            If connectionManager.UseTop Then
+                com = New OdbcCommand("select top 1 ischangeclassifier from classifier where folder_id=?", conn)
+            Else
+                com = New OdbcCommand("select ischangeclassifier from classifier where folder_id=? limit 1", conn)
+            End If
+            com.Parameters.Add(New OdbcParameter("folder_id", folderId))
             Dim dr As IDataReader = com.ExecuteReader
             If dr.Read Then
                 ret = dr.GetInt32(0)

@@ -233,12 +233,12 @@ Public Class FastSQLiteWordsDataSource
 
         Try
             Dim command As IDbCommand = GetClassifierCommand(category, word)
-            Dim dr As IDataReader = command.ExecuteReader()
-            If dr.Read() Then
-                matchCount = CInt(dr(matchCountColumn))
-                nonMatchCount = CInt(dr(nonMatchCountColumn))
-            End If
-            dr.Close()
+            Using dr As IDataReader = command.ExecuteReader()
+                If dr.Read() Then
+                    matchCount = CInt(dr(matchCountColumn))
+                    nonMatchCount = CInt(dr(nonMatchCountColumn))
+                End If
+            End Using
 
             wp = New WordProbability(word, matchCount, nonMatchCount)
         Catch ex As Exception
