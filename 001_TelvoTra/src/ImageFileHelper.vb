@@ -18,39 +18,39 @@ Friend NotInheritable Class ImageFileHelper
 
     ''' <summary>
     ''' Frame is 1-based. A value of 0 or less keeps the first frame. The source file stays locked
-    ''' from FromFile until Dispose below.
+    ''' from FromFile until the image is disposed at the end of the Using block, on every path.
     ''' </summary>
     Friend Shared Function ExtractPageToFile(Filename As String, OutFolder As String, Frame As Integer) As String
-        Dim img As Image = System.Drawing.Image.FromFile(Filename)
-        Dim pages = img.GetFrameCount(FrameDimension.Page)
+        Using img As Image = System.Drawing.Image.FromFile(Filename)
+            Dim pages = img.GetFrameCount(FrameDimension.Page)
 
-        ' Frame equal to pages is valid: with 3 pages, Frame 3 selects index 2, and Frame 4
-        ' throws.
-        If Frame > pages Then
-            Throw New ArgumentException(String.Format(Language.graphicFrameNotExist, Frame, pages))
-        ElseIf Frame > 0 Then
-            img.SelectActiveFrame(FrameDimension.Page, Frame - 1)
-        End If
+            ' Frame equal to pages is valid: with 3 pages, Frame 3 selects index 2, and Frame 4
+            ' throws.
+            If Frame > pages Then
+                Throw New ArgumentException(String.Format(Language.graphicFrameNotExist, Frame, pages))
+            ElseIf Frame > 0 Then
+                img.SelectActiveFrame(FrameDimension.Page, Frame - 1)
+            End If
 
-        Dim extension As String
-        Dim format As ImageFormat
-        ' 1-bit pages go to lossless PNG and all other pages go to JPEG, each with its matching
-        ' extension.
-        If img.PixelFormat = PixelFormat.Format1bppIndexed Then
-            extension = Language.biFileExtension
-            format = ImageFormat.Png
-        Else
-            extension = Language.colorFileExtension
-            format = ImageFormat.Jpeg
-        End If
+            Dim extension As String
+            Dim format As ImageFormat
+            ' 1-bit pages go to lossless PNG and all other pages go to JPEG, each with its matching
+            ' extension.
+            If img.PixelFormat = PixelFormat.Format1bppIndexed Then
+                extension = Language.biFileExtension
+                format = ImageFormat.Png
+            Else
+                extension = Language.colorFileExtension
+                format = ImageFormat.Jpeg
+            End If
 
-        Dim tempFile As String = IO.Path.GetFileNameWithoutExtension(Filename) & extension
-        ' The returned name is used both as the save path and as the return value.
-        tempFile = FileNameHelper.GetUniqueFileName(OutFolder, tempFile)
-        img.Save(tempFile, format)
-        img.Dispose()
+            Dim tempFile As String = IO.Path.GetFileNameWithoutExtension(Filename) & extension
+            ' The returned name is used both as the save path and as the return value.
+            tempFile = FileNameHelper.GetUniqueFileName(OutFolder, tempFile)
+            img.Save(tempFile, format)
 
-        Return tempFile
+            Return tempFile
+        End Using
     End Function
 
     ''' <summary>

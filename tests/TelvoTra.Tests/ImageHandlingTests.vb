@@ -128,6 +128,12 @@ Public Class ImageHandlingTests
                 Assert.False(IsBlack(turned, 1, 1))
                 Assert.True(IsBlack(turned, 50, 50))
             End Using
+            ' A 1-bit scan, which Graphics.FromImage cannot draw into, turns the same way.
+            Using mono As Bitmap = OneBit(page), turned As Image = RotateImage(mono, 45)
+                Assert.Equal(page.Size, turned.Size)
+                Assert.False(IsBlack(turned, 1, 1))
+                Assert.True(IsBlack(turned, 50, 50))
+            End Using
         End Using
     End Sub
 
@@ -166,6 +172,14 @@ Public Class ImageHandlingTests
             Assert.True(MostBlackInARow(page) < 250)
             Using straight As Image = Deskew(page)
                 Assert.True(MostBlackInARow(straight) > 380)
+            End Using
+            ' A 1-bit scan is straightened as well, at its own resolution.
+            Using mono As Bitmap = OneBit(page)
+                mono.SetResolution(300, 300)
+                Using straight As Image = Deskew(mono)
+                    Assert.True(MostBlackInARow(straight) > 380)
+                    Assert.Equal(300.0F, straight.HorizontalResolution)
+                End Using
             End Using
         End Using
     End Sub

@@ -139,7 +139,7 @@ Namespace TelvoTra
 
 			''' <summary>
 			''' Wraps a packed DIB in an in-memory BMP file so GDI+ can decode it from a stream. The
-			''' handle stays locked while its bytes are read and is unlocked at the end.
+			''' handle is locked here while its bytes are read, and the caller unlocks it.
 			''' </summary>
 			Private Shared Function DibToBitmap(ByVal hDib As IntPtr) As Bitmap
 				Dim fileHeader As New BitmapFileHeader()
@@ -181,7 +181,6 @@ Namespace TelvoTra
 				Dim result As New Bitmap(tmpBitmap)
 				tmpBitmap.Dispose()
 				ms.Close()
-				GlobalUnlock(pDib)
 				Return result
 			End Function
 
@@ -849,6 +848,7 @@ Namespace TelvoTra
 			Private _fileName As String
 			Private _codecInfo As ImageCodecInfo
 			Private _disposed As Boolean
+			Private _flushed As Boolean
 
 			''' <summary>
 			''' _fileName is the working copy made by OpenImage, not the file the caller opened.
@@ -882,7 +882,7 @@ Namespace TelvoTra
 				' The working copy gets a unique name in the source file's own directory.
 				tempFileName = FileNameHelper.GetUniqueFileName(Path.GetDirectoryName(fileName), StringTable.GetString(1630979655), StringTable.GetString(1630978083))
 				' All frames are re-saved into the working copy, and pageCount is taken from the
-				' same image.
+				' same image. The multi-frame save stays open for AddPage until Save flushes it.
 				img.Save(tempFileName, codecInfo, encParamsMulti)
 				For page As Integer = 1 To pageCount - 1
 					img.SelectActiveFrame(FrameDimension.Page, page)
@@ -930,12 +930,32 @@ Namespace TelvoTra
 			End Sub
 
 			Public Sub Load(ByVal sFileName As String)
+				' A previous image and its working file are released as Dispose does.
+				If _image IsNot Nothing Then
+					_image.Dispose()
+					FileNameHelper.SafeDeleteFile(_fileName)
+				End If
 				_image = OpenImage(sFileName, _fileName, _pageCount)
+				_flushed = False
+			End Sub
+
+			''' <summary>
+			''' Ends the multi-frame save once, so the working file is complete and closed before
+			''' Save copies it. No page can be added after that.
+			''' </summary>
+			Private Sub FlushPages()
+				If _image IsNot Nothing AndAlso Not _flushed Then
+					Dim encParams As New EncoderParameters(1)
+					encParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, Convert.ToInt64(EncoderValue.Flush))
+					_image.SaveAdd(encParams)
+					_flushed = True
+				End If
 			End Sub
 
 			Public Sub Save(ByVal stream As Stream)
 				' When the working file is missing, nothing is written.
 				Dim data() As Byte = New Byte(-1) {}
+				FlushPages()
 				If File.Exists(_fileName) Then
 					Dim copyName As String = FileNameHelper.GetTempCopyFileName(_fileName)
 					File.Copy(_fileName, copyName)
@@ -950,6 +970,7 @@ Namespace TelvoTra
 
 			Public Sub Save(ByVal sFileName As String)
 				AppLog2.Logger.LogMessage(2, StringTable.GetString(1630982975), sFileName)
+				FlushPages()
 				If File.Exists(_fileName) Then
 					' File.Copy without overwrite throws if sFileName already exists. With no
 					' working file, nothing happens.
@@ -1025,6 +1046,14 @@ Namespace TelvoTra
 					' The drawn path keeps the original canvas size, so rotated corners are
 					' clipped and the uncovered area is white.
 					newImage = CType(img.Clone(), Image)
+					If (img.PixelFormat And PixelFormat.Indexed) <> 0 Then
+						' Graphics.FromImage rejects indexed formats, so an indexed scan is drawn
+						' into a 32-bit copy that keeps its resolution, where it has one (a bitmap
+						' made in memory under Mono has none).
+						newImage.Dispose()
+						newImage = New Bitmap(img.Width, img.Height)
+						If img.HorizontalResolution > 0 Then CType(newImage, Bitmap).SetResolution(img.HorizontalResolution, img.VerticalResolution)
+					End If
 
 					' Create a new Graphics object based on the new bitmap
 					Using g As Graphics = Graphics.FromImage(newImage)
@@ -1067,6 +1096,14 @@ Namespace TelvoTra
 			End If
 
 			Dim newImage As Image = CType(img.Clone(), Image)
+			If (img.PixelFormat And PixelFormat.Indexed) <> 0 Then
+				' Graphics.FromImage rejects indexed formats, so an indexed scan is drawn into a
+				' 32-bit copy that keeps its resolution, where it has one (a bitmap made in memory
+				' under Mono has none).
+				newImage.Dispose()
+				newImage = New Bitmap(img.Width, img.Height)
+				If img.HorizontalResolution > 0 Then CType(newImage, Bitmap).SetResolution(img.HorizontalResolution, img.VerticalResolution)
+			End If
 
 			' Create a new Graphics object based on the new image
 			Using g As Graphics = Graphics.FromImage(newImage)

@@ -9,8 +9,9 @@ Public Class IconExtraction
         ' Use MemoryStream to load the Icon and fix for transparency
         Dim ms As New MemoryStream()
         ' Efficient via clone
-        Dim bmp = CType(System.Drawing.Icon.FromHandle(icon).Clone(), System.Drawing.Icon).ToBitmap()
-        bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
+        Using ico = CType(System.Drawing.Icon.FromHandle(icon).Clone(), System.Drawing.Icon), bmp = ico.ToBitmap()
+            bmp.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
 
         Return System.Drawing.Image.FromStream(ms)
     End Function
