@@ -38,7 +38,7 @@ Friend NotInheritable Class NativeWindowMethods
     Friend Declare Function GetWindowLong Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal nIndex As Integer) As Int32
 
     '创建缩略路径名称
-    Friend Declare Function PathCompactPathEx Lib "shlwapi.dll" (ByRef pszOut As String, ByVal pszSrc As String, ByVal cchMax As Int32, ByVal dwFlags As Int32) As Boolean
+    Friend Declare Function PathCompactPathEx Lib "shlwapi.dll" (ByVal pszOut As System.Text.StringBuilder, ByVal pszSrc As String, ByVal cchMax As Int32, ByVal dwFlags As Int32) As Boolean
 
     Public Declare Function PathCompactPath Lib "shlwapi.dll" (ByVal hdc As Int32, ByVal lpstr As String, ByVal dx As Int32) As Boolean
 
@@ -57,8 +57,8 @@ Friend NotInheritable Class NativeWindowMethods
     <System.Runtime.InteropServices.StructLayout(System.Runtime.InteropServices.LayoutKind.Sequential)> _
     Public Structure NmHeader
         Public HwndFrom As IntPtr
-        Public IdFrom As Integer
-        Public Code As IntPtr
+        Public IdFrom As IntPtr
+        Public Code As Integer
     End Structure
 
     ''' <summary>

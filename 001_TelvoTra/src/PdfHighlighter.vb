@@ -20,7 +20,7 @@ Friend NotInheritable Class PdfHighlighter
     Private cancelled As Boolean = False
     Private workerThreadId As Integer = 0
 
-    Private textMerger As TextRunMerger
+    Private textMerger As New TextRunMerger()
 
     Private currentContent As PDFContent
 
@@ -89,6 +89,7 @@ Friend NotInheritable Class PdfHighlighter
             ' VB's / divides as Double before rounding, e.g. pageNumber 3 with pageCount 9 gives
             ' 100 * 3 / 10 = 30.
             listeners.Invoke(Convert.ToInt32(100 * (pageNumber / (pageCount + 1))), cancel)
+            cancelled = cancel
         End If
     End Sub
 
@@ -247,14 +248,16 @@ Friend NotInheritable Class PdfHighlighter
             End If
 
             xd.fny.LogMessage(2, xo.fpr(1631015641))
-            ' The existing file is deleted before the engine saves to the same path, so if the
-            ' save fails no file is left there.
-            If File.Exists(pdfPath) Then File.Delete(pdfPath)
-
-            If engine.fjk(pdfPath) = 0 Then
+            ' The engine saves beside the document, which is replaced only after the save
+            ' succeeds, so a failed save leaves the document as it was.
+            Dim savedPath As String = pdfPath & ".tmp"
+            If engine.fjk(savedPath) = 0 Then
                 xd.fny.LogMessage(1, xo.fpr(1631015674))
                 Return -2
             End If
+
+            If File.Exists(pdfPath) Then File.Delete(pdfPath)
+            File.Move(savedPath, pdfPath)
 
             Return 0
         Catch ex As Exception
@@ -335,13 +338,14 @@ Friend NotInheritable Class PdfHighlighter
 
     Friend Function PostProgressAsync(ByVal message As String, ByVal pageCount As Integer, ByVal pageNumber As Integer) As Integer
         Dim result As Integer = 0
-        Dim cancel As Boolean = False
-        MsgBox(xo.fpr(1631015930))
+        xd.fny.LogMessage(2, xo.fpr(1631015930))
 
-        operation.Post(progressCallback, New Object() {message, pageCount, pageNumber, cancel})
+        ' Send runs the page callback before this returns, so the page is added and the
+        ' listener's cancel is known before the native loop goes on.
+        operation.SynchronizationContext.Send(progressCallback, New Object() {message, pageCount, pageNumber, cancelled})
 
-        MsgBox(xo.fpr(1631015829))
-        If cancel Then result = -2
+        xd.fny.LogMessage(2, xo.fpr(1631015829))
+        If cancelled Then result = -2
         Return result
     End Function
 
@@ -351,6 +355,8 @@ Friend NotInheritable Class PdfHighlighter
 
         ' A fresh container for each run keeps pages from an earlier run out of this one.
         currentContent = New PDFContent()
+        ' Page callbacks run on the context of the thread that starts the run.
+        operation = AsyncOperationManager.CreateOperation(Nothing)
 
         Try
             xd.fny.LogMessage(2, xo.fpr(1630940877), pdfPath, Thread.CurrentThread.ManagedThreadId)

@@ -94,6 +94,9 @@ Friend NotInheritable Class PipeClient
     ''' pool thread.
     ''' </summary>
     Friend Sub StartListening()
+        ' Set before the loop is queued, so a StopListening that comes before the loop starts
+        ' still sends its "exit", which the loop's first round answers before it ends.
+        listening = True
         Dim cb = New WaitCallback(AddressOf Me.ServerLoop)
         ThreadPool.QueueUserWorkItem(cb)
     End Sub
@@ -102,9 +105,8 @@ Friend NotInheritable Class PipeClient
         ' New Byte(256) holds 257 bytes, so a longer request is cut at 257 bytes by the single
         ' read.
         Dim recvBuffer As Byte() = New Byte(256) {}
-        listening = True
         Try
-            While listening
+            Do
                 ' Blocks until a client connects. StopListening relies on this by connecting with "exit".
                 Dim bRet As Boolean = ConnectNamedPipe(pipeHandle, IntPtr.Zero)
 
@@ -134,7 +136,7 @@ Friend NotInheritable Class PipeClient
                 ' otherwise discard unread data.
                 nRet = FlushFileBuffers(pipeHandle)
                 nRet = DisconnectNamedPipe(pipeHandle)
-            End While
+            Loop While listening
         Catch e As Exception
             AppLog2.Log.LogMessage(1, Language.logServerThreadFehler, e.ToString)
         End Try

@@ -43,7 +43,7 @@ Friend NotInheritable Class TextRunMerger
     End Function
 
     ''' <summary>
-    ''' Returns one formatted row per run, or an empty string if cancelled.
+    ''' Returns one formatted row per run, or an empty string if cancelled or if merging fails.
     ''' </summary>
     Public Function MergeTextRuns(ByVal s As String, ByVal engine As hv.OcrEngine) As String
         Dim fontConverter As System.ComponentModel.TypeConverter = System.ComponentModel.TypeDescriptor.GetConverter(GetType(System.Drawing.Font))
@@ -198,9 +198,9 @@ Friend NotInheritable Class TextRunMerger
                 s = s & String.Format(StringTable.fpr(1630940487), item_.Left, item_.Top, item_.Width, item_.Height, item_.Text, StringTable.fpr(1630940243))
             Next
         Catch E As Exception
-            ' The exception is only logged. s then holds the input if parsing failed, or a partial
-            ' result if formatting failed.
+            ' The exception is logged, and neither the input nor a partial result is returned.
             AppLog2.fny.LogMessage(1, StringTable.fpr(1630940526), E.ToString())
+            s = String.Empty
         End Try
 
         Return s

@@ -20,6 +20,9 @@ Public Class OCRContentTests
         ' A phrase gives one box per occurrence, from its first word's left to its last word's right.
         Assert.Equal({New Rectangle(&H60, &H40, &H40, &HA), New Rectangle(&H30, &H60, &H40, &HA)}, page.FindRectangles("amount due").ToArray())
         Assert.Empty(page.FindRectangles("due later"))
+        ' The box of a longer phrase reaches its last word, however short that is.
+        Dim dated As New OCRContent(Words("30|80|18|A|Paid", "50|80|10|A|by", "62|80|14|A|May", "78|80|6|A|1"))
+        Assert.Equal({New Rectangle(&H30, &H80, &H4E, &HA)}, dated.FindRectangles("paid by May 1").ToArray())
         Assert.Empty(page.FindRectangles(""))
     End Sub
 

@@ -1,3 +1,4 @@
+Imports System.Threading
 Imports System.Reflection
 Imports TelvoTra.FTR
 Imports UglyToad.PdfPig.Core
@@ -59,6 +60,30 @@ Public Class PdfHighlighterTests
         Dim highlighter As New PdfHighlighter(New TelvoTra.Archive(Nothing))
         Assert.Equal(-2, highlighter.HighlightDocumentWithTerms(file, "invoice", TwoPages()))
         Assert.Equal(before, IO.File.ReadAllBytes(file))
+    End Sub
+
+    <Fact>
+    Public Sub EachPageCallbackAddsThePageAndHandsTheListenersCancelBack()
+        Dim highlighter As New PdfHighlighter(New TelvoTra.Archive(Nothing))
+        Dim percents As New List(Of Integer)
+        highlighter.AddProgressListener(Sub(percent As Integer, ByRef cancel As Boolean)
+                                            Thread.Sleep(100)
+                                            percents.Add(percent)
+                                            cancel = percent >= 50
+                                        End Sub)
+        Dim results As New List(Of Integer)
+        ' Without the toolkit's rsocr.dll the run stops at the extraction; the two page callbacks
+        ' that the extraction makes are made here, on the run's thread, and wait for no click.
+        Dim run As Task = Task.Run(Sub()
+                                       Assert.Equal(-2, highlighter.RunHighlight(MakePdf("Invoice total", "Payment"), Path.GetTempFileName()))
+                                       results.Add(highlighter.PostProgressAsync(OCRContentTests.Words("48|82|3C|E|Invoice", "88|82|20|E|total"), 1, 0))
+                                       results.Add(highlighter.PostProgressAsync(OCRContentTests.Words("48|82|3C|E|Payment"), 1, 1))
+                                   End Sub)
+        Assert.True(run.Wait(10000))
+        Assert.Equal({0, -2}, results)
+        Assert.Equal({0, 50}, percents)
+        Dim content As PDFContent = CType(GetType(PdfHighlighter).GetField("currentContent", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(highlighter), PDFContent)
+        Assert.Equal({"Invoice total ", "Payment "}, content.GetPages().Select(Function(p) p.GetText()).ToArray())
     End Sub
 
     <Fact>

@@ -76,10 +76,34 @@ Public Class RsInteropClassifierTests
     End Sub
 
     <Fact>
+    Public Sub OverlappingClassifyCallsEachGetTheirOwnPagesResult()
+        Dim started As New ManualResetEvent(False)
+        AddHandler client.ClassificationProgress, Sub(n) started.Set()
+        Assert.True(client.Connect())
+        client.TeachPage(12, "7")
+        client.TeachPage(13, "9")
+        client.SetClassifiable(7, True)
+        client.SetClassifiable(9, True)
+        Dim first As String = Nothing
+        Dim second As String = Nothing
+        Dim firstCall As New Thread(Sub() first = client.ClassifyPage(12, "*"))
+        firstCall.Start()
+        Assert.True(started.WaitOne(10000))
+        ' The second call starts while the first waits for its result.
+        Dim secondCall As New Thread(Sub() second = client.ClassifyPage(13, "*"))
+        secondCall.Start()
+        Assert.True(firstCall.Join(10000))
+        Assert.True(secondCall.Join(10000))
+        Assert.Equal("7;", first)
+        Assert.Equal("9;", second)
+    End Sub
+
+    <Fact>
     Public Sub StartsTheSchedulerAndTheServiceStopsIt()
         Dim folder As String = TelvoTra.Utils.AppLog.GetLogFilePathDirectory()
         Directory.CreateDirectory(folder)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "scheduler"), Path.Combine(folder, "scheduler"))
+        ' Installed under the program's file name, with its extension.
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "scheduler"), Path.Combine(folder, "scheduler.exe"))
         Assert.False(client.IsSchedulerRunning())
         client.StartScheduler(True, 1234)
         Assert.True(WaitFor(Function() client.IsSchedulerRunning() AndAlso File.Exists(Path.Combine(folder, "scheduler.run"))))

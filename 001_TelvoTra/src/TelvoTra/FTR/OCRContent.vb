@@ -197,7 +197,6 @@ Friend NotInheritable Class OCRContent
         Dim result As System.Collections.Generic.List(Of Rectangle)
         Dim iStart As Integer
         Dim iCurStart, iCurEnd As Integer
-        Dim sSearchWords As String
 
         result = New System.Collections.Generic.List(Of Rectangle)
 
@@ -237,8 +236,7 @@ Friend NotInheritable Class OCRContent
                 iCurStart = 0
                 iCurEnd = iStart + 1
 
-                sSearchWords = words.Replace(ContentMatcher.WORD_SPLITTER, String.Empty)
-                Dim iAllWordEnd As Integer = (iStart + 1 + sSearchWords.Length)
+                Dim iAllWordEnd As Integer = (iStart + words.Length)
                 'ok.  Characters we're looking for -- iStart to iAllWordEnd
                 Dim rcFin As Rectangle = Rectangle.Empty
 

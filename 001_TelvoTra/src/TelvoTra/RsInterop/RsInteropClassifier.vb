@@ -28,13 +28,15 @@ Namespace TelvoTra.RsInterop
                 m_bIsExpert = False
                 If RegistryHelper.GetProductEdition().Equals("WebServices") = True Then
 
-                    m_bIsExpert = True
                     Dim sDBPath As String = RegistryHelper.BuildAuthCode(False, String.Empty)
                     If String.IsNullOrEmpty(sDBPath) = True Then Throw New Exception("Can't get base configuration.")
                     m_DBPackAndActInstance = New ExpertClassifier(Log)
                     Me.m_DBPackAndActInstance.InitDBPackAndAct(sDBPath)
                     Me.m_DBPackAndActInstance.HandleNewLibrary(sDBPath)
                     Me.m_DBPackAndActInstance.LoadBaseConfig(sDBPath)
+                    ' Set only once the expert instance is ready, so a failed setup leaves the
+                    ' standard edition's paths in use.
+                    m_bIsExpert = True
                 End If
 
                 ' An empty reply means no listener answered the probe, so this instance starts its
@@ -60,6 +62,10 @@ Namespace TelvoTra.RsInterop
         ''' </summary>
         Private Shared s_LastResults As String = String.Empty
         Private Shared s_classifyLock As Object = New Object
+        ''' <summary>
+        ''' The thread whose ClassifyPage owns s_LastResults until it returns; Nothing when none does.
+        ''' </summary>
+        Private Shared s_classifyingThread As Thread = Nothing
 
         Private Log As Log = New Log(AppLog.GetLogFilePath(My.Resources.CLASSIFIER_DEFAULT_LOG_FILE), RegistryHelper.GetBuildNumber(), My.Resources.CLASSIFIER_DEFAULT_LANGUAGE_AND_CODEPAGE)
         Private m_DBPackAndActInstance As ExpertClassifier
@@ -186,9 +192,9 @@ Namespace TelvoTra.RsInterop
                 If (m_schedulerProcess Is Nothing) Then
                     Log.LogMessage(2, "Running StartScheduler - process reference was NULL, starting process scheduler.exe with arguments: bConfirmScheduling :{0}, hWndOwner:{1}", bConfirmScheduling, hWndOwner)
                     Dim sAppLogPath As String = AppLog.GetLogFilePathDirectory
-                    ' The file is looked up in the log directory under the exact name "scheduler",
-                    ' with no extension added.
-                    Dim sSchedulerPath As String = System.IO.Path.Combine(sAppLogPath, "scheduler")
+                    ' The program is looked up in the log directory under its file name,
+                    ' "scheduler.exe"; its process is named "scheduler".
+                    Dim sSchedulerPath As String = System.IO.Path.Combine(sAppLogPath, "scheduler.exe")
 
                     If (System.IO.File.Exists(sSchedulerPath) = True) Then
                         ' Boolean.ToString gives "True" or "False", so the scheduler receives for
@@ -289,13 +295,20 @@ Namespace TelvoTra.RsInterop
 
         Public Function ClassifyPage(ByVal nPageId As Integer, ByVal sGroupset As String) As String
             Dim sResults As String = String.Empty
+            Dim bOwnsResults As Boolean = False
             Try
                 SyncLock s_classifyLock
                     Log.LogMessage(2, "PassResults; PageId:{0}, Groupset:{1}, Thread;{2}", nPageId, sGroupset, Thread.CurrentThread.ManagedThreadId)
                     ' Because the Wait below releases the lock, a second ClassifyPage can get here
-                    ' while an earlier one is waiting. This pulse wakes the earlier call, and
-                    ' clearing s_LastResults sends it back to waiting.
-                    Monitor.Pulse(s_classifyLock)
+                    ' while an earlier one is waiting. One on another thread waits until the earlier
+                    ' call has returned; one re-entered on the same thread (through DoEvents) fails
+                    ' with an empty result. Neither clears or takes the earlier call's result.
+                    While s_classifyingThread IsNot Nothing AndAlso s_classifyingThread IsNot Thread.CurrentThread
+                        Monitor.Wait(s_classifyLock, 250)
+                    End While
+                    If s_classifyingThread IsNot Nothing Then Return String.Empty
+                    s_classifyingThread = Thread.CurrentThread
+                    bOwnsResults = True
                     m_bClassifyCancelled = False
                     s_LastResults = String.Empty
                     If (m_bIsExpert = False) Then
@@ -332,6 +345,8 @@ Namespace TelvoTra.RsInterop
                 End SyncLock
             Catch exception As Exception
                 Log.LogMessage(1, "Failed to CancelClassify. Exception: {0}", exception.ToString)
+            Finally
+                If bOwnsResults Then s_classifyingThread = Nothing
             End Try
 
             Return sResults
