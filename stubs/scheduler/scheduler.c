@@ -1,7 +1,8 @@
 /*
  * STAND-IN: the "scheduler" program that RsInteropClassifier.StartScheduler starts from the log
- * folder (arguments "<confirm>;<owner window>") and that the classifier service stops. The real
- * scheduler runs the classifier's timed jobs; this one only runs until it is told to stop.
+ * folder, where it is installed as scheduler.exe (arguments "<confirm>;<owner window>"), and that
+ * the classifier service stops. The real scheduler runs the classifier's timed jobs; this one
+ * only runs until it is told to stop.
  * It is a launcher and a worker process, both named "scheduler" (IsSchedulerRunning counts them).
  * The worker writes its arguments to scheduler.run beside the program and ends when a file
  * scheduler.stop appears there (the classifier service stand-in writes it on "stopscheduler");
