@@ -40,9 +40,9 @@ Friend NotInheritable Class NativeWindowMethods
     '创建缩略路径名称
     Friend Declare Function PathCompactPathEx Lib "shlwapi.dll" (ByVal pszOut As System.Text.StringBuilder, ByVal pszSrc As String, ByVal cchMax As Int32, ByVal dwFlags As Int32) As Boolean
 
-    Public Declare Function PathCompactPath Lib "shlwapi.dll" (ByVal hdc As Int32, ByVal lpstr As String, ByVal dx As Int32) As Boolean
+    Public Declare Function PathCompactPath Lib "shlwapi.dll" (ByVal hdc As IntPtr, ByVal lpstr As String, ByVal dx As Int32) As Boolean
 
-    Public Declare Function GetWindowDC Lib "user32" (ByVal hWnd As Int32) As Int32
+    Public Declare Function GetWindowDC Lib "user32" (ByVal hWnd As IntPtr) As IntPtr
 
     Friend Declare Function SetWindowPos Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal hWndInsertAfter As IntPtr, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Boolean
 

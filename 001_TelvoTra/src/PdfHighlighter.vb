@@ -51,11 +51,11 @@ Friend NotInheritable Class PdfHighlighter
 
     Private Delegate Function MessageCallback(ByVal message As String, ByVal pageCount As Integer, ByVal pageNumber As Integer) As Integer
 
-    Private Declare Ansi Function ExtractPDFCoords Lib "rsocr.dll" (ByRef pdfPath As String, ByVal callback As MessageCallback) As Integer
+    Private Declare Ansi Function ExtractPDFCoords Lib "rsocr.dll" (ByVal pdfPath As String, ByVal callback As MessageCallback) As Integer
 
-    Private Declare Ansi Function FTRHighlightPDF Lib "rsocr.dll" (ByRef pdfPath As String, ByVal data As Object, ByVal first As Integer, ByVal second As Integer) As Integer
+    Private Declare Ansi Function FTRHighlightPDF Lib "rsocr.dll" (ByVal pdfPath As String, ByVal data As Object, ByVal first As Integer, ByVal second As Integer) As Integer
 
-    Private Declare Ansi Sub SetNativeLogFile Lib "rsocr.dll" Alias "LogFile" (ByRef fileName As String)
+    Private Declare Ansi Sub SetNativeLogFile Lib "rsocr.dll" Alias "LogFile" (ByVal fileName As String)
 
     ''' <summary>
     ''' Synchronized locks on this instance, so concurrent add and remove calls cannot lose a
