@@ -74,4 +74,42 @@ Public Class CFileHelperTests
         Assert.False(File.Exists(sArchive))
         Directory.Delete(sDir, True)
     End Sub
+
+    ''' <summary>
+    ''' One file in the layout the restores read: count, name field (UTF-8, 255 bytes), length
+    ''' field (hex, 10 bytes), the data and its MD5.
+    ''' </summary>
+    Private Shared Function Pack(ByVal sName As String, ByVal data() As Byte, ByVal hash() As Byte) As Byte()
+        Return Text.Encoding.ASCII.GetBytes("1  ").Concat(Text.Encoding.UTF8.GetBytes(sName.PadRight(255)).Take(255)) _
+            .Concat(Text.Encoding.ASCII.GetBytes(Hex(data.Length).PadRight(10))).Concat(data).Concat(hash).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub ARestoreKeepsANonAsciiNameAndLeavesNoFileBehindWhenItsHashFailsOrItIsCancelled()
+        Dim sDir As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        Directory.CreateDirectory(sDir)
+        Dim data(9999) As Byte
+        Call New Random(2).NextBytes(data)
+        Dim sArchive As String = Path.Combine(sDir, "backup.dbb")
+        Dim sName As String = "Seite " & ChrW(&HE4) & ".bin"
+        Dim helper As Object = Activator.CreateInstance(m_type)
+        Dim ev As EventInfo = m_type.GetEvent("BackupProgess")
+        ev.AddEventHandler(helper, [Delegate].CreateDelegate(ev.EventHandlerType, Me, "OnProgress"))
+
+        File.WriteAllBytes(sArchive, Pack(sName, data, New Byte(15) {}))
+        Assert.Equal(String.Empty, Run(helper, "ExtractArchive", "x_", sArchive, sDir))
+        Run(helper, "ExtractArchiveEntry", "v", sArchive, sDir, String.Empty)
+        Assert.Equal({sArchive}, Directory.GetFiles(sDir))
+
+        File.WriteAllBytes(sArchive, Pack(sName, data, MD5.Create().ComputeHash(data)))
+        m_bCancel = True
+        Run(helper, "ExtractArchive", "x_", sArchive, sDir)
+        Run(helper, "ExtractArchiveEntry", "v", sArchive, sDir, String.Empty)
+        Assert.Equal({sArchive}, Directory.GetFiles(sDir))
+
+        m_bCancel = False
+        Run(helper, "ExtractArchive", "x_", sArchive, sDir)
+        Assert.Equal(data, File.ReadAllBytes(Path.Combine(sDir, "x_" & sName)))
+        Directory.Delete(sDir, True)
+    End Sub
 End Class

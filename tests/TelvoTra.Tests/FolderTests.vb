@@ -36,6 +36,22 @@ Public Class FolderTests
     End Sub
 
     <Fact>
+    Public Sub ReloadsATopLevelFolderAndASubfolder()
+        Using server As ArchiveServer = NewServer()
+            Dim archive As New Archive(server.Db)
+            Dim inbox As Folder = Folder.Load(archive, 1)
+            Dim beta As Folder = Folder.Load(archive, 2)
+            server.Execute("UPDATE folders SET name = 'Post' WHERE id = 1", "UPDATE folders SET name = 'Beta 2' WHERE id = 2")
+            inbox.ReloadFromArchive()
+            beta.ReloadFromArchive()
+            Assert.Equal("Post", inbox.Name)
+            Assert.Equal(0, inbox.ParentId)
+            Assert.Equal("Beta 2", beta.Name)
+            Assert.Equal(1, beta.ParentId)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SortsByNameAndDateInBothOrders()
         Using server As ArchiveServer = NewServer()
             Dim subfolders As FolderCollection = Folder.Load(New Archive(server.Db), 1).SubFolders

@@ -13,7 +13,8 @@ Public Class ProviderTests
     <Fact>
     Public Sub ConnectWithoutItsSettingsReportsAMissingParameter()
         For Each db As IDatabase In Providers()
-            db.DatabaseName = "archive"
+            ' Access needs only its database file; the others need a password too.
+            db.DatabaseName = If(TypeOf db Is AccessData, Nothing, "archive")
             Assert.Equal(ConnectResultEnum.MissingParameter, db.Connect())
             Assert.Equal(ConnectResultEnum.MissingParameter, db.TestConnection())
             Assert.False(db.Connected)
@@ -34,6 +35,10 @@ Public Class ProviderTests
             Assert.False(db.Connected)
             db.Disconnect()
         Next
+        ' An Access database without a password is opened without one, not refused.
+        Dim access As New AccessData() With {.DatabaseName = missing}
+        Assert.Equal(ConnectResultEnum.SystemError, access.Connect())
+        Assert.NotEmpty(access.LastSystemError)
         ' A half-made OleDb connection would abort the process from its finalizer here.
         GC.Collect()
         GC.WaitForPendingFinalizers()
@@ -59,6 +64,19 @@ Public Class ProviderTests
     Public Sub AQueryOnATableThatIsNotThereThrowsASystemException()
         Using server As New ArchiveServer()
             Assert.Throws(Of SystemException)(Function() server.Db.RunQuery("SELECT id FROM nothere"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AFailedSequentialQueryLeavesLaterQueriesInAnyColumnOrder()
+        Using server As New ArchiveServer("INSERT INTO folders VALUES (1, 0, 'Inbox', '20240101', 'mail', 0)")
+            server.Execute("DROP TABLE pages")
+            Assert.Throws(Of SystemException)(Function() server.Db.RunQuerySequentialAccess(GlobalQueryEnum.GetPageIdQuery, 1, 2))
+            Using reader As IDataReader = server.Db.RunQuery(GlobalQueryEnum.GetFolderQuery01, 1)
+                Assert.True(reader.Read())
+                Assert.Equal("Inbox", reader.GetString(2))
+                Assert.Equal(1, reader.GetInt32(0))
+            End Using
         End Using
     End Sub
 

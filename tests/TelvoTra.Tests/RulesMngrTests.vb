@@ -19,10 +19,10 @@ Public Class RulesMngrTests
     End Sub
 
     <Fact>
-    Public Sub ABrokenFirstConditionFailsTheRule()
+    Public Sub ABrokenConditionFailsTheRule()
         Dim manager As New RulesMngr()
         Assert.False(manager.MatchesRule(Rule("Broken", New ProcessingRule.Condition("(", False)), "("))
-        Assert.True(manager.MatchesRule(Rule("Later", New ProcessingRule.Condition("a", False), New ProcessingRule.Condition("(", False)), "a"))
+        Assert.False(manager.MatchesRule(Rule("Later", New ProcessingRule.Condition("a", False), New ProcessingRule.Condition("(", False)), "a"))
     End Sub
 
     <Fact>

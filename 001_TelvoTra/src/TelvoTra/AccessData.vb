@@ -373,8 +373,8 @@ Public Class AccessData
             ' disconnect existing connections to free resources
             CloseConnection(con)
 
-            ' first get name and password
-            If String.IsNullOrEmpty(Me._database) Or String.IsNullOrEmpty(Me._password) Then
+            ' first get the name; an empty password opens a database that has none
+            If String.IsNullOrEmpty(Me._database) Then
                 hr = ConnectResultEnum.MissingParameter
                 Return hr
             End If
@@ -767,9 +767,11 @@ Public Class AccessData
 
         Public Function RunQuerySequentialAccess(ByVal query As GlobalQueryEnum, ByVal ParamArray args As Object()) As IDataReader Implements IDatabase.RunQuerySequentialAccess
             Me._sequential = True
-            Dim dr As IDataReader = Me.RunQuery(query, args)
-            Me._sequential = False
-            Return dr
+            Try
+                Return Me.RunQuery(query, args)
+            Finally
+                Me._sequential = False
+            End Try
         End Function
 
         ''' <summary>

@@ -85,7 +85,8 @@ Public Class Admin
                 End If
             End Using
 
-        Catch
+        Catch ex As Exception
+            AppLog2.Logger.LogMessage(1, "Error occured getting user group: '{0}' as '{1}'", nGroupId, ex.ToString)
         End Try
 
         Return Nothing

@@ -182,14 +182,13 @@ Namespace TelvoTra
 
         ''' <summary>
         ''' Only positive ids are reloaded, and a folder the archive does not return keeps its
-        ''' current values. The parent id is taken from folder.Parent, which loads the parent folder
-        ''' from the archive.
+        ''' current values.
         ''' </summary>
         Friend Sub ReloadFromArchive()
             If m_nId > 0 Then
                 Dim folder As Folder = m_oParentArchive.GetFolder(m_nId)
                 If Not folder Is Nothing Then
-                    Initialize(m_oParentArchive, folder.Id, folder.Parent.Id, folder.Name, folder.IsoDate, folder.Notes, folder.IsReadOnly)
+                    Initialize(m_oParentArchive, folder.Id, folder.ParentId, folder.Name, folder.IsoDate, folder.Notes, folder.IsReadOnly)
                 End If
             End If
         End Sub

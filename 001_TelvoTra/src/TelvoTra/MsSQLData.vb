@@ -688,9 +688,11 @@ Partial Public Class MsSQLData
     Public Function RunQuerySequentialAccess(ByVal query As GlobalQueryEnum,
                                              ByVal ParamArray args() As Object) As IDataReader Implements IDatabase.RunQuerySequentialAccess
         bIsSequentialAccess = True
-        Dim oReader As IDataReader = RunQuery(query, args)
-        bIsSequentialAccess = False
-        Return oReader
+        Try
+            Return RunQuery(query, args)
+        Finally
+            bIsSequentialAccess = False
+        End Try
     End Function
 
     Public Function RequestSearchInstance(archive As Archive) As Object Implements IDatabase.RequestSearchInstance

@@ -622,9 +622,11 @@ Namespace TelvoTra
 
         Public Function RunQuerySequentialAccess(query As GlobalQueryEnum, ParamArray args() As Object) As IDataReader Implements IDatabase.RunQuerySequentialAccess
             Me.m_sequentialAccess = True
-            Dim reader As IDataReader = Me.RunQuery(query, args)
-            Me.m_sequentialAccess = False
-            Return reader
+            Try
+                Return Me.RunQuery(query, args)
+            Finally
+                Me.m_sequentialAccess = False
+            End Try
         End Function
 
         Public Function RequestSearchInstance(archive As Archive) As Object Implements IDatabase.RequestSearchInstance

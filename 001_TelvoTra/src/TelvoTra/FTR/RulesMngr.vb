@@ -50,10 +50,10 @@ Public Class RulesMngr
         For Each condition As ProcessingRule.Condition In rule.Conditions
             Try
                 isMatched = ContentMatcher.fov(sContent, condition.Argument)
-                ' If the matcher throws, isMatched keeps its previous value. A failure on the
-                ' first condition therefore fails the rule, while a later failure does not.
                 If condition.Negate Then isMatched = Not isMatched
             Catch ex As Exception
+                ' A condition that could not be checked fails the rule.
+                isMatched = False
                 AppLog2.fny.LogMessage(1, StringTable.fpr(1631021618), condition.Argument, rule.Description)
             End Try
             If isMatched = False Then Exit For

@@ -33,7 +33,7 @@ Public Class CFileHelper
             Dim stExt As String = Path.GetExtension(stFilePath)
             Dim stFileName As String = Path.GetFileNameWithoutExtension(stFilePath)
             While File.Exists(stDstFilePath)
-                Dim stName As String = String.Format(stFileName + StringTable.GetString(1630969291) + stExt, nCount)
+                Dim stName As String = stFileName + String.Format(StringTable.GetString(1630969291), nCount) + stExt
                 stDstFilePath = CombinePath(stDirectory, stName)
                 nCount += 1
             End While
@@ -47,7 +47,7 @@ Public Class CFileHelper
         Dim nCount As Integer = 1
         Dim stDstPath As String = stDirPath
         While Directory.Exists(stDstPath)
-            stDstPath = String.Format(stDirPath.TrimEnd(New Char() {"\"c}) + StringTable.GetString(1630969291), nCount)
+            stDstPath = stDirPath.TrimEnd(New Char() {"\"c}) + String.Format(StringTable.GetString(1630969291), nCount)
             nCount += 1
         End While
 
@@ -166,48 +166,51 @@ Public Class CFileHelper
             dbInfo = New FileInfo(stFile)
         End If
 
-        Dim stFileLen As String = Hex(dbInfo.Length)
-        Dim uniEncoding As ASCIIEncoding = New ASCIIEncoding
-        Dim objMD5Hasher As MD5 = MD5.Create()
-
-        If m_Log.LogLevel = 3 Then m_Log.LogMessage(3, StringTable.GetString(1630986950), stFile)
-        Dim stUnicode As String = String.Format(StringTable.GetString(1630986981), Path.GetFileName(stFile))
-        stream.Write(uniEncoding.GetBytes(stUnicode.ToCharArray), 0, stUnicode.Length)
-
-        If stFileLen.Length > 10 Then
-            Throw New Exception(String.Format(StringTable.GetString(1630986987), stFile))
-        End If
-        Dim stTemp As String = String.Format(StringTable.GetString(1630986930), stFileLen)
-        stream.Write(uniEncoding.GetBytes(stTemp.ToCharArray), 0, stTemp.Length)
-        Using dbfs As FileStream = dbInfo.OpenRead()
-            Dim bytBuf(4095) As Byte
-            Dim nNumBytes As Integer
-            Dim nOldPercentage As Integer
-
-            Do
-                nNumBytes = dbfs.Read(bytBuf, 0, bytBuf.Length)
-                stream.Write(bytBuf, 0, nNumBytes)
-                objMD5Hasher.TransformBlock(bytBuf, 0, nNumBytes, bytBuf, 0)
-
-                progress.StepForward()
-                If nOldPercentage <> progress.GetPercentage() Then
-                    RaiseEvent BackupProgess(progress.GetPercentage(), bCancel)
-                    nOldPercentage = progress.GetPercentage()
-                End If
-
-
-            Loop While (nNumBytes > 0 And Not bCancel)
-
-            objMD5Hasher.TransformFinalBlock(bytBuf, 0, nNumBytes)
-            stream.Write(objMD5Hasher.Hash, 0, objMD5Hasher.Hash.Length)
-
-            dbfs.Close()
-        End Using
-
-        'delete temp file
         Try
-            If File.Exists(stFileToBackup) Then File.Delete(stFileToBackup)
-        Catch
+            Dim stFileLen As String = Hex(dbInfo.Length)
+            Dim uniEncoding As ASCIIEncoding = New ASCIIEncoding
+            Dim objMD5Hasher As MD5 = MD5.Create()
+
+            If m_Log.LogLevel = 3 Then m_Log.LogMessage(3, StringTable.GetString(1630986950), stFile)
+            Dim stUnicode As String = String.Format(StringTable.GetString(1630986981), Path.GetFileName(stFile))
+            stream.Write(Encoding.UTF8.GetBytes(stUnicode.ToCharArray), 0, stUnicode.Length)
+
+            If stFileLen.Length > 10 Then
+                Throw New Exception(String.Format(StringTable.GetString(1630986987), stFile))
+            End If
+            Dim stTemp As String = String.Format(StringTable.GetString(1630986930), stFileLen)
+            stream.Write(uniEncoding.GetBytes(stTemp.ToCharArray), 0, stTemp.Length)
+            Using dbfs As FileStream = dbInfo.OpenRead()
+                Dim bytBuf(4095) As Byte
+                Dim nNumBytes As Integer
+                Dim nOldPercentage As Integer
+
+                Do
+                    nNumBytes = dbfs.Read(bytBuf, 0, bytBuf.Length)
+                    stream.Write(bytBuf, 0, nNumBytes)
+                    objMD5Hasher.TransformBlock(bytBuf, 0, nNumBytes, bytBuf, 0)
+
+                    progress.StepForward()
+                    If nOldPercentage <> progress.GetPercentage() Then
+                        RaiseEvent BackupProgess(progress.GetPercentage(), bCancel)
+                        nOldPercentage = progress.GetPercentage()
+                    End If
+
+
+                Loop While (nNumBytes > 0 And Not bCancel)
+
+                objMD5Hasher.TransformFinalBlock(bytBuf, 0, nNumBytes)
+                stream.Write(objMD5Hasher.Hash, 0, objMD5Hasher.Hash.Length)
+
+                dbfs.Close()
+            End Using
+
+        Finally
+            'delete temp file
+            Try
+                If File.Exists(stFileToBackup) Then File.Delete(stFileToBackup)
+            Catch
+            End Try
         End Try
     End Sub
 
@@ -273,7 +276,7 @@ Public Class CFileHelper
         Dim bytBuf As Byte() = New Byte(254) {}
 
         stream.Read(bytBuf, 0, bytBuf.Length)
-        Dim stFileName As String = uniEncoding.GetString(bytBuf).Trim
+        Dim stFileName As String = Encoding.UTF8.GetString(bytBuf).Trim
         Dim stFileLen As String
 
         bytBuf = New Byte(9) {}
@@ -330,8 +333,11 @@ Public Class CFileHelper
             Dim bEqual As Boolean = CompareHashes(fileHashByte, dstFileHash)
 
             If Not bEqual Then
+                File.Delete(stDestFile)
                 stDestFile = String.Empty
             End If
+        Else
+            File.Delete(stDestFile)
         End If
 
         Return stDestFile
@@ -381,7 +387,7 @@ Public Class CFileHelper
         'Get file name
         Dim bytBuf As Byte() = New Byte(254) {}
         stream.Read(bytBuf, 0, bytBuf.Length)
-        Dim stFileName As String = uniEncoding.GetString(bytBuf).Trim
+        Dim stFileName As String = Encoding.UTF8.GetString(bytBuf).Trim
         'Get file length
         bytBuf = New Byte(9) {}
         stream.Read(bytBuf, 0, bytBuf.Length)
@@ -429,8 +435,11 @@ Public Class CFileHelper
             Dim dstFileHash As Byte() = ComputeFileHash(stDestFile)
             Dim bEqual As Boolean = CompareHashes(fileHashByte, dstFileHash)
             If Not bEqual Then
+                File.Delete(stDestFile)
                 stDestFile = String.Empty
             End If
+        Else
+            File.Delete(stDestFile)
         End If
 
         Return stDestFile
