@@ -86,7 +86,7 @@ Public Class CFileHelper
     ''' <summary>
     ''' Archive layout, all inside one gzip stream: a three-character right-aligned ASCII file
     ''' count, then for each file a 255-character name, a 10-character hex size, the raw bytes
-    ''' and a 16-byte MD5 of them. Any exception gives False.
+    ''' and a 16-byte MD5 of them. Any exception or a cancel gives False.
     ''' </summary>
     Public Function CompressFiles(ByVal sArchive As String, ByVal sFilenames() As String, ByVal sPassword As String) As Boolean
         Dim pData As ProgressData = New ProgressData()
@@ -121,6 +121,7 @@ Public Class CFileHelper
                         ' bOK receives a cancel set by a BackupProgess handler and stops
                         ' adding further files.
                         If bOK Then
+                            bResult = False
                             Exit For
                         End If
                     Next
@@ -214,7 +215,7 @@ Public Class CFileHelper
                 Using Decompress As New GZipStream(fs, CompressionMode.Decompress)
                     ' Three bytes, matching the three-character count header.
                     Dim arrBuffer(2) As Byte
-                    Decompress.Read(arrBuffer, 0, arrBuffer.Length)
+                    ReadFull(Decompress, arrBuffer, arrBuffer.Length)
                     Dim sNrOfFiles As String = Convert.ToInt32(enc.GetString(arrBuffer).Trim())
                     Dim i As Integer
                     For i = 0 To sNrOfFiles - 1
@@ -251,10 +252,10 @@ Public Class CFileHelper
                                             ByRef bCancel As Boolean) As String
         Dim enc As ASCIIEncoding = New ASCIIEncoding
         Dim arrFilename(254) As Byte
-        Decompress.Read(arrFilename, 0, arrFilename.Length)
+        ReadFull(Decompress, arrFilename, arrFilename.Length)
         Dim sFilename As String = enc.GetString(arrFilename).Trim()
         Dim arrFileSize(9) As Byte
-        Decompress.Read(arrFileSize, 0, arrFileSize.Length)
+        ReadFull(Decompress, arrFileSize, arrFileSize.Length)
         Dim sFileSize As String = enc.GetString(arrFileSize).Trim()
         Dim nFilesize As Integer = Convert.ToInt32(sFileSize, 16)
         Dim btHash(15) As Byte
@@ -277,7 +278,7 @@ Public Class CFileHelper
                 If (nFilesize - lCount < arrBuffer.Length) Then
                     nChunkLen = nFilesize - lCount
                 End If
-                Dim nReadByte As Integer = Decompress.Read(arrBuffer, 0, nChunkLen)
+                Dim nReadByte As Integer = ReadFull(Decompress, arrBuffer, nChunkLen)
                 fs.Write(arrBuffer, 0, nReadByte)
                 progress.Progress()
                 Dim nLastPercentage As Integer
@@ -290,7 +291,7 @@ Public Class CFileHelper
                 End If
             Next
             ' The MD5 follows the body directly and is read even after a cancel.
-            Decompress.Read(btHash, 0, btHash.Length)
+            ReadFull(Decompress, btHash, btHash.Length)
         End Using
         ' Compared only after the Using block has closed the output file, so the file can be
         ' reopened for hashing. A cancelled file is not verified.
@@ -299,6 +300,20 @@ Public Class CFileHelper
         End If
 
         Return sFilename
+    End Function
+
+    ''' <summary>
+    ''' GZipStream.Read may return fewer bytes than asked before the stream ends, so this reads
+    ''' until nCount bytes are in or the stream ends, and returns the bytes read.
+    ''' </summary>
+    Private Shared Function ReadFull(ByVal Decompress As GZipStream, ByVal arrBuffer() As Byte, ByVal nCount As Integer) As Integer
+        Dim nTotal As Integer = 0
+        Dim nRead As Integer
+        Do
+            nRead = Decompress.Read(arrBuffer, nTotal, nCount - nTotal)
+            nTotal += nRead
+        Loop While (nRead > 0 And nTotal < nCount)
+        Return nTotal
     End Function
 
     ''' <summary>

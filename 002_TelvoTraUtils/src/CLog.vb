@@ -63,13 +63,14 @@ Public Class CLog
             Dim sMesg As String = sExpression.Replace(FMT_NEWLINE, Environment.NewLine)
             sMesg = String.Format(sMesg, args)
             If (m_nLogLevel >= nLevel And m_sLogFile.Length > 0) Then
-                Dim objWriter As New System.IO.StreamWriter(m_sLogFile, True)
-                Dim sLine As String = m_sPrefix + " [" + Now.ToString("yyyy-MM-dd") + "] [" + Now.ToString("hh:mm:ss") + "]: "
-                ' Each continuation line repeats the prefix and timestamp.
-                sMesg = sMesg.Replace(Environment.NewLine, Environment.NewLine + sLine)
-                objWriter.WriteLine(sLine + sMesg)
-                objWriter.Flush()
-                objWriter.Close()
+                Using objWriter As New System.IO.StreamWriter(m_sLogFile, True)
+                    Dim sLine As String = m_sPrefix + " [" + Now.ToString("yyyy-MM-dd") + "] [" + Now.ToString("HH:mm:ss") + "]: "
+                    ' Each continuation line repeats the prefix and timestamp.
+                    sMesg = sMesg.Replace(Environment.NewLine, Environment.NewLine + sLine)
+                    objWriter.WriteLine(sLine + sMesg)
+                    objWriter.Flush()
+                    objWriter.Close()
+                End Using
 
             End If
         Catch ex As Exception

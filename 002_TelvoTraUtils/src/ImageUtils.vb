@@ -9,38 +9,39 @@ Public Class ImageUtils
     ''' </summary>
     Public Shared Function ConvertImageFileForImport(ByVal sFilename As String, _
                                                      ByVal nPageNumber As Integer) As String
-        Dim imgSource As Image = Image.FromFile(sFilename)
-        Dim nFrameCounts As Integer = imgSource.GetFrameCount(Imaging.FrameDimension.Page)
-        If (nPageNumber > nFrameCounts) Then
-            Throw New ArgumentException(String.Format("PageNumber {0} > Nr Of pages in image! {1}", _
-                                                      nPageNumber, nFrameCounts))
-        End If
-        If (nPageNumber > 0) Then
-            imgSource.SelectActiveFrame(Imaging.FrameDimension.Page, nPageNumber - 1)
-        End If
-        ' Each call gets its own folder, so sources with the same name do not overwrite each
-        ' other. RemoveTemporaryFile deletes the folder together with the file.
-        Dim sTempPath As String = CFileHelper.GetRsTempRandomDirectory
+        Using imgSource As Image = Image.FromFile(sFilename)
+            Dim nFrameCounts As Integer = imgSource.GetFrameCount(Imaging.FrameDimension.Page)
+            If (nPageNumber > nFrameCounts) Then
+                Throw New ArgumentException(String.Format("PageNumber {0} > Nr Of pages in image! {1}", _
+                                                          nPageNumber, nFrameCounts))
+            End If
+            If (nPageNumber > 0) Then
+                imgSource.SelectActiveFrame(Imaging.FrameDimension.Page, nPageNumber - 1)
+            End If
+            ' Each call gets its own folder, so sources with the same name do not overwrite each
+            ' other. RemoveTemporaryFile deletes the folder together with the file.
+            Dim sTempPath As String = CFileHelper.GetRsTempRandomDirectory
 
 
-        Dim sTargetExtension As String
-        Dim ImageFormat As Imaging.ImageFormat
-        ' Bilevel scans are saved as lossless PNG and everything else as JPEG.
-        If imgSource.PixelFormat = Imaging.PixelFormat.Format1bppIndexed Then
-            sTargetExtension = ".PNG"
-            ImageFormat = Imaging.ImageFormat.Png
+            Dim sTargetExtension As String
+            Dim ImageFormat As Imaging.ImageFormat
+            ' Bilevel scans are saved as lossless PNG and everything else as JPEG.
+            If imgSource.PixelFormat = Imaging.PixelFormat.Format1bppIndexed Then
+                sTargetExtension = ".PNG"
+                ImageFormat = Imaging.ImageFormat.Png
 
-        Else
-            sTargetExtension = ".JPG"
-            ImageFormat = Imaging.ImageFormat.Jpeg
-        End If
-        Dim sNewFilename As String = System.IO.Path.GetFileNameWithoutExtension(sFilename) + sTargetExtension
+            Else
+                sTargetExtension = ".JPG"
+                ImageFormat = Imaging.ImageFormat.Jpeg
+            End If
+            Dim sNewFilename As String = System.IO.Path.GetFileNameWithoutExtension(sFilename) + sTargetExtension
 
-        sNewFilename = CFileHelper.CombinePath(sTempPath, sNewFilename)
+            sNewFilename = CFileHelper.CombinePath(sTempPath, sNewFilename)
 
-        imgSource.Save(sNewFilename, ImageFormat)
-        imgSource.Dispose()
-        Return sNewFilename
+            imgSource.Save(sNewFilename, ImageFormat)
+            imgSource.Dispose()
+            Return sNewFilename
+        End Using
 
     End Function
 

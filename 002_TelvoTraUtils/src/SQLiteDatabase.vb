@@ -55,8 +55,9 @@ Public Class SQLiteDatabase
         Execute = 0
 
         If Connect() Then
-            Dim cmd As New SQLiteCommand(sSQL, m_SQLiteConnection)
-            Execute = cmd.ExecuteNonQuery()
+            Using cmd As New SQLiteCommand(sSQL, m_SQLiteConnection)
+                Execute = cmd.ExecuteNonQuery()
+            End Using
         End If
     End Function
 
