@@ -1026,6 +1026,18 @@ Namespace TelvoTra
 
 #Region " Misc. Image Handling "
 
+		''' <summary>
+		''' A copy of img that Graphics.FromImage can draw into: a clone, or for an indexed image
+		''' (which Graphics.FromImage rejects) a 32-bit bitmap of its size that keeps its resolution,
+		''' where it has one (a bitmap made in memory under Mono has none).
+		''' </summary>
+		Private Shared Function DrawableCopy(ByVal img As Image) As Image
+			If (img.PixelFormat And PixelFormat.Indexed) = 0 Then Return CType(img.Clone(), Image)
+			Dim copy As New Bitmap(img.Width, img.Height)
+			If img.HorizontalResolution > 0 Then copy.SetResolution(img.HorizontalResolution, img.VerticalResolution)
+			Return copy
+		End Function
+
 		Public Shared Function RotateImage(ByVal img As Image, ByVal angle As Single) As Image
 			Dim oldFormat As ImageFormat = img.RawFormat
 			Dim newImage As Image
@@ -1045,15 +1057,7 @@ Namespace TelvoTra
 				Case Else
 					' The drawn path keeps the original canvas size, so rotated corners are
 					' clipped and the uncovered area is white.
-					newImage = CType(img.Clone(), Image)
-					If (img.PixelFormat And PixelFormat.Indexed) <> 0 Then
-						' Graphics.FromImage rejects indexed formats, so an indexed scan is drawn
-						' into a 32-bit copy that keeps its resolution, where it has one (a bitmap
-						' made in memory under Mono has none).
-						newImage.Dispose()
-						newImage = New Bitmap(img.Width, img.Height)
-						If img.HorizontalResolution > 0 Then CType(newImage, Bitmap).SetResolution(img.HorizontalResolution, img.VerticalResolution)
-					End If
+					newImage = DrawableCopy(img)
 
 					' Create a new Graphics object based on the new bitmap
 					Using g As Graphics = Graphics.FromImage(newImage)
@@ -1095,15 +1099,7 @@ Namespace TelvoTra
 				Return img
 			End If
 
-			Dim newImage As Image = CType(img.Clone(), Image)
-			If (img.PixelFormat And PixelFormat.Indexed) <> 0 Then
-				' Graphics.FromImage rejects indexed formats, so an indexed scan is drawn into a
-				' 32-bit copy that keeps its resolution, where it has one (a bitmap made in memory
-				' under Mono has none).
-				newImage.Dispose()
-				newImage = New Bitmap(img.Width, img.Height)
-				If img.HorizontalResolution > 0 Then CType(newImage, Bitmap).SetResolution(img.HorizontalResolution, img.VerticalResolution)
-			End If
+			Dim newImage As Image = DrawableCopy(img)
 
 			' Create a new Graphics object based on the new image
 			Using g As Graphics = Graphics.FromImage(newImage)
