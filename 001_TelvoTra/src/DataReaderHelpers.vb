@@ -38,7 +38,7 @@ Friend NotInheritable Class DataReaderHelpers
                 Return r.GetString(ordinal)
             End If
         Catch ex As Exception
-            AppLog2.fny.LogMessage(1, StringTable.fpr(1631017881), ordinal.ToString, ex.Message.ToString)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631017881), ordinal.ToString, ex.Message.ToString)
         End Try
 
         Return String.Empty
@@ -63,7 +63,7 @@ Friend NotInheritable Class DataReaderHelpers
                 End Select
             End If
         Catch ex As Exception
-            AppLog2.fny.LogMessage(1, StringTable.fpr(1631017825), ordinal.ToString, ex.Message)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631017825), ordinal.ToString, ex.Message)
         End Try
 
         Return v
@@ -81,7 +81,7 @@ Friend NotInheritable Class DataReaderHelpers
                 Loop
             End If
         Catch ex As Exception
-            AppLog2.fny.LogMessage(1, StringTable.fpr(1631017762), ordinal.ToString, ex.Message)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631017762), ordinal.ToString, ex.Message)
         End Try
         Return ids
     End Function
@@ -117,7 +117,7 @@ Friend NotInheritable Class DataReaderHelpers
                 End If
             End If
         Catch ex As Exception
-            AppLog2.fny.LogMessage(1, StringTable.fpr(1631017210), ex.ToString)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631017210), ex.ToString)
         Finally
 
         End Try

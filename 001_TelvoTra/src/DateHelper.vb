@@ -20,7 +20,7 @@ Friend NotInheritable Class DateHelper
                 Return result
             End If
         Catch ex As Exception
-            AppLog2.ThisLog.LogMessage(1, "Julian string to DateTime convert error! Input value: {0}          exception: {1}", julianDateStr, ex.ToString())
+            AppLog2.Log.LogMessage(1, "Julian string to DateTime convert error! Input value: {0}          exception: {1}", julianDateStr, ex.ToString())
         End Try
         ' Unlike a parsed result, this fallback keeps the time of day.
         Return DateAndTime.Now
@@ -34,7 +34,7 @@ Friend NotInheritable Class DateHelper
                 Return dtpost.ToString("yyyyMMdd")
             End If
         Catch ex As Exception
-            AppLog2.ThisLog.LogMessage(1, "Convert datetime to string error! Input value: {0}        exception: {1}", dt, ex.ToString())
+            AppLog2.Log.LogMessage(1, "Convert datetime to string error! Input value: {0}        exception: {1}", dt, ex.ToString())
         End Try
         Dim dtnow = DateAndTime.Now
         Return dtnow.ToString("yyyyMMdd")

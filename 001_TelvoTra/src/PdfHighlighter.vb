@@ -43,7 +43,7 @@ Friend NotInheritable Class PdfHighlighter
             sourceArchive = owner
             InitializeEngine()
         Catch ex As Exception
-            xd.fny.LogMessage(1, xo.fpr(1630937766), ex.ToString)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1630937766), ex.ToString)
         End Try
     End Sub
 
@@ -78,7 +78,7 @@ Friend NotInheritable Class PdfHighlighter
         Dim pageNumber As Integer = Convert.ToInt32(values(2))
         Dim cancel As Boolean = Convert.ToBoolean(values(3))
 
-        xd.fny.LogMessage(2, xo.fpr(1630939441), pageCount + 1, pageNumber, Thread.CurrentThread.ManagedThreadId.ToString())
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1630939441), pageCount + 1, pageNumber, Thread.CurrentThread.ManagedThreadId.ToString())
 
         currentContent.AddPage(pageData)
 
@@ -102,21 +102,21 @@ Friend NotInheritable Class PdfHighlighter
         Try
             str = IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location)
         Catch ex As Exception
-            xd.fny.LogMessage(1, xo.fpr(1631011306), ex.ToString())
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631011306), ex.ToString())
         End Try
 
-        xd.fny.LogMessage(2, xo.fpr(1631014910), Path.Combine(sourceArchive.WorkingDirectory, xo.fpr(1630937808)))
-        xd.fny.LogMessage(2, xo.fpr(1631011166), str)
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631014910), Path.Combine(sourceArchive.WorkingDirectory, StringTable.fpr(1630937808)))
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631011166), str)
 
-        engine = New OcrEngine(Path.Combine(sourceArchive.WorkingDirectory, xo.fpr(1630937808)))
+        engine = New OcrEngine(Path.Combine(sourceArchive.WorkingDirectory, StringTable.fpr(1630937808)))
         ' fjz signals success with 1, while most other engine calls here signal failure with 0.
-        If engine.fjz(xo.fpr(1630937798)) <> 1 Then
-            xd.fny.LogMessage(1, xo.fpr(1631011192))
-            Throw New SystemException(xo.fpr(1631011077))
+        If engine.fjz(StringTable.fpr(1630937798)) <> 1 Then
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631011192))
+            Throw New SystemException(StringTable.fpr(1631011077))
         End If
 
-        engine.fjc(5, xo.fpr(1631011117))
-        engine.fjc(6, xo.fpr(1631011117))
+        engine.fjc(5, StringTable.fpr(1631011117))
+        engine.fjc(6, StringTable.fpr(1631011117))
     End Sub
 
     ''' <summary>
@@ -126,12 +126,12 @@ Friend NotInheritable Class PdfHighlighter
     Public Shared Function ApplyHighlights(ByVal ocr As OcrEngine, ByVal terms As List(Of String), ByVal content As PDFContent) As Integer
         Dim pageCount As Integer = ocr.fld()
         If content.GetPages().Count <> pageCount Then
-            xd.fny.LogMessage(1, xo.fpr(1631014796), content.GetPages().Count, pageCount)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631014796), content.GetPages().Count, pageCount)
             Return -2
         End If
 
         If ocr.fna(1) = 0 Then
-            xd.fny.LogMessage(1, xo.fpr(1631014773))
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631014773))
             Return -2
         End If
 
@@ -146,53 +146,53 @@ Friend NotInheritable Class PdfHighlighter
                     rects.AddRange(page.FindRectangles(terms(ii)))
                 Next
             Else
-                rects = page.FindRectangles(String.Join(xo.fpr(1630940578), terms.ToArray()).Trim())
+                rects = page.FindRectangles(String.Join(StringTable.fpr(1630940578), terms.ToArray()).Trim())
             End If
 
-            xd.fny.LogMessage(2, xo.fpr(1630940104), i, rects.Count, page.GetWords().Count)
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1630940104), i, rects.Count, page.GetWords().Count)
             ' Logs one line per rectangle, but only above log level 2.
-            If xd.fny.LogLevel > 2 Then
+            If AppLog2.Log.LogLevel > 2 Then
                 For j As Integer = 0 To rects.Count - 1
-                    xd.fny.LogMessage(3, xo.fpr(1630940041), j, rects(j).ToString())
+                    AppLog2.Log.LogMessage(3, StringTable.fpr(1630940041), j, rects(j).ToString())
                 Next
             End If
 
             ' Pages with no hits make no engine calls at all.
             If rects.Count > 0 Then
                 If ocr.fmn(i) = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631014683))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631014683))
                     Return -2
                 End If
 
                 If ocr.fiv() = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631014695))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631014695))
                     Return -2
                 End If
 
-                Dim layerId As Integer = ocr.fja(xo.fpr(1630939920) & i.ToString)
+                Dim layerId As Integer = ocr.fja(StringTable.fpr(1630939920) & i.ToString)
                 If layerId = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631014094))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631014094))
                     Return -2
                 End If
 
                 Dim styleId As Integer = ocr.fkw()
                 If styleId = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631014020))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631014020))
                     Return -2
                 End If
 
                 If ocr.fmj(styleId) = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631014063))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631014063))
                     Return -2
                 End If
 
                 If ocr.fip(1.0, 1.0, 0.0) = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631014004))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631014004))
                     Return -2
                 End If
 
                 If ocr.fnn(60) = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631013915))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631013915))
                     Return -2
                 End If
 
@@ -200,18 +200,18 @@ Friend NotInheritable Class PdfHighlighter
                     ' A rectangle that fails is only logged, and the remaining rectangles are
                     ' still drawn.
                     If ocr.fin(r.Left, r.Top, r.Width, r.Height, 1) = 0 Then
-                        xd.fny.LogMessage(1, xo.fpr(1631013932))
+                        AppLog2.Log.LogMessage(1, StringTable.fpr(1631013932))
                     End If
                 Next
 
                 If ocr.fmq(layerId) = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631014393))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631014393))
                     Return -2
                 End If
 
                 ' A failure here is logged but does not stop the remaining pages.
                 If ocr.fkv(layerId, 0) = 0 Then
-                    xd.fny.LogMessage(1, xo.fpr(1631014272))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631014272))
                 End If
 
             End If
@@ -228,18 +228,18 @@ Friend NotInheritable Class PdfHighlighter
         Dim result As Integer = -2
         Dim watch As Stopwatch = Stopwatch.StartNew()
 
-        xd.fny.LogMessage(2, xo.fpr(1631014225), pdfPath, String.Join(xo.fpr(1630940578), terms.ToArray()))
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631014225), pdfPath, String.Join(StringTable.fpr(1630940578), terms.ToArray()))
 
         Try
             If engine Is Nothing Then
-                xd.fny.LogMessage(1, xo.fpr(1631014265))
+                AppLog2.Log.LogMessage(1, StringTable.fpr(1631014265))
                 Return -2
             End If
 
             ' This returns -2 when the file cannot be opened, before any highlighting is
             ' attempted.
             If engine.fiu(pdfPath, String.Empty) <> 1 Then
-                xd.fny.LogMessage(1, xo.fpr(1631014145), engine.fkt())
+                AppLog2.Log.LogMessage(1, StringTable.fpr(1631014145), engine.fkt())
                 Return -2
             End If
 
@@ -247,12 +247,12 @@ Friend NotInheritable Class PdfHighlighter
                 Return -2
             End If
 
-            xd.fny.LogMessage(2, xo.fpr(1631015641))
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1631015641))
             ' The engine saves beside the document, which is replaced only after the save
             ' succeeds, so a failed save leaves the document as it was.
             Dim savedPath As String = pdfPath & ".tmp"
             If engine.fjk(savedPath) = 0 Then
-                xd.fny.LogMessage(1, xo.fpr(1631015674))
+                AppLog2.Log.LogMessage(1, StringTable.fpr(1631015674))
                 Return -2
             End If
 
@@ -261,7 +261,7 @@ Friend NotInheritable Class PdfHighlighter
 
             Return 0
         Catch ex As Exception
-            xd.fny.LogMessage(1, xo.fpr(1631015556), ex)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631015556), ex)
         Finally
         End Try
 
@@ -275,20 +275,20 @@ Friend NotInheritable Class PdfHighlighter
         Try
 
             Dim watch As Stopwatch = Stopwatch.StartNew()
-            xd.fny.LogMessage(2, xo.fpr(1631015596))
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1631015596))
             ' data must be a Byte array. Any other type throws, is caught below, and returns -2.
             stream = New MemoryStream(CType(data, Byte()))
-            xd.fny.LogMessage(2, xo.fpr(1631015501), stream.Length, watch.ElapsedMilliseconds)
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1631015501), stream.Length, watch.ElapsedMilliseconds)
 
-            xd.fny.LogMessage(2, xo.fpr(1631015452))
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1631015452))
             Dim content As PDFContent = PDFContent.FromStream(stream, True)
-            xd.fny.LogMessage(2, xo.fpr(1631015476), watch.ElapsedMilliseconds)
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1631015476), watch.ElapsedMilliseconds)
 
             ' result stays -2 if anything before this call throws.
             result = Me.HighlightDocument(pdfPath, terms, content)
 
         Catch ex As Exception
-            xd.fny.LogMessage(1, xo.fpr(1631015895), ex)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631015895), ex)
         Finally
             If Not (stream Is Nothing) Then
                 stream.Close()
@@ -323,7 +323,7 @@ Friend NotInheritable Class PdfHighlighter
                 text.AppendLine(page.GetText())
                 ' Each page's text is followed by a separator line carrying its 1-based page
                 ' number.
-                text.AppendFormat(xo.fpr(1630938382), pageNumber)
+                text.AppendFormat(StringTable.fpr(1630938382), pageNumber)
                 text.AppendLine()
             Next
             stream.Close()
@@ -338,13 +338,13 @@ Friend NotInheritable Class PdfHighlighter
 
     Friend Function PostProgressAsync(ByVal message As String, ByVal pageCount As Integer, ByVal pageNumber As Integer) As Integer
         Dim result As Integer = 0
-        xd.fny.LogMessage(2, xo.fpr(1631015930))
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631015930))
 
         ' Send runs the page callback before this returns, so the page is added and the
         ' listener's cancel is known before the native loop goes on.
         operation.SynchronizationContext.Send(progressCallback, New Object() {message, pageCount, pageNumber, cancelled})
 
-        xd.fny.LogMessage(2, xo.fpr(1631015829))
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631015829))
         If cancelled Then result = -2
         Return result
     End Function
@@ -359,7 +359,7 @@ Friend NotInheritable Class PdfHighlighter
         operation = AsyncOperationManager.CreateOperation(Nothing)
 
         Try
-            xd.fny.LogMessage(2, xo.fpr(1630940877), pdfPath, Thread.CurrentThread.ManagedThreadId)
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1630940877), pdfPath, Thread.CurrentThread.ManagedThreadId)
             Me.workerThreadId = Thread.CurrentThread.ManagedThreadId
 
             Me.textMerger.SetCancelled(False)
@@ -368,7 +368,7 @@ Friend NotInheritable Class PdfHighlighter
 
             ' Native logging goes to the same file as managed logging and is enabled only when
             ' logging is on.
-            If xd.fny.LogLevel > 0 Then SetNativeLogFile(xd.fny.LogFile)
+            If AppLog2.Log.LogLevel > 0 Then SetNativeLogFile(AppLog2.Log.LogFile)
 
             ' The marshaller keeps the delegate alive only for the duration of this call, so the
             ' native side may use it only until the call returns.
@@ -381,9 +381,9 @@ Friend NotInheritable Class PdfHighlighter
             End If
 
         Catch ex As Exception
-            xd.fny.LogMessage(1, xo.fpr(1631015822), ex)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631015822), ex)
         Finally
-            xd.fny.LogMessage(2, xo.fpr(1630940781), pdfPath, watch.ElapsedMilliseconds, Thread.CurrentThread.ManagedThreadId)
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1630940781), pdfPath, watch.ElapsedMilliseconds, Thread.CurrentThread.ManagedThreadId)
         End Try
 
         Return result
@@ -409,11 +409,11 @@ Friend NotInheritable Class PdfHighlighter
         ' extension. For example, a 36-character name ending in 012 gives 12. A shorter name gives
         ' -1. A suffix that is not a number gives 0, because TryParse sets 0 on failure.
         If (title.Length < 33) Then
-            xd.fny.LogMessage(1, xo.fpr(1630941022), title)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1630941022), title)
         Else
             Dim suffix As String = title.Substring(33)
             If Not Integer.TryParse(suffix, number) Then
-                xd.fny.LogMessage(1, xo.fpr(1630941022), title)
+                AppLog2.Log.LogMessage(1, StringTable.fpr(1630941022), title)
             End If
         End If
         Return number
@@ -456,7 +456,7 @@ Friend NotInheritable Class PdfHighlighter
             End If
         Next
 
-        xd.fny.LogMessage(2, xo.fpr(1630939576), text, String.Join(xo.fpr(1630939471), terms))
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1630939576), text, String.Join(StringTable.fpr(1630939471), terms))
         Return terms
     End Function
 

@@ -66,10 +66,10 @@ Friend NotInheritable Class TextRunMerger
         Dim row_ As Integer = engine.fjl()
         Dim tr_ As Integer = 0
         Dim col0_tr_ As New List(Of Integer)
-        AppLog2.fny.LogMessage(2, StringTable.fpr(1630940327), row_.ToString())
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1630940327), row_.ToString())
         Try
             For Each line As String In s.Split(New String() {StringTable.fpr(1630940243)}, StringSplitOptions.RemoveEmptyEntries)
-                AppLog2.fny.LogMessage(3, StringTable.fpr(1630940228), line)
+                AppLog2.Log.LogMessage(3, StringTable.fpr(1630940228), line)
                 ' Cancellation is checked once per line, and the runs built so far are discarded.
                 If IsCancelled() Then
                     Return String.Empty
@@ -104,9 +104,9 @@ Friend NotInheritable Class TextRunMerger
                             For k = 0 To col0_tr_.Count - 1
                                 tr_ = col0_tr_(k)
                                 If engine.fml(tr_) = 0 Then
-                                    AppLog2.fny.LogMessage(1, StringTable.fpr(1631013787))
+                                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631013787))
                                 Else
-                                    AppLog2.fny.LogMessage(3, StringTable.fpr(1631013816), tr_.ToString())
+                                    AppLog2.Log.LogMessage(3, StringTable.fpr(1631013816), tr_.ToString())
                                 End If
 
                                 If col0_.Equals(engine.hdf()) Then
@@ -119,15 +119,15 @@ Friend NotInheritable Class TextRunMerger
                             ' If fiq returns 0 or less, tr_ stays 0 and col0x_ is not updated, so
                             ' the next line with this key searches again.
                             If (tr_ = 0) Then
-                                AppLog2.fny.LogMessage(1, StringTable.fpr(1630940171), col0_, col0x_)
+                                AppLog2.Log.LogMessage(1, StringTable.fpr(1630940171), col0_, col0x_)
                                 tr_ = engine.fiq(col0_, 0)
                                 If tr_ > 0 Then
-                                    AppLog2.fny.LogMessage(2, StringTable.fpr(1630940623), col0_)
+                                    AppLog2.Log.LogMessage(2, StringTable.fpr(1630940623), col0_)
                                     col0_tr_.Add(tr_)
                                     engine.fml(tr_)
                                     col0x_ = col0_
                                 Else
-                                    AppLog2.fny.LogMessage(1, StringTable.fpr(1630940642), col0_)
+                                    AppLog2.Log.LogMessage(1, StringTable.fpr(1630940642), col0_)
                                 End If
                             End If
                         End If
@@ -135,7 +135,7 @@ Friend NotInheritable Class TextRunMerger
                         ' fiw is called only when the value from field 2 changes.
                         If Not (col3_ = col5_) Then
                             If (engine.fiw(col3_) = 0) Then
-                                AppLog2.fny.LogMessage(1, StringTable.fpr(1630940546))
+                                AppLog2.Log.LogMessage(1, StringTable.fpr(1630940546))
                             End If
                             col5_ = col3_
                         End If
@@ -143,7 +143,7 @@ Friend NotInheritable Class TextRunMerger
                         ' For example, a width of 10.6 floors to 10, which gives a spaceWidth of
                         ' about 7.
                         spaceWidth = Math.Floor(engine.hda(StringTable.fpr(1630940578))) * 0.7F
-                        AppLog2.fny.LogMessage(3, StringTable.fpr(1630940586), spaceWidth.ToString())
+                        AppLog2.Log.LogMessage(3, StringTable.fpr(1630940586), spaceWidth.ToString())
 
                         Dim txtLine As New TextRun
                         txtLine.Left = ContentMatcher.hhh(strArray(3))
@@ -199,7 +199,7 @@ Friend NotInheritable Class TextRunMerger
             Next
         Catch E As Exception
             ' The exception is logged, and neither the input nor a partial result is returned.
-            AppLog2.fny.LogMessage(1, StringTable.fpr(1630940526), E.ToString())
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1630940526), E.ToString())
             s = String.Empty
         End Try
 

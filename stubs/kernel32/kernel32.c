@@ -323,7 +323,7 @@ EXPORT int CallNamedPipeA(const char *name, const void *in, int inSize, void *ou
     return ok;
 }
 
-/* ---------------------------------------------------------------- modules (added for issue 7) */
+/* ---------------------------------------------------------------- modules */
 /* LoadLibraryW, GetProcAddress and FreeLibrary over dlopen, dlsym and dlclose. The path arrives
    as UTF-16 (CharSet.Unicode) and is passed on as UTF-8; a name that no library answers gives 0,
    as on Windows. */

@@ -21,7 +21,7 @@ Public Class Admin
                 End While
             End Using
         Else
-            AppLog2.Logger.LogMessage(1, "Database access error")
+            AppLog2.Log.LogMessage(1, "Database access error")
         End If
         Return userNames
     End Function
@@ -86,7 +86,7 @@ Public Class Admin
             End Using
 
         Catch ex As Exception
-            AppLog2.Logger.LogMessage(1, "Error occured getting user group: '{0}' as '{1}'", nGroupId, ex.ToString)
+            AppLog2.Log.LogMessage(1, "Error occured getting user group: '{0}' as '{1}'", nGroupId, ex.ToString)
         End Try
 
         Return Nothing
@@ -133,7 +133,7 @@ Public Class Admin
             ElseIf (sUserName.Equals(_docs.Cache.Database.UserName)) Then
                 _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery01, sUserName)
             Else
-                AppLog2.Logger.LogMessage(1, "Database access error")
+                AppLog2.Log.LogMessage(1, "Database access error")
             End If
 
             If (_userReader IsNot Nothing) Then
@@ -165,7 +165,7 @@ Public Class Admin
             End If
 
         Catch ex As Exception
-            AppLog2.Logger.LogMessage(1, "Error occured getting user details for user: '{0}' as '{1}'", sUserName, ex.ToString)
+            AppLog2.Log.LogMessage(1, "Error occured getting user details for user: '{0}' as '{1}'", sUserName, ex.ToString)
         Finally
             ' The reader is closed and disposed on every path. Users added before an exception are
             ' still returned.
@@ -241,7 +241,7 @@ Public Class Admin
                 If (_docs.Cache.Database.ExecuteNonQuery(GlobalNonQueryEnum.UpdateUserEmail01, _username, value) = 1) Then
                     _email = value
                 Else
-                    AppLog2.Logger.LogMessage(1, "Error updating email address for '{0}'", _username)
+                    AppLog2.Log.LogMessage(1, "Error updating email address for '{0}'", _username)
                 End If
 
             End Set

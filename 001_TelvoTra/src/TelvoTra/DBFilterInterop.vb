@@ -34,13 +34,13 @@ Namespace TelvoTra
 
             ' This is logged before the call so that a call which throws still leaves its
             ' arguments in the log.
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Renaming database '{0}' to '{1}'", sOldDBName, sNewDBName)
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Renaming database '{0}' to '{1}'", sOldDBName, sNewDBName)
 
             ' The result code comes back from ArchiveClient unchanged; this class neither checks
             ' nor maps it.
             Dim nRetVal As Integer = objDbFilterInterop.RenameDB(sOldDBName, sNewDBName)
 
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Rename returned '{0}'", nRetVal)
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Rename returned '{0}'", nRetVal)
 
             Return nRetVal
 
@@ -55,11 +55,11 @@ Namespace TelvoTra
         Public Function DeleteFolder(ByVal sDatabaseName As String, ByVal nId As Integer) As Integer
 
 
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Deleting folder from database '{0}', folder id = '{1}'", sDatabaseName, nId)
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Deleting folder from database '{0}', folder id = '{1}'", sDatabaseName, nId)
 
             Dim nRetVal As Integer = objDbFilterInterop.DeleteFolder(sDatabaseName, nId)
 
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "DeleteFolder returned: '{0}'", nRetVal)
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "DeleteFolder returned: '{0}'", nRetVal)
 
             Return nRetVal
 
@@ -73,11 +73,11 @@ Namespace TelvoTra
         ''' <returns>The result code of the operation</returns>
         Public Function DeleteDocument(ByVal sDatabaseName As String, ByVal nId As Integer) As Integer
 
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Deleting document from database '{0}', folder id = '{1}'", sDatabaseName, nId)
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Deleting document from database '{0}', folder id = '{1}'", sDatabaseName, nId)
 
             Dim nRetVal As Integer = objDbFilterInterop.DeleteDocument(sDatabaseName, nId)
 
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "DeleteDocument returned: '{0}'", nRetVal)
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "DeleteDocument returned: '{0}'", nRetVal)
 
             Return nRetVal
 
@@ -89,11 +89,11 @@ Namespace TelvoTra
         ''' </summary>
         Public Function StopScheduler() As Boolean
 
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Stopping scheduler")
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Stopping scheduler")
 
             Dim bRetVal As Boolean = objDbFilterInterop.StopScheduler()
 
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "StopScheduler returned: '{0}'", bRetVal)
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "StopScheduler returned: '{0}'", bRetVal)
 
             Return bRetVal
 
@@ -105,7 +105,7 @@ Namespace TelvoTra
         ''' </summary>
         Public Sub Disconnect()
 
-            Diagnostics2.Logger.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Disconnecting from the database")
+            AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Disconnecting from the database")
 
             objDbFilterInterop.Disconnect()
 

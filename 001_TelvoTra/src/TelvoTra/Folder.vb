@@ -353,7 +353,7 @@ Namespace TelvoTra
                 Catch ex As Exception
                     ' Errors are logged rather than rethrown so that one bad pair does not abort
                     ' the whole sort; the result reached so far is returned.
-                    AppLog2.Logger.LogMessage(Log.MessageType.Error, "Could not compare folder {0} to {1} - {2}", x.Id.ToString, y.Id.ToString, ex.ToString)
+                    AppLog2.Log.LogMessage(Log.MessageType.Error, "Could not compare folder {0} to {1} - {2}", x.Id.ToString, y.Id.ToString, ex.ToString)
                 End Try
                 Return nRes
             End Function
@@ -370,18 +370,18 @@ Namespace TelvoTra
                 Dim sba As FolderComparer = New FolderComparer()
                 Dim sw As New Stopwatch
                 sw = Stopwatch.StartNew
-                AppLog2.Logger.LogMessage(Log.MessageType.Info, "SortedItems: {0}, {1}", sortBy.ToString, sortOrder.ToString)
+                AppLog2.Log.LogMessage(Log.MessageType.Info, "SortedItems: {0}, {1}", sortBy.ToString, sortOrder.ToString)
                 If sortBy <> SortByEnum.SortByNothing Then
                     sba.SetSortBy(0, sortBy)
                 End If
                 If sortBy <> SortByEnum.SortByNothing Then
                     sba.SetSortOrder(0, sortOrder)
                 End If
-                AppLog2.Logger.LogMessage(Log.MessageType.Info, "Array size: {0}", nCount.ToString)
+                AppLog2.Log.LogMessage(Log.MessageType.Info, "Array size: {0}", nCount.ToString)
                 m_Dict.Values.CopyTo(appo, 0)
-                AppLog2.Logger.LogMessage(Log.MessageType.Info, "Items copied, lenght: {0}", appo.Length.ToString)
+                AppLog2.Log.LogMessage(Log.MessageType.Info, "Items copied, lenght: {0}", appo.Length.ToString)
                 Array.Sort(appo, 0, nCount, sba)
-                AppLog2.Logger.LogMessage(Log.MessageType.Info, "Items sorted, elapsed ms: {0}", sw.ElapsedMilliseconds.ToString)
+                AppLog2.Log.LogMessage(Log.MessageType.Info, "Items sorted, elapsed ms: {0}", sw.ElapsedMilliseconds.ToString)
                 Return appo
             End Get
         End Property

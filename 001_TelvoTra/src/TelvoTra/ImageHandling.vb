@@ -575,7 +575,7 @@ Namespace TelvoTra
 
 			Public Sub DestroySharedConversionFactory()
 				If _sharedFactory IsNot Nothing Then
-					AppLog2.Logger.LogMessage(2, StringTable.GetString(1630982783))
+					AppLog2.Log.LogMessage(2, StringTable.GetString(1630982783))
 					Try
 						_sharedFactory.Clear()
 						_sharedFactory.Dispose()
@@ -586,7 +586,7 @@ Namespace TelvoTra
 			End Sub
 
 			Public Sub CreateSharedConversionFactory()
-				AppLog2.Logger.LogMessage(2, StringTable.GetString(1630982658))
+				AppLog2.Log.LogMessage(2, StringTable.GetString(1630982658))
 				' Destroying first means at most one shared factory exists per converter.
 				DestroySharedConversionFactory()
 				' ConversionMethod, PreserveSourceFiles and the command-line setting are read only
@@ -594,7 +594,7 @@ Namespace TelvoTra
 				_sharedFactory = New ConversionFactory(_archive.WorkingDirectory, _archive.TempDirectory, ConversionMethod)
 				_sharedFactory.SetPreserveSourceFiles(PreserveSourceFiles)
 				_sharedFactory.SetUseCommandLineConversion(_archive.Settings.UseCommandLineConversion)
-				AppLog2.Logger.LogMessage(2, StringTable.GetString(1630983124), PreserveSourceFiles.ToString())
+				AppLog2.Log.LogMessage(2, StringTable.GetString(1630983124), PreserveSourceFiles.ToString())
 			End Sub
 
 			''' <summary>
@@ -614,7 +614,7 @@ Namespace TelvoTra
 				Try
 					success = factory.ConvertToFile(sFileIn, sFileOutNoExt)
 				Catch ex As Exception
-					AppLog2.Logger.LogMessage(1, StringTable.GetString(1630983158), ex.ToString())
+					AppLog2.Log.LogMessage(1, StringTable.GetString(1630983158), ex.ToString())
 				Finally
 					If factory IsNot _sharedFactory Then
 						factory.Dispose()
@@ -629,7 +629,7 @@ Namespace TelvoTra
 				Try
 					success = factory.ConvertToFile(btData, btData.Length, sFileOutNoExt)
 				Catch ex As Exception
-					AppLog2.Logger.LogMessage(1, StringTable.GetString(1630983044), ex.ToString())
+					AppLog2.Log.LogMessage(1, StringTable.GetString(1630983044), ex.ToString())
 				Finally
 					If factory IsNot _sharedFactory Then
 						factory.Dispose()
@@ -644,7 +644,7 @@ Namespace TelvoTra
 				Try
 					success = factory.SetSource(data, data.Length)
 				Catch ex As Exception
-					AppLog2.Logger.LogMessage(1, StringTable.GetString(1630983044), ex.ToString())
+					AppLog2.Log.LogMessage(1, StringTable.GetString(1630983044), ex.ToString())
 				Finally
 					If factory IsNot _sharedFactory Then
 						factory.Dispose()
@@ -659,7 +659,7 @@ Namespace TelvoTra
 				Try
 					success = factory.SetSource(fileName)
 				Catch ex As Exception
-					AppLog2.Logger.LogMessage(1, StringTable.GetString(1630983158), ex.ToString())
+					AppLog2.Log.LogMessage(1, StringTable.GetString(1630983158), ex.ToString())
 				Finally
 					If factory IsNot _sharedFactory Then
 						factory.Dispose()
@@ -783,7 +783,7 @@ Namespace TelvoTra
 					_useConversionThread = (conversionMethod = ConversionMethodEnum.UseConversionThread)
 					_interpolationMode = System.Drawing.Drawing2D.InterpolationMode.Default
 					_useCommandLine = False
-					AppLog2.Logger.LogMessage(2, StringTable.GetString(1630982801), _useConversionThread.ToString())
+					AppLog2.Log.LogMessage(2, StringTable.GetString(1630982801), _useConversionThread.ToString())
 					If _useConversionThread Then
 						Dim worker As New Thread(New ThreadStart(AddressOf ConversionThreadProc))
 						' The worker is set to a single-threaded apartment before Start, because
@@ -794,9 +794,9 @@ Namespace TelvoTra
 						' the thread has started.
 						Do
 						Loop While Not worker.IsAlive
-						AppLog2.Logger.LogMessage(1, StringTable.GetString(1630982834))
+						AppLog2.Log.LogMessage(1, StringTable.GetString(1630982834))
 					Else
-						AppLog2.Logger.LogMessage(2, StringTable.GetString(1630982831))
+						AppLog2.Log.LogMessage(2, StringTable.GetString(1630982831))
 						' Without a worker thread, the instance id is the object's hash code. In
 						' thread mode it stays empty here.
 						_instanceId = GetHashCode().ToString()
@@ -869,14 +869,14 @@ Namespace TelvoTra
 			End Sub
 
 			Private Shared Function OpenImage(ByVal fileName As String, ByRef tempFileName As String, ByRef pageCount As Integer) As Image
-				AppLog2.Logger.LogMessage(3, StringTable.GetString(1630982996), fileName)
+				AppLog2.Log.LogMessage(3, StringTable.GetString(1630982996), fileName)
 				' Image.FromFile keeps the source file locked until the image is disposed.
 				Dim img As Image = Image.FromFile(fileName)
 				Dim encParamsPage As New EncoderParameters(1)
 				Dim encParamsMulti As New EncoderParameters(1)
 				Dim codecInfo As ImageCodecInfo = ImageFileHelper.FindEncoder(StringTable.GetString(1630938664))
 				pageCount = img.GetFrameCount(FrameDimension.Page)
-				AppLog2.Logger.LogMessage(3, StringTable.GetString(1630982985), pageCount)
+				AppLog2.Log.LogMessage(3, StringTable.GetString(1630982985), pageCount)
 				encParamsPage.Param(0) = New EncoderParameter(Encoder.SaveFlag, Convert.ToInt64(EncoderValue.FrameDimensionPage))
 				encParamsMulti.Param(0) = New EncoderParameter(Encoder.SaveFlag, Convert.ToInt64(EncoderValue.MultiFrame))
 				' The working copy gets a unique name in the source file's own directory.
@@ -911,7 +911,7 @@ Namespace TelvoTra
 				' The first page creates a new temp file as a MultiFrame encoder target. _image
 				' stays open as that target, and later pages are appended to it.
 				If _image Is Nothing Then
-					AppLog2.Logger.LogMessage(2, StringTable.GetString(1630983023))
+					AppLog2.Log.LogMessage(2, StringTable.GetString(1630983023))
 					_fileName = FileNameHelper.GetUniqueFileName(Path.GetTempPath(), StringTable.GetString(1630979655), StringTable.GetString(1630978083))
 					encParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, Convert.ToInt64(EncoderValue.MultiFrame))
 					encParams.Param(1) = ImageFileHelper.CreateCompressionParameter(img.PixelFormat)
@@ -919,7 +919,7 @@ Namespace TelvoTra
 					_image.Save(_fileName, _codecInfo, encParams)
 					_pageCount = 1
 				Else
-					AppLog2.Logger.LogMessage(3, StringTable.GetString(1630982918))
+					AppLog2.Log.LogMessage(3, StringTable.GetString(1630982918))
 					encParams.Param(0) = New EncoderParameter(Encoder.SaveFlag, Convert.ToInt64(EncoderValue.FrameDimensionPage))
 					encParams.Param(1) = ImageFileHelper.CreateCompressionParameter(img.PixelFormat)
 					' Later pages must go through SaveAdd with FrameDimensionPage on the same
@@ -969,7 +969,7 @@ Namespace TelvoTra
 			End Sub
 
 			Public Sub Save(ByVal sFileName As String)
-				AppLog2.Logger.LogMessage(2, StringTable.GetString(1630982975), sFileName)
+				AppLog2.Log.LogMessage(2, StringTable.GetString(1630982975), sFileName)
 				FlushPages()
 				If File.Exists(_fileName) Then
 					' File.Copy without overwrite throws if sFileName already exists. With no
@@ -1091,7 +1091,7 @@ Namespace TelvoTra
 			Using detector As New SkewDetector(New Bitmap(img))
 				angle = detector.GetSkewAngle()
 			End Using
-			AppLog2.Logger.LogMessage(2, String.Format(StringTable.GetString(1630982354), angle))
+			AppLog2.Log.LogMessage(2, String.Format(StringTable.GetString(1630982354), angle))
 
 			' With zero skew the input instance itself comes back, not a copy. Code that disposes
 			' the input must not also dispose the result.

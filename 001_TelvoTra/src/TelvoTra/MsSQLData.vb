@@ -113,7 +113,7 @@ Partial Public Class MsSQLData
     Public ReadOnly Property Connection() As System.Data.IDbConnection Implements TelvoTra.Data.IDatabase.Connection
         Get
             If Me.bUseConnectionPooling Then
-                AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.Connection property called when connection pooling is enabled.")
+                AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.Connection property called when connection pooling is enabled.")
                 Return MsSQLData.Connect(Me.sServerName, _
                         Me.sDatabaseName, Me.sUserName, _
                         Me.sPassword)
@@ -141,7 +141,7 @@ Partial Public Class MsSQLData
                         oConnection.Close()
                     End Using
                 Catch ex As Exception
-                    AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.Connected property threw [two] {0} [{1}] [{2}] exception: {3}", Me.sDatabaseName, Me.sServerName, Me.sUserName, ex.ToString)
+                    AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.Connected property threw [two] {0} [{1}] [{2}] exception: {3}", Me.sDatabaseName, Me.sServerName, Me.sUserName, ex.ToString)
                 End Try
             Else
                 bRet = ValidateConnection(oConn)
@@ -158,7 +158,7 @@ Partial Public Class MsSQLData
             Return Me.bUseConnectionPooling
         End Get
         Set(ByVal Value As Boolean)
-            AppLog2.fny.LogMessage(2, "TelvoTra.DatabaseUtils.MsSQLData.UseConnectionPooling Property set to: {0}", Value)
+            AppLog2.Log.LogMessage(2, "TelvoTra.DatabaseUtils.MsSQLData.UseConnectionPooling Property set to: {0}", Value)
             Me.bUseConnectionPooling = Value
         End Set
     End Property
@@ -223,16 +223,16 @@ Partial Public Class MsSQLData
 
         Try
             If Not oConn Is Nothing Then
-                AppLog2.fny.LogMessage(3, "TelvoTra.DatabaseUtils.MsSQLData.Disconnect closing connection, state {0}.", oConn.State)
+                AppLog2.Log.LogMessage(3, "TelvoTra.DatabaseUtils.MsSQLData.Disconnect closing connection, state {0}.", oConn.State)
 
                 If ValidateConnection(oConn) Then oConn.Close()
 
                 oConn = Nothing
             Else
-                AppLog2.fny.LogMessage(3, "TelvoTra.DatabaseUtils.MsSQLData.Disconnect called with Null Connection object")
+                AppLog2.Log.LogMessage(3, "TelvoTra.DatabaseUtils.MsSQLData.Disconnect called with Null Connection object")
             End If
         Catch ex As Exception
-            AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.Disconnect threw exception: {0}", ex)
+            AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.Disconnect threw exception: {0}", ex)
         End Try
 
     End Sub
@@ -279,7 +279,7 @@ Partial Public Class MsSQLData
                 If ValidateConnection(oConn) Then oRes = ConnectResultEnum.Connected
             Catch ex As Exception
                 Me.sLastSystemError = ex.ToString
-                AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.TestDatabaseconnection() threw [testdb] {0} [{1}] [{2}] exception: {3}", Me.sDatabaseName, Me.sServerName, Me.sUserName, Me.sLastSystemError)
+                AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.TestDatabaseconnection() threw [testdb] {0} [{1}] [{2}] exception: {3}", Me.sDatabaseName, Me.sServerName, Me.sUserName, Me.sLastSystemError)
 
                 Dim sMessage As String = ex.Message
                 If sMessage.ToLower.Contains("cannot open database requested in login") Then
@@ -336,7 +336,7 @@ Partial Public Class MsSQLData
         If Me.bUseConnectionPooling Then
             Dim oDataReader As DataReaderWrapper = Nothing
             Try
-                AppLog2.fny.LogMessage(2, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() Executing.")
+                AppLog2.Log.LogMessage(2, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() Executing.")
 
                 oDataReader = New DataReaderWrapper
 
@@ -351,7 +351,7 @@ Partial Public Class MsSQLData
 
                 Return oDataReader
             Catch EX As Exception
-                AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() threw exception: {0}", EX.ToString)
+                AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() threw exception: {0}", EX.ToString)
                 Throw New System.SystemException(
                     "Database Exception thrown....is the table there? " +
                                     "Does DML code follow new code standards? " +
@@ -366,7 +366,7 @@ Partial Public Class MsSQLData
             If Me.Connected Then
                 Dim oDR As SqlClient.SqlDataReader = Nothing
                 Try
-                    AppLog2.fny.LogMessage(2, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() Executing function.")
+                    AppLog2.Log.LogMessage(2, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() Executing function.")
                     Dim oCmd As New SqlClient.SqlCommand(sSQL, Me.oConn)
                     AddParameters(oCmd, args)
                     If Me.bIsSequentialAccess Then
@@ -375,7 +375,7 @@ Partial Public Class MsSQLData
                         oDR = oCmd.ExecuteReader()
                     End If
                 Catch EX As Exception
-                    AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() threw exception: {0}", EX.ToString)
+                    AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() threw exception: {0}", EX.ToString)
                     Throw New System.SystemException(
                     "Database Exception thrown....is the table there? " + _
                                     "Does DML code follow new code standards? " + _
@@ -388,7 +388,7 @@ Partial Public Class MsSQLData
 
                 Return oDR
             Else
-                AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() called when connection not in valid state.")
+                AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery() called when connection not in valid state.")
                 Return Nothing
             End If
         End If
@@ -437,14 +437,14 @@ Partial Public Class MsSQLData
         End Select
 
         If String.IsNullOrEmpty(sSql) Then
-            AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery( enum: {0} ) UNSUCCESSFUL. Function Declataion currently not supported, comming soon!", nonQuery.ToString)
+            AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery( enum: {0} ) UNSUCCESSFUL. Function Declataion currently not supported, comming soon!", nonQuery.ToString)
 
         Else
             Dim oSWatch As Stopwatch = Stopwatch.StartNew
 
             If Me.bUseConnectionPooling Then
                 Try
-                    AppLog2.fny.LogMessage(3, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery() Executing function.")
+                    AppLog2.Log.LogMessage(3, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery() Executing function.")
 
                     Using oConnection As SqlClient.SqlConnection = Connect( _
                             Me.ServerName, _
@@ -458,7 +458,7 @@ Partial Public Class MsSQLData
                         oConnection.Close()
                     End Using
                 Catch EX As Exception
-                    AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery() tryCatch exception: {0}", EX.ToString)
+                    AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery() tryCatch exception: {0}", EX.ToString)
                     Throw New System.SystemException(
                         "Database Exception thrown " &
                     "Did you put the ID in the Procedure name. " &
@@ -472,7 +472,7 @@ Partial Public Class MsSQLData
                             iRecordsAffected = oCmd.ExecuteNonQuery
                         End Using
                     Catch EX As Exception
-                        AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery() tryCatch exception: {0}", EX.ToString)
+                        AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery() tryCatch exception: {0}", EX.ToString)
 
                         Throw New SystemException(
                         "Database Exception thrown " & _
@@ -480,11 +480,11 @@ Partial Public Class MsSQLData
                             "Does DML code follow new code standards? ")
                     End Try
                 Else
-                    AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery() called when connection not in valid state.")
+                    AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery() called when connection not in valid state.")
                 End If
             End If
 
-            AppLog2.fny.LogMessage(2, String.Format("TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery runtime: {0}, rows affected: {1}", oSWatch.ElapsedMilliseconds.ToString(), iRecordsAffected))
+            AppLog2.Log.LogMessage(2, String.Format("TelvoTra.DatabaseUtils.MsSQLData.ExecuteNonQuery runtime: {0}, rows affected: {1}", oSWatch.ElapsedMilliseconds.ToString(), iRecordsAffected))
         End If
 
         Return iRecordsAffected
@@ -670,11 +670,11 @@ Partial Public Class MsSQLData
         End Select
 
         If String.IsNullOrEmpty(sSql) Then
-            AppLog2.fny.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery [enum]: query {0} not support.", query.ToString)
+            AppLog2.Log.LogMessage(1, "TelvoTra.DatabaseUtils.MsSQLData.RunQuery [enum]: query {0} not support.", query.ToString)
         Else
             Dim oSWatch As Stopwatch = Stopwatch.StartNew
             oDataReader = RunQueryInternal(sSql, args)
-            AppLog2.fny.LogMessage(2, String.Format("TelvoTra.DatabaseUtils.MsSQLData.RunQuery [runtime]: {0}", oSWatch.ElapsedMilliseconds.ToString))
+            AppLog2.Log.LogMessage(2, String.Format("TelvoTra.DatabaseUtils.MsSQLData.RunQuery [runtime]: {0}", oSWatch.ElapsedMilliseconds.ToString))
         End If
 
         Return oDataReader
@@ -720,7 +720,7 @@ Partial Public Class MsSQLData
 
         Public Shadows Sub Close() Implements System.Data.IDataReader.Close
             If Me.oReader Is Nothing Then
-                AppLog2.fny.LogMessage(1, "SQLDataReader.close_01")
+                AppLog2.Log.LogMessage(1, "SQLDataReader.close_01")
             Else
                 Me.oReader.Close()
             End If
@@ -750,7 +750,7 @@ Partial Public Class MsSQLData
             If Me.oReader IsNot Nothing Then
                 Return Me.oReader.Read
             End If
-            AppLog2.fny.LogMessage(1, "SQLDataReader.read_01")
+            AppLog2.Log.LogMessage(1, "SQLDataReader.read_01")
             Return False
         End Function
 

@@ -139,7 +139,7 @@ Friend NotInheritable Class OCRContent
                 Catch ex As Exception
                     ' Reading stops at the first bad record. Words read before it are kept, and
                     ' iIndex * 12 is that record's byte position.
-                    AppLog2.Logger.LogMessage(1, "Can't process coordinates for word #{0}, position {1}: {2}", iIndex, iIndex * 12, ex)
+                    AppLog2.Log.LogMessage(1, "Can't process coordinates for word #{0}, position {1}: {2}", iIndex, iIndex * 12, ex)
                 End Try
 
             End Using

@@ -89,7 +89,7 @@ Public Class ProcessingRule
     ''' has to skip Nothing results.
     ''' </summary>
     Friend Shared Function FromXmlNode(ByVal nodeRule As XmlNode) As ProcessingRule
-        AppLog2.fny.LogMessage(2, StringTable.fpr(1631020379))
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631020379))
         Try
             Dim localRule As ProcessingRule = New ProcessingRule()
 
@@ -108,11 +108,11 @@ Public Class ProcessingRule
                 localRule.Conditions.Add(New Condition(xmlConditionNode.SelectSingleNode(StringTable.fpr(1631021790)).InnerText,
                                                     xmlConditionNode.SelectSingleNode(StringTable.fpr(1631021773)).InnerText.Equals(StringTable.fpr(1630968725))))
             Next
-            AppLog2.fny.LogMessage(2, StringTable.fpr(1631021810), localRule.Description)
-            AppLog2.fny.LogMessage(2, StringTable.fpr(1631021803), localRule.Conditions.Count)
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1631021810), localRule.Description)
+            AppLog2.Log.LogMessage(2, StringTable.fpr(1631021803), localRule.Conditions.Count)
             Return localRule
         Catch ex As Exception
-            AppLog2.fny.LogMessage(1, StringTable.fpr(1631021704), ex.ToString())
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631021704), ex.ToString())
         End Try
         Return Nothing
     End Function
@@ -155,7 +155,7 @@ Public Class ProcessingRule
             rulesNode.AppendChild(nodeRule)
             Return nodeRule
         Catch ex As Exception
-            AppLog2.fny.LogMessage(1, StringTable.fpr(1631021674), ex.ToString())
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631021674), ex.ToString())
         End Try
         Return Nothing
     End Function

@@ -54,11 +54,11 @@ Public Class RulesMngr
             Catch ex As Exception
                 ' A condition that could not be checked fails the rule.
                 isMatched = False
-                AppLog2.fny.LogMessage(1, StringTable.fpr(1631021618), condition.Argument, rule.Description)
+                AppLog2.Log.LogMessage(1, StringTable.fpr(1631021618), condition.Argument, rule.Description)
             End Try
             If isMatched = False Then Exit For
         Next
-        If isMatched Then AppLog2.fny.LogMessage(2, StringTable.fpr(1631022067), rule.Description)
+        If isMatched Then AppLog2.Log.LogMessage(2, StringTable.fpr(1631022067), rule.Description)
         Return isMatched
     End Function
 
@@ -72,7 +72,7 @@ Public Class RulesMngr
                 Return rule
             End If
         Next
-        AppLog2.fny.LogMessage(2, StringTable.fpr(1631021952))
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631021952))
         Return Nothing
     End Function
 
@@ -82,7 +82,7 @@ Public Class RulesMngr
                 Return rule
             End If
         Next
-        AppLog2.fny.LogMessage(2, StringTable.fpr(1631021990), document.Id)
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631021990), document.Id)
         Return Nothing
     End Function
 
@@ -115,7 +115,7 @@ Public Class RulesMngr
         For Each rule As ProcessingRule In m_rules
             Dim ruleNode As XmlNode = rule.ToXml(xmlDocument, rootNode, nodeId)
             If ruleNode Is Nothing Then
-                AppLog2.fny.LogMessage(1, StringTable.fpr(1631021830))
+                AppLog2.Log.LogMessage(1, StringTable.fpr(1631021830))
             End If
             ' Incremented even when ToXml fails, so each index stays equal to the rule's position
             ' in the list.
@@ -131,7 +131,7 @@ Public Class RulesMngr
     ''' </summary>
     Public Function LoadRules(ByVal sFileName As String) As Integer
         Dim nCount As Integer = 0
-        AppLog2.fny.LogMessage(2, StringTable.fpr(1631021869), sFileName)
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1631021869), sFileName)
         m_rules.Clear()
         If System.IO.File.Exists(sFileName) Then
             Try
@@ -143,12 +143,12 @@ Public Class RulesMngr
                 Try
                     dom.Load(sFileName)
                 Catch ex As Exception
-                    AppLog2.fny.LogMessage(1, StringTable.fpr(1631021263), ex.ToString())
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631021263), ex.ToString())
                     Return 0
                 End Try
                 Dim startNode As XmlNode = dom.SelectSingleNode(StringTable.fpr(1631021204))
                 If startNode Is Nothing Then
-                    AppLog2.fny.LogMessage(1, StringTable.fpr(1631021210))
+                    AppLog2.Log.LogMessage(1, StringTable.fpr(1631021210))
                 Else
                     sVersion = startNode.Attributes(StringTable.fpr(1631021934)).Value
                     For Each nodeRule As XmlNode In startNode.ChildNodes
@@ -160,10 +160,10 @@ Public Class RulesMngr
                     Next
                 End If
             Catch pe As Exception
-                AppLog2.fny.LogMessage(1, StringTable.fpr(1631021246), pe.ToString())
+                AppLog2.Log.LogMessage(1, StringTable.fpr(1631021246), pe.ToString())
             End Try
         Else
-            AppLog2.fny.LogMessage(1, StringTable.fpr(1631021150))
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631021150))
         End If
 
         Return nCount
