@@ -1,21 +1,20 @@
 using System;
 using System.IO;
 using System.Text;
-using Microsoft.VisualBasic.CompilerServices;
 
 public sealed class ProfileSettings
 {
-    private string _oUnitPath;
+    private string _unitPath;
 
-    private int _ILineCnt;
+    private int _lineCount;
 
-    private string[] _sLinePath;
+    private string[] _linePaths;
 
-    private int _IHeadCnt;
+    private int _headCount;
 
-    private string[] _sHeadPath;
+    private string[] _headPaths;
 
-    private string _sDCPath;
+    private string _dcPath;
 
     private static Logger _log = new Logger("DCFPath", "RsLink");
 
@@ -25,55 +24,49 @@ public sealed class ProfileSettings
 
     public string GetTitle()
     {
-        return _oUnitPath;
+        return _unitPath;
     }
 
     public string[] GetItems()
     {
-        return _sLinePath;
+        return _linePaths;
     }
 
-    internal void Load(string fDCPath)
+    internal void Load(string dcPath)
     {
-        _sDCPath = fDCPath;
-        _log.Write(1, "LoadPath == {0}", new object[] { fDCPath });
+        _dcPath = dcPath;
+        _log.Write(1, "LoadPath == {0}", new object[] { dcPath });
 
-        _oUnitPath = ReadIniValue(fDCPath, "UnitPath", "FilePath", string.Empty);
-        _log.Write(1, "_oUnitPath == {0}", new object[] { _oUnitPath });
+        _unitPath = ReadIniValue(dcPath, "UnitPath", "FilePath", string.Empty);
+        _log.Write(1, "_unitPath == {0}", new object[] { _unitPath });
 
-        _ILineCnt = int.Parse(ReadIniValue(fDCPath, "LineFile", "LineCount", string.Empty));
-        _log.Write(1, "_ILineCnt == {0}", new object[] { _ILineCnt });
+        _lineCount = int.Parse(ReadIniValue(dcPath, "LineFile", "LineCount", string.Empty));
+        _log.Write(1, "_lineCount == {0}", new object[] { _lineCount });
 
-        _sLinePath = new string[_ILineCnt - 1 + 1];
+        _linePaths = new string[_lineCount];
+        for (int i = 0; i < _lineCount; i++)
         {
-            int lLoopTo = _ILineCnt - 1;
-            for (int CNT = 0; CNT <= lLoopTo; CNT++)
-            {
-                _sLinePath[CNT] = ReadIniValue(fDCPath, "LineFile", "LineFile" + Conversions.ToString(CNT), string.Empty);
-                _log.Write(1, "_LinePath({0}) == {1}", new object[] { CNT, _sLinePath[CNT] });
-            }
+            _linePaths[i] = ReadIniValue(dcPath, "LineFile", "LineFile" + i.ToString(), string.Empty);
+            _log.Write(1, "_LinePath({0}) == {1}", new object[] { i, _linePaths[i] });
         }
 
-        _IHeadCnt = int.Parse(ReadIniValue(fDCPath, "HeadFile", "LineCount", string.Empty));
-        _log.Write(1, "_PTRHeadCnt == {0}", new object[] { _IHeadCnt });
+        _headCount = int.Parse(ReadIniValue(dcPath, "HeadFile", "LineCount", string.Empty));
+        _log.Write(1, "_PTRHeadCnt == {0}", new object[] { _headCount });
 
-        _sHeadPath = new string[_IHeadCnt - 1 + 1];
+        _headPaths = new string[_headCount];
+        for (int i = 0; i < _headCount; i++)
         {
-            int lLoopTo1 = _IHeadCnt - 1;
-            for (int CNT = 0; CNT <= lLoopTo1; CNT++)
-            {
-                _sHeadPath[CNT] = ReadIniValue(fDCPath, "HeadFile", "LineFile" + Conversions.ToString(CNT), string.Empty);
-                _log.Write(1, "_PTRHeadPath({0}) == {1}", new object[] { CNT, _sHeadPath[CNT] });
-            }
+            _headPaths[i] = ReadIniValue(dcPath, "HeadFile", "LineFile" + i.ToString(), string.Empty);
+            _log.Write(1, "_PTRHeadPath({0}) == {1}", new object[] { i, _headPaths[i] });
         }
     }
 
-    internal static string ReadIniValue(string File, string Section, string Key, string Default)
+    internal static string ReadIniValue(string file, string section, string key, string defaultValue)
     {
-        System.Array Temp = Array.CreateInstance(typeof(byte), 512);
-        int nChars = TelvoTra.Utils.CWin32.GetPrivateProfileStringW(Section, Key, Default, (byte[])Temp, Temp.Length / 2, File);
+        byte[] buffer = new byte[512];
+        int nChars = TelvoTra.Utils.CWin32.GetPrivateProfileStringW(section, key, defaultValue, buffer, buffer.Length / 2, file);
 
-        string result = new string(Encoding.Unicode.GetChars((byte[])Temp));
+        string result = new string(Encoding.Unicode.GetChars(buffer));
         return result.Substring(0, nChars);
     }
 
@@ -81,17 +74,17 @@ public sealed class ProfileSettings
     {
         _log.Write(1, "DeleteFiles", new object[0]);
 
-        foreach (string linePath in _sLinePath)
+        foreach (string linePath in _linePaths)
         {
             DeleteFile(linePath);
         }
 
-        foreach (string headPath in _sHeadPath)
+        foreach (string headPath in _headPaths)
         {
             DeleteFile(headPath);
         }
 
-        DeleteFile(_sDCPath);
+        DeleteFile(_dcPath);
     }
 
     private void DeleteFile(string filePath)
