@@ -16,7 +16,7 @@ Public Class WindowMessageReceiver
         Me.notifyTarget = target
         InitializeComponent()
 
-        Me.Name = "RsLinkerWindowEventReceiver"
+        Me.Name = WINDOWRECEIVERNAME
     End Sub
 
 
@@ -31,7 +31,7 @@ Public Class WindowMessageReceiver
                 ' In the case of XP message, cds.lpData is a string... 
                 '  and cds.cbData contains the number of bytes of this string.
                 Dim message As String = ReadCopyDataString(cds)
-                Dim thread As New System.Threading.Thread(AddressOf notifyTarget.NotifyFinished)
+                Dim thread As New Thread(AddressOf notifyTarget.NotifyFinished)
                 ' The apartment state must be set before Start.
                 thread.SetApartmentState(ApartmentState.STA)
 
@@ -54,7 +54,7 @@ Public Class WindowMessageReceiver
         ' cbData counts bytes, so it is divided by the platform char size to get characters. For
         ' example, 20 bytes with 2-byte chars gives 10 characters, and an odd trailing byte is
         ' dropped.
-        Dim length As Integer = CInt(cds.cbData \ Marshal.SystemDefaultCharSize)
+        Dim length As Integer = cds.cbData \ Marshal.SystemDefaultCharSize
         ' A null pointer or a size under one character yields an empty string, and the target is
         ' still notified.
         If cds.lpData = IntPtr.Zero OrElse length <= 0 Then Return String.Empty
