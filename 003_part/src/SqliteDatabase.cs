@@ -103,7 +103,7 @@ internal sealed class SqliteDatabase : DatabaseBase
         SQLiteCommand command = null;
         if (Open())
         {
-            command = new SQLiteCommand(sql, _connection);
+            command = new SQLiteCommand(sql.ToString(), _connection);
         }
         return command;
     }
