@@ -75,12 +75,10 @@ Public Class NamedPipeServer
     Public Sub StartNamePipe(ByVal sPipeName As String)
         m_sPipeName = sPipeName
         Dim dwFlags As Int32 = PIPE_ACCESS_DUPLEX Or FILE_FLAG_WRITE_THROUGH
-        Dim dwMaxInstances As Int32 = 6
+        Dim dwPipeMode As Int32 = PIPE_TYPE_MESSAGE Or PIPE_READMODE_MESSAGE Or PIPE_WAIT
         ' The argument order is open mode, pipe mode, instances, out buffer, in buffer,
-        ' timeout. The 6 sits in the pipe-mode slot and equals PIPE_TYPE_MESSAGE Or
-        ' PIPE_READMODE_MESSAGE with PIPE_WAIT. Then come 10 instances, 10000 and 2000 bytes,
-        ' and 10000 ms.
-        hPipe = CInt(CreateNamedPipe(NAME_PIPE_PREFIX & sPipeName, dwFlags, dwMaxInstances, 10, 10000, 2000, 10000, IntPtr.Zero))
+        ' timeout: 10 instances, 10000 and 2000 bytes, and 10000 ms.
+        hPipe = CInt(CreateNamedPipe(NAME_PIPE_PREFIX & sPipeName, dwFlags, dwPipeMode, 10, 10000, 2000, 10000, IntPtr.Zero))
 
 
     End Sub
