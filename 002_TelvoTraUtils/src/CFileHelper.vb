@@ -91,36 +91,35 @@ Public Class CFileHelper
     Public Function CompressFiles(ByVal sArchive As String, ByVal sFilenames() As String, ByVal sPassword As String) As Boolean
         Dim pData As ProgressData = New ProgressData()
         Dim bResult As Boolean = True
-        Dim bCancel As Boolean = False
         Dim enc As ASCIIEncoding = New ASCIIEncoding
-        Dim nFile As Integer = 0
-        Dim bOK As Boolean = False
+        Dim nFileCount As Integer = 0
+        Dim bCancel As Boolean = False
         Try
             ' Progress is counted in 4096-byte blocks. "/" is floating division rounded to
             ' Integer, so a 10000-byte file adds 2.
-            Dim lTotalBytes As Integer = 0
+            Dim nTotalBlocks As Integer = 0
             For Each sFilename As String In sFilenames
                 If (Not String.IsNullOrEmpty(sFilename)) Then
-                    nFile += 1
+                    nFileCount += 1
                     Dim fi As New FileInfo(sFilename)
-                    lTotalBytes += fi.Length / 4096
+                    nTotalBlocks += fi.Length / 4096
                 End If
             Next
-            pData.Maximum = lTotalBytes
+            pData.Maximum = nTotalBlocks
             Using fs As FileStream = File.Create(sArchive)
                 Using Compress As New GZipStream(fs, CompressionMode.Compress)
                     ' Empty entries are skipped here as they are below, so the count matches
                     ' the files written. Two files give "  2".
-                    Dim sNrOfFiles As String = String.Format("{0,3}", nFile)
+                    Dim sNrOfFiles As String = String.Format("{0,3}", nFileCount)
                     Compress.Write(enc.GetBytes(sNrOfFiles.ToCharArray()), 0, sNrOfFiles.Length)
 
                     For Each sFilename As String In sFilenames
                         If (Not String.IsNullOrEmpty(sFilename)) Then
-                            AddFileToArchive(sFilename, Compress, pData, bOK)
+                            AddFileToArchive(sFilename, Compress, pData, bCancel)
                         End If
-                        ' bOK receives a cancel set by a BackupProgess handler and stops
+                        ' bCancel receives a cancel set by a BackupProgess handler and stops
                         ' adding further files.
-                        If bOK Then
+                        If bCancel Then
                             bResult = False
                             Exit For
                         End If
@@ -149,16 +148,16 @@ Public Class CFileHelper
         Dim myMd5Algorithm As MD5 = MD5.Create()
         ' Right-aligned in 255 characters, so "a.tif" is written as 250 spaces followed by
         ' "a.tif". The reader trims the spaces again.
-        Dim sFilename1 As String = String.Format("{0,255}", Path.GetFileName(sFilename))
+        Dim sNameField As String = String.Format("{0,255}", Path.GetFileName(sFilename))
         ' Ohne Verzeichnis
-        Compress.Write(enc.GetBytes(sFilename1.ToCharArray()), 0, sFilename1.Length)
+        Compress.Write(enc.GetBytes(sNameField.ToCharArray()), 0, sNameField.Length)
         ' The size field is ten hex characters wide. For example, 5000 bytes is written as "
         ' 1388".
         If (sFilesize.Length > 10) Then
             Throw New Exception(String.Format("File: {0} is too big for backupping", sFilename))
         End If
-        Dim sFilesize1 As String = String.Format("{0,10}", sFilesize)
-        Compress.Write(enc.GetBytes(sFilesize1.ToCharArray()), 0, sFilesize1.Length)
+        Dim sSizeField As String = String.Format("{0,10}", sFilesize)
+        Compress.Write(enc.GetBytes(sSizeField.ToCharArray()), 0, sSizeField.Length)
         ' Write Filesize
         Using fs As FileStream = fi.OpenRead
             ' VB sizes arrays by upper bound, so this buffer holds 4097 bytes.
@@ -216,9 +215,9 @@ Public Class CFileHelper
                     ' Three bytes, matching the three-character count header.
                     Dim arrBuffer(2) As Byte
                     ReadFull(Decompress, arrBuffer, arrBuffer.Length)
-                    Dim sNrOfFiles As String = Convert.ToInt32(enc.GetString(arrBuffer).Trim())
+                    Dim nNrOfFiles As Integer = Convert.ToInt32(enc.GetString(arrBuffer).Trim())
                     Dim i As Integer
-                    For i = 0 To sNrOfFiles - 1
+                    For i = 0 To nNrOfFiles - 1
                         sFilename = ExtractFileFromArchive(sPrefix, Decompress, sOutFolder, pData, bCancel)
 
                         If (String.IsNullOrEmpty(sFilename) Or bCancel) Then
@@ -270,7 +269,6 @@ Public Class CFileHelper
         End If
         Using fs As FileStream = File.Create(sOutFile)
             Dim arrBuffer(4096) As Byte
-            Dim lRest As Long = nFilesize
             ' Steps through the size in 4097-byte chunks, so 5000 bytes are read as 4097 and
             ' then 903. A size of 0 makes one pass that reads nothing.
             For lCount As Long = 0 To nFilesize Step arrBuffer.Length
@@ -354,7 +352,7 @@ Public Class CFileHelper
         Dim retVal() As Byte = md5.ComputeHash(file)
         file.Close()
 
-        Return md5.Hash
+        Return retVal
     End Function
 
     Private Function SameHash(ByVal btHash1() As Byte, ByVal btHash2() As Byte) As Boolean
