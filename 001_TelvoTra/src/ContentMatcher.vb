@@ -36,12 +36,12 @@ Friend NotInheritable Class ContentMatcher
     ''' A rule condition's match: the term is a regular expression, matched ignoring case. An
     ''' invalid expression throws.
     ''' </summary>
-    Public Shared Function fov(ByVal sContent As String, ByVal sTerm As String) As Boolean
+    Public Shared Function MatchesPattern(ByVal sContent As String, ByVal sTerm As String) As Boolean
         Return Regex.IsMatch(sContent, sTerm, RegexOptions.IgnoreCase)
     End Function
 
     ''' <summary>A field without its surrounding double quotes; doubled quotes inside become one.</summary>
-    Public Shared Function fow(ByVal sField As String) As String
+    Public Shared Function UnquoteField(ByVal sField As String) As String
         Dim s As String = sField.Trim()
         If s.Length >= 2 AndAlso s.StartsWith("""") AndAlso s.EndsWith("""") Then
             s = s.Substring(1, s.Length - 2).Replace("""""", """")
@@ -50,9 +50,9 @@ Friend NotInheritable Class ContentMatcher
     End Function
 
     ''' <summary>A number field ("12.5", invariant culture); 0 when it holds no number.</summary>
-    Public Shared Function hhh(ByVal sField As String) As Double
+    Public Shared Function ParseNumber(ByVal sField As String) As Double
         Dim d As Double = 0
-        Double.TryParse(fow(sField), NumberStyles.Float, CultureInfo.InvariantCulture, d)
+        Double.TryParse(UnquoteField(sField), NumberStyles.Float, CultureInfo.InvariantCulture, d)
         Return d
     End Function
 End Class

@@ -80,8 +80,8 @@ Friend NotInheritable Class TextRunMerger
                     Dim strArray As String() = line.Split(sep, 12)
                     ' Lines that do not yield exactly 12 fields are skipped.
                     If Not (strArray.GetLength(0) <> 12) Then
-                        col0_ = ContentMatcher.fow(RestoreCommas(strArray(0)))
-                        col3_ = ContentMatcher.hhh(strArray(2))
+                        col0_ = ContentMatcher.UnquoteField(RestoreCommas(strArray(0)))
+                        col3_ = ContentMatcher.ParseNumber(strArray(2))
                         ' The record lookup runs only when the key differs from the last matched
                         ' key. Resetting col5_ forces fiw to run again for the new record.
                         If (Not col0_.Equals(col0x_)) Then
@@ -146,16 +146,16 @@ Friend NotInheritable Class TextRunMerger
                         AppLog2.Log.LogMessage(3, StringTable.fpr(1630940586), spaceWidth.ToString())
 
                         Dim txtLine As New TextRun
-                        txtLine.Left = ContentMatcher.hhh(strArray(3))
-                        txtLine.Top = ContentMatcher.hhh(strArray(8))
-                        txtLine.Width = ContentMatcher.hhh(strArray(5)) - ContentMatcher.hhh(strArray(3))
-                        txtLine.Height = ContentMatcher.hhh(strArray(10)) - ContentMatcher.hhh(strArray(4))
-                        txtLine.Text = ContentMatcher.fow(strArray(11).ToString())
+                        txtLine.Left = ContentMatcher.ParseNumber(strArray(3))
+                        txtLine.Top = ContentMatcher.ParseNumber(strArray(8))
+                        txtLine.Width = ContentMatcher.ParseNumber(strArray(5)) - ContentMatcher.ParseNumber(strArray(3))
+                        txtLine.Height = ContentMatcher.ParseNumber(strArray(10)) - ContentMatcher.ParseNumber(strArray(4))
+                        txtLine.Text = ContentMatcher.UnquoteField(strArray(11).ToString())
                         If (txtLine.Text.Length > 0) Then
                             If (txtLine.Height = 0) Then
                                 'some text height is zero.
                                 Dim f As Double = txtLine.Width / txtLine.Text.Length * 2
-                                txtLine.Height = -ContentMatcher.hhh(f.ToString())
+                                txtLine.Height = -ContentMatcher.ParseNumber(f.ToString())
                             End If
                             'check line
                             'if the coordination of y is inequality then new line

@@ -49,7 +49,7 @@ Public Class RulesMngr
         Dim isMatched As Boolean = False
         For Each condition As ProcessingRule.Condition In rule.Conditions
             Try
-                isMatched = ContentMatcher.fov(sContent, condition.Argument)
+                isMatched = ContentMatcher.MatchesPattern(sContent, condition.Argument)
                 If condition.Negate Then isMatched = Not isMatched
             Catch ex As Exception
                 ' A condition that could not be checked fails the rule.
