@@ -58,15 +58,15 @@ Friend NotInheritable Class TextRunMerger
         Dim runs As New List(Of TextRun)
 
         Dim sep As Char() = {","c}
-        Dim col0_ As String = String.Empty
-        Dim col0x_ As String = String.Empty
-        Dim col3_ As Double = 0.0
-        Dim col5_ As Double = 0.0
+        Dim fontName As String = String.Empty
+        Dim currentFontName As String = String.Empty
+        Dim textSize As Double = 0.0
+        Dim currentTextSize As Double = 0.0
         Dim k As Integer
-        Dim row_ As Integer = engine.fjl()
-        Dim tr_ As Integer = 0
-        Dim col0_tr_ As New List(Of Integer)
-        AppLog2.Log.LogMessage(2, StringTable.fpr(1630940327), row_.ToString())
+        Dim fontCount As Integer = engine.fjl()
+        Dim fontId As Integer = 0
+        Dim addedFontIds As New List(Of Integer)
+        AppLog2.Log.LogMessage(2, StringTable.fpr(1630940327), fontCount.ToString())
         Try
             For Each line As String In s.Split(New String() {StringTable.fpr(1630940243)}, StringSplitOptions.RemoveEmptyEntries)
                 AppLog2.Log.LogMessage(3, StringTable.fpr(1630940228), line)
@@ -80,64 +80,64 @@ Friend NotInheritable Class TextRunMerger
                     Dim strArray As String() = line.Split(sep, 12)
                     ' Lines that do not yield exactly 12 fields are skipped.
                     If Not (strArray.GetLength(0) <> 12) Then
-                        col0_ = ContentMatcher.UnquoteField(RestoreCommas(strArray(0)))
-                        col3_ = ContentMatcher.ParseNumber(strArray(2))
+                        fontName = ContentMatcher.UnquoteField(RestoreCommas(strArray(0)))
+                        textSize = ContentMatcher.ParseNumber(strArray(2))
                         ' The record lookup runs only when the key differs from the last matched
-                        ' key. Resetting col5_ forces fiw to run again for the new record.
-                        If (Not col0_.Equals(col0x_)) Then
-                            col5_ = 0.0 'reset y coordination
-                            tr_ = 0
-                            ' Only the row_ records counted before the loop are searched here.
-                            ' Records created during this call are searched from col0_tr_ below.
-                            For k = 1 To row_
-                                tr_ = engine.fka(k)
-                                engine.fml(tr_)
-                                If col0_.Equals(engine.hdf()) Then
-                                    col0x_ = col0_
+                        ' key. Resetting currentTextSize forces fiw to run again for the new record.
+                        If (Not fontName.Equals(currentFontName)) Then
+                            currentTextSize = 0.0 'reset y coordination
+                            fontId = 0
+                            ' Only the fontCount records counted before the loop are searched here.
+                            ' Records created during this call are searched from addedFontIds below.
+                            For k = 1 To fontCount
+                                fontId = engine.fka(k)
+                                engine.fml(fontId)
+                                If fontName.Equals(engine.hdf()) Then
+                                    currentFontName = fontName
                                     Exit For
                                 End If
-                                tr_ = 0
+                                fontId = 0
                             Next
                         End If
 
-                        If tr_ = 0 Then
-                            For k = 0 To col0_tr_.Count - 1
-                                tr_ = col0_tr_(k)
-                                If engine.fml(tr_) = 0 Then
+                        If fontId = 0 Then
+                            For k = 0 To addedFontIds.Count - 1
+                                fontId = addedFontIds(k)
+                                If engine.fml(fontId) = 0 Then
                                     AppLog2.Log.LogMessage(1, StringTable.fpr(1631013787))
                                 Else
-                                    AppLog2.Log.LogMessage(3, StringTable.fpr(1631013816), tr_.ToString())
+                                    AppLog2.Log.LogMessage(3, StringTable.fpr(1631013816), fontId.ToString())
                                 End If
 
-                                If col0_.Equals(engine.hdf()) Then
-                                    col0x_ = col0_
+                                If fontName.Equals(engine.hdf()) Then
+                                    currentFontName = fontName
                                     Exit For
                                 End If
-                                tr_ = 0
+                                fontId = 0
                             Next
 
-                            ' If fiq returns 0 or less, tr_ stays 0 and col0x_ is not updated, so
+                            ' If fiq returns 0 or less, fontId stays 0 and currentFontName is not updated, so
                             ' the next line with this key searches again.
-                            If (tr_ = 0) Then
-                                AppLog2.Log.LogMessage(1, StringTable.fpr(1630940171), col0_, col0x_)
-                                tr_ = engine.fiq(col0_, 0)
-                                If tr_ > 0 Then
-                                    AppLog2.Log.LogMessage(2, StringTable.fpr(1630940623), col0_)
-                                    col0_tr_.Add(tr_)
-                                    engine.fml(tr_)
-                                    col0x_ = col0_
+                            If (fontId = 0) Then
+                                AppLog2.Log.LogMessage(1, StringTable.fpr(1630940171), fontName, currentFontName)
+                                fontId = engine.fiq(fontName, 0)
+                                If fontId > 0 Then
+                                    AppLog2.Log.LogMessage(2, StringTable.fpr(1630940623), fontName)
+                                    addedFontIds.Add(fontId)
+                                    engine.fml(fontId)
+                                    currentFontName = fontName
                                 Else
-                                    AppLog2.Log.LogMessage(1, StringTable.fpr(1630940642), col0_)
+                                    AppLog2.Log.LogMessage(1, StringTable.fpr(1630940642), fontName)
                                 End If
                             End If
                         End If
 
                         ' fiw is called only when the value from field 2 changes.
-                        If Not (col3_ = col5_) Then
-                            If (engine.fiw(col3_) = 0) Then
+                        If Not (textSize = currentTextSize) Then
+                            If (engine.fiw(textSize) = 0) Then
                                 AppLog2.Log.LogMessage(1, StringTable.fpr(1630940546))
                             End If
-                            col5_ = col3_
+                            currentTextSize = textSize
                         End If
 
                         ' For example, a width of 10.6 floors to 10, which gives a spaceWidth of
@@ -150,7 +150,7 @@ Friend NotInheritable Class TextRunMerger
                         txtLine.Top = ContentMatcher.ParseNumber(strArray(8))
                         txtLine.Width = ContentMatcher.ParseNumber(strArray(5)) - ContentMatcher.ParseNumber(strArray(3))
                         txtLine.Height = ContentMatcher.ParseNumber(strArray(10)) - ContentMatcher.ParseNumber(strArray(4))
-                        txtLine.Text = ContentMatcher.UnquoteField(strArray(11).ToString())
+                        txtLine.Text = ContentMatcher.UnquoteField(strArray(11))
                         If (txtLine.Text.Length > 0) Then
                             If (txtLine.Height = 0) Then
                                 'some text height is zero.
@@ -181,12 +181,12 @@ Friend NotInheritable Class TextRunMerger
                             Else
                                 ' TextRun is a Structure, so the changed copy must be written back
                                 ' into the list.
-                                Dim text_ As TextRun = runs(runCount - 1)
+                                Dim lastRun As TextRun = runs(runCount - 1)
                                 'add text to old string
-                                text_.Width = (txtLine.Left + txtLine.Width - text_.Left)
-                                text_.Height = (Math.Max(txtLine.Height, text_.Height))
-                                text_.Text = text_.Text & txtLine.Text
-                                runs(runCount - 1) = text_
+                                lastRun.Width = (txtLine.Left + txtLine.Width - lastRun.Left)
+                                lastRun.Height = (Math.Max(txtLine.Height, lastRun.Height))
+                                lastRun.Text = lastRun.Text & txtLine.Text
+                                runs(runCount - 1) = lastRun
                             End If
                         End If
                     End If
@@ -194,8 +194,8 @@ Friend NotInheritable Class TextRunMerger
             Next
             'get arrange text.
             s = String.Empty
-            For Each item_ As TextRun In runs
-                s = s & String.Format(StringTable.fpr(1630940487), item_.Left, item_.Top, item_.Width, item_.Height, item_.Text, StringTable.fpr(1630940243))
+            For Each run As TextRun In runs
+                s = s & String.Format(StringTable.fpr(1630940487), run.Left, run.Top, run.Width, run.Height, run.Text, StringTable.fpr(1630940243))
             Next
         Catch E As Exception
             ' The exception is logged, and neither the input nor a partial result is returned.
