@@ -130,7 +130,7 @@ Friend NotInheritable Class OCRContent
                         Dim iLen As Integer = sr.ReadInt16
 
                         info.SetBounds(New Rectangle(sr.ReadInt16, sr.ReadInt16, sr.ReadInt16, sr.ReadInt16))
-                        info.SetOffset(Convert.ToInt32(offset - 1))
+                        info.SetOffset(offset - 1)
                         info.SetText(sText.Substring(offset - 1, iLen))
 
                         m_words.Add(info)
@@ -157,20 +157,20 @@ Friend NotInheritable Class OCRContent
         m_sText = String.Empty
         m_btRawCoordinateInfo = New Byte() {}
 
-        Dim nmixTemp As String() = sText.Split(New String() {ContentMatcher.DATASTREAM_LINEBREAK_AS_STRING}, StringSplitOptions.RemoveEmptyEntries)
+        Dim records As String() = sText.Split(New String() {ContentMatcher.DATASTREAM_LINEBREAK_AS_STRING}, StringSplitOptions.RemoveEmptyEntries)
 
 
-        For Each item As String In nmixTemp
+        For Each item As String In records
             Dim sRecordedWord As String = ContentMatcher.GetRecordedWord(item)
             Dim sCoordinates() As String = sRecordedWord.Split(New String() {ContentMatcher.RECORDING_SPLITTER}, 12, StringSplitOptions.None)
             Dim addToWordTable As New WordInfo
             addToWordTable.SetOffset(m_sText.Length)
             addToWordTable.SetText(sCoordinates(4))
             m_sText += (addToWordTable.GetText() & ContentMatcher.WORD_SPLITTER)
-            addToWordTable.SetBounds(New Rectangle(Convert.ToInt32(ContentMatcher.Dehexify(sCoordinates(0))), _
-                                                   Convert.ToInt32(ContentMatcher.Dehexify(sCoordinates(1))), _
-                                                   Convert.ToInt32(ContentMatcher.Dehexify(sCoordinates(2))), _
-                                                   Convert.ToInt32(ContentMatcher.Dehexify(sCoordinates(3)))))
+            addToWordTable.SetBounds(New Rectangle(ContentMatcher.Dehexify(sCoordinates(0)), _
+                                                   ContentMatcher.Dehexify(sCoordinates(1)), _
+                                                   ContentMatcher.Dehexify(sCoordinates(2)), _
+                                                   ContentMatcher.Dehexify(sCoordinates(3))))
             m_words.Add(addToWordTable)
         Next
 
@@ -391,7 +391,7 @@ Friend NotInheritable Class OCRContent
 
             If bUnzip Then
                 Using zfs As New IO.Compression.GZipStream(fs, IO.Compression.CompressionMode.Decompress)
-                    ret = New OCRContent(DirectCast(zfs, IO.Stream))
+                    ret = New OCRContent(zfs)
                 End Using
             Else
                 ret = New OCRContent(fs)

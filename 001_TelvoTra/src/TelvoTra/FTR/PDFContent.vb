@@ -13,7 +13,7 @@ Friend NotInheritable Class PDFContent
             ' Disposing the gzip stream also closes s, so the caller's stream is unusable after a
             ' zipped load.
             Using zfs As New IO.Compression.GZipStream(s, CompressionMode.Decompress)
-                Load(DirectCast(zfs, IO.Stream))
+                Load(zfs)
             End Using
         Else
             Load(s)
@@ -59,7 +59,7 @@ Friend NotInheritable Class PDFContent
     Friend Sub SaveToStream(ByVal s As System.IO.Stream, ByVal zip As Boolean)
         If zip Then
             Using zfs As New IO.Compression.GZipStream(s, CompressionMode.Compress)
-                Save(DirectCast(zfs, IO.Stream))
+                Save(zfs)
                 zfs.Close()
             End Using
         Else
