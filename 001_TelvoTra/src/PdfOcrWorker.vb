@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class PdfOcrWorker
     Private PDFOuputFileName As String = String.Empty
     Private m_iDocumentID As Integer = -1
     Private m_iBasicSkipPagesNum As Integer = -1
-    Private mCDU As PdfContentAnalyzer
+    Private contentAnalyzer As PdfContentAnalyzer
     'Deserialized content and PDF info
     Private m_DeSerializedContent As TelvoTra.FTR.PDFContent
     'An operation that can be invoked on a particular SynchronizationContext.
@@ -65,7 +65,7 @@ Partial Friend NotInheritable Class PdfOcrWorker
             ' Assigned first because the Catch block logs through it; Me is needed because the
             ' parameter shadows the field.
             Me.AppLog = AppLog
-            mCDU = New PdfContentAnalyzer()
+            contentAnalyzer = New PdfContentAnalyzer()
             Dim LicenseFile As String = StringTable.fpr(1630937808)
             encManager = New NativeApi.LibrarySession(LicenseFile)
             ' Only a result of exactly 1 counts as valid; otherwise the licence file path is
