@@ -7,7 +7,7 @@ Namespace MVCOM
 ''' UseMAPIIfPossible each have a getter and a setter, so each takes two slots. Adding members
 ''' anywhere but the end shifts every later call.
 ''' </summary>
-<ComImport(), TypeLibType(CShort(4160)), Guid("F0B984BD-0ED2-4613-B873-396DB3E4B91C")> _
+<ComImport(), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable), Guid("F0B984BD-0ED2-4613-B873-396DB3E4B91C")> _
 Public Interface ILibrary
     '[id(1), helpstring("Need to Verify one time")]
     <MethodImpl(MethodImplOptions.InternalCall), DispId(1)> _

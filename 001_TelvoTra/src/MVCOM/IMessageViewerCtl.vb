@@ -7,7 +7,7 @@ Namespace MVCOM
 ''' declaration order. Members must keep the type library's order and signatures; DispId 9 is absent
 ''' here, and inserting or reordering members misroutes calls.
 ''' </summary>
-<ComImport(), TypeLibType(CShort(4160)), Guid("5866DB0B-089C-4654-8F97-A18E78EB92CA")> _
+<ComImport(), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable), Guid("5866DB0B-089C-4654-8F97-A18E78EB92CA")> _
 Public Interface IMessageViewerCtl
     '[dispid(0x00000001), helpstring("Active MailItem")]
     <DispId(1)> _

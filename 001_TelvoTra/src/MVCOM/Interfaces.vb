@@ -9,7 +9,7 @@ Namespace MVCOM
 ''' their accepted kinds are decided by the library. GetBodyProp passes Type by reference, so the
 ''' caller's value may change after the call.
 ''' </summary>
-<ComImport(), TypeLibType(CShort(4160)), Guid("E535AEC5-0DC2-4320-8E60-8409E56106BB")> _
+<ComImport(), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable), Guid("E535AEC5-0DC2-4320-8E60-8409E56106BB")> _
 Public Interface IMailItem
     '[dispid(1), helpstring("Full path to opened MSG file")]
     <DispId(1)> _
@@ -114,7 +114,7 @@ End Interface
 
 ' ======================== MailProperties_COM ===================
 
-<ComImport(), Guid("10A7A66D-666E-46F4-BC06-70FCCA5E2F1A"), TypeLibType(CShort(4160))> _
+<ComImport(), Guid("10A7A66D-666E-46F4-BC06-70FCCA5E2F1A"), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable)> _
 Public Interface IMailProperties
     Inherits IEnumerable
 
@@ -145,7 +145,7 @@ End Interface
 ''' chooses. ToString is a COM method at DispId 8, so through this interface it does not fall back
 ''' to Object.ToString.
 ''' </summary>
-<ComImport(), Guid("DC59142F-87F6-4192-9164-04C2DC6D206D"), TypeLibType(CShort(4160))> _
+<ComImport(), Guid("DC59142F-87F6-4192-9164-04C2DC6D206D"), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable)> _
 Public Interface IMailProperty
     '[dispid(1), helpstring("property Id")]
     <DispId(1)> _
@@ -184,7 +184,7 @@ End Interface
 ''' AddressType is returned as a plain Integer; its meanings are defined by the library, not here.
 ''' ToString shadows Object.ToString and runs the library's own formatting.
 ''' </summary>
-<ComImport(), Guid("3682A96B-FEF7-4F43-9B9C-AB4C96EA2E6F"), TypeLibType(CShort(4160))> _
+<ComImport(), Guid("3682A96B-FEF7-4F43-9B9C-AB4C96EA2E6F"), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable)> _
 Public Interface IRecipientItem
     '[dispid(1), helpstring("property Name")]
     <DispId(1)> _
@@ -207,7 +207,7 @@ End Interface
 ''' Item is DispId 1 and Count is DispId 2, the reverse of IMailProperties. Do not copy member order
 ''' between the two interfaces, because each must follow its own type library entry.
 ''' </summary>
-<ComImport(), TypeLibType(CShort(4160)), Guid("8203E32F-791D-48FB-BD1F-C205D0764791")> _
+<ComImport(), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable), Guid("8203E32F-791D-48FB-BD1F-C205D0764791")> _
 Public Interface IRecipients
     Inherits IEnumerable
 
@@ -236,7 +236,7 @@ End Interface
 ''' declaration order, so CountDir and HasSubfolders must stay last. Read and ReadHeader both draw
 ''' from the queue that AddFile fills and Clear empties.
 ''' </summary>
-<ComImport(), Guid("D1315A76-FE59-44F6-A11D-1E06EA1F7361"), TypeLibType(CShort(4160))> _
+<ComImport(), Guid("D1315A76-FE59-44F6-A11D-1E06EA1F7361"), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable)> _
 Public Interface IBroker
     '[id(1), helpstring("Clear FileQueue")]
     <MethodImpl(MethodImplOptions.InternalCall), DispId(1)> _

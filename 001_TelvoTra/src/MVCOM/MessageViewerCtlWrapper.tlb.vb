@@ -4,7 +4,7 @@ Namespace MVCOM
 ''' The GUID must match the registered control. DispIds 2 and 9 are unused; leave the gaps, because
 ''' late-bound calls dispatch by these numbers.
 ''' </summary>
-<ComImport(), Guid("77AA5070-7FF3-429A-80EE-526F1606BC58"), ClassInterface(ClassInterfaceType.None), TypeLibType(34S)> _
+<ComImport(), Guid("77AA5070-7FF3-429A-80EE-526F1606BC58"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate Or TypeLibTypeFlags.FControl)> _
 Public Class MessageViewerCtlClass
     Implements IMessageViewerCtl, MessageViewerCtl
     ' Properties

@@ -4,7 +4,7 @@ Namespace MVCOM
 ''' No InterfaceType is given, so the interface defaults to dual and the declaration order fixes the
 ''' vtable slots; keep members in this order.
 ''' </summary>
-<ComImport(), Guid("FD678353-89C5-4C8B-8A02-FAAF2F70C905"), TypeLibType(4160S)> _
+<ComImport(), Guid("FD678353-89C5-4C8B-8A02-FAAF2F70C905"), TypeLibType(TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable)> _
 Public Interface ISQLiteMailSelector
     ' Methods
     <DispId(1)> Sub AddFile(<[In](), MarshalAs(UnmanagedType.BStr)> ByVal FileName As String)
