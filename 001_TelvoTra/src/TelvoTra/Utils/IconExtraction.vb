@@ -45,7 +45,7 @@ Public Class IconExtraction
     End Function
 
     Public Shared Function GetAssociatedIcon(ByVal sFileName As String, ByVal bTryRegistryAssociation As Boolean, ByVal iconType As API.IconTypes) As System.Drawing.Image
-        Dim pIcon As System.Drawing.Image = Nothing
+        Dim associatedIcon As System.Drawing.Image = Nothing
 
         If File.Exists(sFileName) Then
 
@@ -83,7 +83,7 @@ Public Class IconExtraction
                                     nRet = API.ExtractIconEx(sFileIconLocation, nIconIndex, icons, Nothing, 1)
                                 End If
                                 If nRet = 1 AndAlso Not icons(0).Equals(IntPtr.Zero) Then
-                                    pIcon = ConvertToPngFixForTransparency(icons(0))
+                                    associatedIcon = ConvertToPngFixForTransparency(icons(0))
                                 End If
                                 If Not icons(0).Equals(IntPtr.Zero) Then API.DestroyIcon(icons(0))
                             End If
@@ -95,7 +95,7 @@ Public Class IconExtraction
             End If
 
             'get standard icon if not already extracted
-            If pIcon Is Nothing Then
+            If associatedIcon Is Nothing Then
 
                 Dim shinfo As New API.SHFILEINFO()
                 shinfo.szDisplayName = New String(ChrW(0), 260)
@@ -107,7 +107,7 @@ Public Class IconExtraction
                     retIcon = API.SHGetFileInfo(sFileName, 0, shinfo, System.Runtime.InteropServices.Marshal.SizeOf(shinfo), API.SHGFI_ICON Or API.SHGFI_LARGEICON)
                 End If
                 If Not shinfo.hIcon.Equals(IntPtr.Zero) Then
-                    pIcon = ConvertToPngFixForTransparency(shinfo.hIcon)
+                    associatedIcon = ConvertToPngFixForTransparency(shinfo.hIcon)
                     API.DestroyIcon(shinfo.hIcon)
                 End If
 
@@ -115,11 +115,11 @@ Public Class IconExtraction
 
         End If 'file exists
 
-        If pIcon Is Nothing Then
-            pIcon = ExtractIconFromFile("shell32.dll", 0, iconType)
+        If associatedIcon Is Nothing Then
+            associatedIcon = ExtractIconFromFile("shell32.dll", 0, iconType)
         End If
 
-        Return pIcon
+        Return associatedIcon
     End Function
 
     Public Shared Function GetIconCount(ByVal sFileName As String) As Integer
