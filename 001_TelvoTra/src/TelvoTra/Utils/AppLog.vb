@@ -22,9 +22,5 @@ Public Class AppLog
     Public Shared Function GetLogFilePath(ByVal sFileName As String) As String
         Return System.IO.Path.Combine(GetLogFilePathDirectory(), sFileName)
     End Function
-
-    Public Shared Function hks(ByVal sFileName As String) As String
-        Return GetLogFilePath(sFileName)
-    End Function
 End Class
 End Namespace
