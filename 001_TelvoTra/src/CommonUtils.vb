@@ -7,7 +7,7 @@ Public Class CommonUtils
 
 
     Public Shared Function UniqueFileName(ByVal sFileName As String, ByVal bIncreaseExistingPostFix As Boolean) As String
-        Return FileNameHelper.foq(sFileName, bIncreaseExistingPostFix)
+        Return FileNameHelper.GetFreeFileName(sFileName, bIncreaseExistingPostFix)
     End Function
 
     Public Shared Function UniqueFileName(ByVal sFileName As String) As String
@@ -16,19 +16,19 @@ Public Class CommonUtils
     End Function
 
     Public Shared Function UniqueDirectoryName(ByVal sDirectoryName As String) As String
-        Return FileNameHelper.fot(sDirectoryName)
+        Return FileNameHelper.GetUniqueDirectoryName(sDirectoryName)
     End Function
 
     Public Shared Function ValidateFileName(ByVal sFileName As String) As String
-        Return FileNameHelper.fou(sFileName)
+        Return FileNameHelper.SanitizeFileName(sFileName)
     End Function
 
     Public Shared Function TryDelete(ByVal sFileName As String) As Boolean
-        Return FileNameHelper.hhf(sFileName)
+        Return FileNameHelper.TryDeleteFile(sFileName)
     End Function
 
     Public Shared Function GetTempFileName(ByVal sDirectoryName As String, ByVal sPrefix As String, ByVal sPostfix As String) As String
-        Return FileNameHelper.foq(sDirectoryName, sPrefix, sPostfix)
+        Return FileNameHelper.GetUniqueFileName(sDirectoryName, sPrefix, sPostfix)
     End Function
 
     Public Shared Function IsoDateToDate(ByVal sIsoDate As String) As Date

@@ -21,7 +21,7 @@ Friend NotInheritable Class FileNameHelper
     End Function
 
     Public Shared Sub SafeDeleteFile(ByVal sFile As String)
-        hhf(sFile)
+        TryDeleteFile(sFile)
     End Sub
 
     ''' <summary>
@@ -29,7 +29,7 @@ Friend NotInheritable Class FileNameHelper
     ''' bIncreaseExistingPostFix a number the name already carries counts on instead of a second
     ''' number being added.
     ''' </summary>
-    Public Shared Function foq(ByVal sFileName As String, ByVal bIncreaseExistingPostFix As Boolean) As String
+    Public Shared Function GetFreeFileName(ByVal sFileName As String, ByVal bIncreaseExistingPostFix As Boolean) As String
         If bIncreaseExistingPostFix AndAlso File.Exists(sFileName) Then
             Dim sFormat As String = StringTable.GetString(1630969291)
             Dim m As Match = Regex.Match(Path.GetFileNameWithoutExtension(sFileName), "^(.*)" & Regex.Escape(sFormat).Replace("\{0}", "(\d+)") & "$")
@@ -46,26 +46,22 @@ Friend NotInheritable Class FileNameHelper
         Return CFileHelper.GetUniqueFileName(sFileName)
     End Function
 
-    Public Shared Function fot(ByVal sDirectoryName As String) As String
+    Public Shared Function GetUniqueDirectoryName(ByVal sDirectoryName As String) As String
         Return CFileHelper.GetUniqueDirectoryName(sDirectoryName)
     End Function
 
     ''' <summary>Replaces each character a file name can't hold with "_".</summary>
-    Public Shared Function fou(ByVal sFileName As String) As String
+    Public Shared Function SanitizeFileName(ByVal sFileName As String) As String
         Return CFileHelper.SanitizeFileName(sFileName, "_")
     End Function
 
     ''' <summary>True when the file is gone afterwards; never throws.</summary>
-    Public Shared Function hhf(ByVal sFileName As String) As Boolean
+    Public Shared Function TryDeleteFile(ByVal sFileName As String) As Boolean
         Try
             If File.Exists(sFileName) Then File.Delete(sFileName)
             Return Not File.Exists(sFileName)
         Catch ex As Exception
             Return False
         End Try
-    End Function
-
-    Public Shared Function foq(ByVal sDirectoryName As String, ByVal sPrefix As String, ByVal sPostfix As String) As String
-        Return GetUniqueFileName(sDirectoryName, sPrefix, sPostfix)
     End Function
 End Class
