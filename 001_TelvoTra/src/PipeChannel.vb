@@ -75,13 +75,13 @@ Friend NotInheritable Class PipeClient
     Public Event CallbackReceived As MessageHandler
 
     ''' <summary>
-    ''' Returns the pipe name set by SendMessage, not a received message, and is empty before SendMessage.
+    ''' Returns the pipe name set by OpenPipe, not a received message, and is empty before OpenPipe.
     ''' </summary>
-    Public Function GetLastMessage() As String
+    Public Function GetPipeName() As String
         Return serverPipeName
     End Function
 
-    Friend Sub SendMessage(ByVal pipeName As String)
+    Friend Sub OpenPipe(ByVal pipeName As String)
         AppLog2.Log.LogMessage(2, Language.logServerStart, pipeName, Thread.CurrentThread.Priority.ToString)
         serverPipeName = pipeName
 
@@ -90,7 +90,7 @@ Friend NotInheritable Class PipeClient
     End Sub
 
     ''' <summary>
-    ''' SendMessage must run first so pipeHandle is set. This returns at once while the loop runs on a
+    ''' OpenPipe must run first so pipeHandle is set. This returns at once while the loop runs on a
     ''' pool thread.
     ''' </summary>
     Friend Sub StartListening()

@@ -1,11 +1,11 @@
 ''' <summary>
 ''' The commands of the pipe protocol between the classifier client (RsInteropClassifier) and the
 ''' classifier service. A command that ends in ";" is followed by its arguments, separated by
-''' commas. CHECK_NAMED_PIPE_SERVER_EXISTS is the name of the client's own pipe, on which the
+''' commas. CLIENT_NAMED_PIPE_NAME is the name of the client's own pipe, on which the
 ''' service calls back with "result;..." and "percentagedone;...".
 ''' </summary>
 Public NotInheritable Class PipeEvents
-    Public Const CHECK_NAMED_PIPE_SERVER_EXISTS As String = "classifierclient"
+    Public Const CLIENT_NAMED_PIPE_NAME As String = "classifierclient"
     Public Const CONNECT As String = "connect"
     Public Const DISCONNECT As String = "disconnect"
     Public Const RENAME_DB As String = "renamedb;"

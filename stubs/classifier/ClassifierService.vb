@@ -4,7 +4,7 @@ Imports NClassifier.Bayesian
 
 ' STAND-IN: the classifier service, an outside program. It serves the pipe "classifier" with the
 ' PipeEvents protocol through part 001's own PipeClient (on the kernel32 pipe stand-in) and calls
-' the client back on its pipe (PipeEvents.CHECK_NAMED_PIPE_SERVER_EXISTS). Its word store is
+' the client back on its pipe (PipeEvents.CLIENT_NAMED_PIPE_NAME). Its word store is
 ' part 001's CachedDataSource on an SQLite file. Only page ids reach it, not page text, so a page
 ' is taught as the word "page<id>" in its category (a folder id), and classifying a page lists the
 ' classifiable categories (in the groupset, unless it is "*" or empty) that were taught that
@@ -28,7 +28,7 @@ Public Class ClassifierService
 
     Public Sub Start()
         AddHandler m_pipe.CallbackReceived, AddressOf OnCommand
-        m_pipe.SendMessage(TelvoTra.RsInterop.RsInteropClassifier.CLASSIFIER_NAMED_PIPE_NAME)
+        m_pipe.OpenPipe(TelvoTra.RsInterop.RsInteropClassifier.CLASSIFIER_NAMED_PIPE_NAME)
         m_pipe.StartListening()
     End Sub
 
@@ -126,7 +126,7 @@ Public Class ClassifierService
             End If
             Thread.Sleep(STEP_MILLISECONDS)
             m_nPercentage = (i + 1) * 100 \ categories.Count
-            PipeClient.SendAndReceive(PipeEvents.CHECK_NAMED_PIPE_SERVER_EXISTS, My.Resources.PERCENTAGE_DONE & ";" & m_nPercentage)
+            PipeClient.SendAndReceive(PipeEvents.CLIENT_NAMED_PIPE_NAME, My.Resources.PERCENTAGE_DONE & ";" & m_nPercentage)
         Next
         ' The service is idle again before the result goes out, so the client may classify next.
         m_bClassifying = False
@@ -134,7 +134,7 @@ Public Class ClassifierService
             scores.Sort(Function(a, b) If(b.Key <> a.Key, b.Key.CompareTo(a.Key), a.Value.CompareTo(b.Value)))
             Dim sResult As String = String.Join(",", scores.ConvertAll(Function(s) s.Value.ToString()).ToArray())
             m_nPercentage = 100
-            PipeClient.SendAndReceive(PipeEvents.CHECK_NAMED_PIPE_SERVER_EXISTS, My.Resources.COMMAND_RESULT & ";" & sResult)
+            PipeClient.SendAndReceive(PipeEvents.CLIENT_NAMED_PIPE_NAME, My.Resources.COMMAND_RESULT & ";" & sResult)
         End If
     End Sub
 End Class

@@ -41,11 +41,11 @@ Namespace TelvoTra.RsInterop
 
                 ' An empty reply means no listener answered the probe, so this instance starts its
                 ' own. Otherwise m_namedPipeServer stays Nothing and the running listener is used.
-                Dim sResult As String = PipeClient.SendAndReceive(PipeEvents.CHECK_NAMED_PIPE_SERVER_EXISTS, My.Resources.CLEANUP_SERIALS)
+                Dim sResult As String = PipeClient.SendAndReceive(PipeEvents.CLIENT_NAMED_PIPE_NAME, My.Resources.CLEANUP_SERIALS)
 
                 If (sResult.Trim.Length = 0) Then
                     Me.m_namedPipeServer = New PipeClient
-                    m_namedPipeServer.SendMessage(PipeEvents.CHECK_NAMED_PIPE_SERVER_EXISTS)
+                    m_namedPipeServer.OpenPipe(PipeEvents.CLIENT_NAMED_PIPE_NAME)
                     m_namedPipeServer.StartListening()
                 Else
                     Log.LogMessage(1, "Named Pipe Server already running.")
