@@ -163,7 +163,7 @@ Namespace NClassifier.Bayesian
 
                 ' The table is created only when the schema lists no table by this name. An
                 ' existing table is never altered.
-                Dim rows As DataRow() = DirectCast(conn, Data.SQLite.SQLiteConnection).GetSchema("Tables").Select("TABLE_NAME='" & tableName & "'")
+                Dim rows As DataRow() = conn.GetSchema("Tables").Select("TABLE_NAME='" & tableName & "'")
 
                 If rows Is Nothing OrElse rows.Length = 0 Then
                     logger.Log(2, "Cache table {0} not found... creating it.", tableName)
@@ -200,7 +200,7 @@ Namespace NClassifier.Bayesian
                 conn = connectionManager.GetConnection
                 Dim cmd As Data.SQLite.SQLiteCommand = Nothing
 
-                Dim rows As DataRow() = DirectCast(conn, Data.SQLite.SQLiteConnection).GetSchema("Tables").Select("TABLE_NAME='NClassifier_WordCount_Cache'")
+                Dim rows As DataRow() = conn.GetSchema("Tables").Select("TABLE_NAME='NClassifier_WordCount_Cache'")
 
                 If rows Is Nothing OrElse rows.Length = 0 Then
                     logger.Log(2, "Count cache table not found... creating it.")
@@ -373,8 +373,7 @@ Namespace NClassifier.Bayesian
         ''' {1, 0} after one AddMatch.
         ''' </summary>
         Private Function LookupCounts(ByVal category As Integer, ByVal word As String) As Long()
-            Dim counts As Long() = New Long(1) {}
-            Dim returnCounts As Long() = counts
+            Dim returnCounts As Long() = New Long(1) {}
 
             If wordProbabilities.ContainsKey(category) Then
                 Dim categoryHash As Hashtable = DirectCast(wordProbabilities(category), Hashtable)
@@ -534,10 +533,10 @@ Namespace NClassifier.Bayesian
                     wordInsertCommand.Prepare()
                 End If
 
-                DirectCast(wordInsertCommand.Parameters("@word"), Data.SQLite.SQLiteParameter).Value = word
-                DirectCast(wordInsertCommand.Parameters("@category"), Data.SQLite.SQLiteParameter).Value = category
-                DirectCast(wordInsertCommand.Parameters("@matchCount"), Data.SQLite.SQLiteParameter).Value = counts(0)
-                DirectCast(wordInsertCommand.Parameters("@nonMatchCount"), Data.SQLite.SQLiteParameter).Value = counts(1)
+                wordInsertCommand.Parameters("@word").Value = word
+                wordInsertCommand.Parameters("@category").Value = category
+                wordInsertCommand.Parameters("@matchCount").Value = counts(0)
+                wordInsertCommand.Parameters("@nonMatchCount").Value = counts(1)
                 wordInsertCommand.Transaction = DirectCast(transaction, Data.SQLite.SQLiteTransaction)
                 wordInsertCommand.ExecuteNonQuery()
 
@@ -564,8 +563,8 @@ Namespace NClassifier.Bayesian
                 updateCheckCommand.Parameters.Add(New Data.SQLite.SQLiteParameter("@category"))
                 updateCheckCommand.Prepare()
             End If
-            DirectCast(updateCheckCommand.Parameters("@word"), Data.SQLite.SQLiteParameter).Value = word
-            DirectCast(updateCheckCommand.Parameters("@category"), Data.SQLite.SQLiteParameter).Value = category
+            updateCheckCommand.Parameters("@word").Value = word
+            updateCheckCommand.Parameters("@category").Value = category
             Return updateCheckCommand
         End Function
 
@@ -583,10 +582,10 @@ Namespace NClassifier.Bayesian
                 wordUpdateCommand.Parameters.Add(New Data.SQLite.SQLiteParameter("@nonMatchCount"))
                 wordUpdateCommand.Prepare()
             End If
-            DirectCast(wordUpdateCommand.Parameters("@word"), Data.SQLite.SQLiteParameter).Value = word
-            DirectCast(wordUpdateCommand.Parameters("@category"), Data.SQLite.SQLiteParameter).Value = category
-            DirectCast(wordUpdateCommand.Parameters("@matchCount"), Data.SQLite.SQLiteParameter).Value = counts(0)
-            DirectCast(wordUpdateCommand.Parameters("@nonMatchCount"), Data.SQLite.SQLiteParameter).Value = counts(1)
+            wordUpdateCommand.Parameters("@word").Value = word
+            wordUpdateCommand.Parameters("@category").Value = category
+            wordUpdateCommand.Parameters("@matchCount").Value = counts(0)
+            wordUpdateCommand.Parameters("@nonMatchCount").Value = counts(1)
             wordUpdateCommand.Transaction = DirectCast(transaction, Data.SQLite.SQLiteTransaction)
             wordUpdateCommand.ExecuteNonQuery()
         End Sub

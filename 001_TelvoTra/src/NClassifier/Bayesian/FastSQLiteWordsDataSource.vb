@@ -157,7 +157,7 @@ Public Class FastSQLiteWordsDataSource
     ''' Get counts about the number of times an item has been marked
     ''' in various folders.
     ''' </summary>
-    ''' <param name="m_sClassifyConnectionString">
+    ''' <param name="sClassifyConnectionString">
     ''' Connection string to classifier db
     ''' </param>
     ''' <param name="sGroupset"> 
@@ -166,7 +166,7 @@ Public Class FastSQLiteWordsDataSource
     ''' to be classified.</param>
     ''' <param name="bIsExpert"> Set to true for global classifying.
     ''' </param>
-    Public Function GetCategoriesReader(ByVal m_sClassifyConnectionString As String, ByVal sGroupset As String, ByVal bIsExpert As Boolean) As IDataReader
+    Public Function GetCategoriesReader(ByVal sClassifyConnectionString As String, ByVal sGroupset As String, ByVal bIsExpert As Boolean) As IDataReader
         Dim sql As New StringBuilder
         Dim dr As SQLiteDataReader = Nothing
         Dim groupsetParameter As SQLiteParameter = Nothing
@@ -190,11 +190,11 @@ Public Class FastSQLiteWordsDataSource
             sql.Append(" (folder.classifiable=1)")
             sql.Append(" GROUP BY classification.classification_id")
 
-            Dim sqlParamGetCategories As New SQLiteCommand(sql.ToString, CType(connectionManager.GetConnection, SQLiteConnection))
+            Dim getCategoriesCommand As New SQLiteCommand(sql.ToString, CType(connectionManager.GetConnection, SQLiteConnection))
             If groupsetParameter IsNot Nothing Then
-                sqlParamGetCategories.Parameters.Add(groupsetParameter)
+                getCategoriesCommand.Parameters.Add(groupsetParameter)
             End If
-            dr = sqlParamGetCategories.ExecuteReader
+            dr = getCategoriesCommand.ExecuteReader
         End If
 
         Return dr
@@ -204,9 +204,9 @@ Public Class FastSQLiteWordsDataSource
     ''' The command is prepared once and reused. Values are set by parameter name on every call.
     ''' </summary>
     Private Function GetClassifierCommand(ByVal category As String, ByVal word As String) As IDbCommand
-        Dim IDbConnection As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
+        Dim conn As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
         If sqlCommandGetClassifier Is Nothing Then
-            sqlCommandGetClassifier = New SQLiteCommand("select " + matchCountColumn + ", " + nonMatchCountColumn + " from " + tableName + " where " + wordColumn + " = ? and " + categoryColumn + " = ?", IDbConnection)
+            sqlCommandGetClassifier = New SQLiteCommand("select " + matchCountColumn + ", " + nonMatchCountColumn + " from " + tableName + " where " + wordColumn + " = ? and " + categoryColumn + " = ?", conn)
             sqlCommandGetClassifier.Parameters.Add(New SQLiteParameter("word"))
             sqlCommandGetClassifier.Parameters.Add(New SQLiteParameter("category"))
             sqlCommandGetClassifier.Prepare()
@@ -250,9 +250,9 @@ Public Class FastSQLiteWordsDataSource
 
     Private Sub doInsertClassifierCommand(ByVal category As String, ByVal word As String)
         ' NOTE: I was getting a PRIMARY KEY missing exception, so I decided to make the select/insert atomic with a transaction.
-        Dim IDbConnection As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
+        Dim conn As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
         If sqlCommandInsertClassifier Is Nothing Then
-            sqlCommandInsertClassifier = New SQLiteCommand("insert into " + tableName + " (" + wordColumn + "," + categoryColumn + "," + matchCountColumn + "," + nonMatchCountColumn + ") values(?,?,0,0)", IDbConnection)
+            sqlCommandInsertClassifier = New SQLiteCommand("insert into " + tableName + " (" + wordColumn + "," + categoryColumn + "," + matchCountColumn + "," + nonMatchCountColumn + ") values(?,?,0,0)", conn)
             sqlCommandInsertClassifier.Parameters.Add(New SQLiteParameter("word"))
             sqlCommandInsertClassifier.Parameters.Add(New SQLiteParameter("category"))
             sqlCommandInsertClassifier.Prepare()
@@ -266,9 +266,9 @@ Public Class FastSQLiteWordsDataSource
 
     Private Sub doUpdateMatchClassifierCommand(ByVal category As String, ByVal word As String)
         ' NOTE: I was getting a PRIMARY KEY missing exception, so I decided to make the select/insert atomic with a transaction.
-        Dim IDbConnection As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
+        Dim conn As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
         If sqlCommandUpdateMatch Is Nothing Then
-            sqlCommandUpdateMatch = New SQLiteCommand("update " + tableName + " set " + matchCountColumn + "=" + matchCountColumn + "+1 where " + wordColumn + " = ? and " + categoryColumn + " = ?", IDbConnection)
+            sqlCommandUpdateMatch = New SQLiteCommand("update " + tableName + " set " + matchCountColumn + "=" + matchCountColumn + "+1 where " + wordColumn + " = ? and " + categoryColumn + " = ?", conn)
             sqlCommandUpdateMatch.Parameters.Add(New SQLiteParameter("word"))
             sqlCommandUpdateMatch.Parameters.Add(New SQLiteParameter("category"))
             sqlCommandUpdateMatch.Prepare()
@@ -281,9 +281,9 @@ Public Class FastSQLiteWordsDataSource
 
     Private Sub doUpdateNonMatchClassifierCommand(ByVal category As String, ByVal word As String)
         ' NOTE: I was getting a PRIMARY KEY missing exception, so I decided to make the select/insert atomic with a transaction.
-        Dim IDbConnection As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
+        Dim conn As SQLiteConnection = CType(connectionManager.GetConnection, SQLiteConnection)
         If sqlCommandUpDateNonMatch Is Nothing Then
-            sqlCommandUpDateNonMatch = New SQLiteCommand("update " + tableName + " set " + nonMatchCountColumn + "=" + nonMatchCountColumn + "+1 where " + wordColumn + " = ? and " + categoryColumn + " = ?", IDbConnection)
+            sqlCommandUpDateNonMatch = New SQLiteCommand("update " + tableName + " set " + nonMatchCountColumn + "=" + nonMatchCountColumn + "+1 where " + wordColumn + " = ? and " + categoryColumn + " = ?", conn)
             sqlCommandUpDateNonMatch.Parameters.Add(New SQLiteParameter("word"))
             sqlCommandUpDateNonMatch.Parameters.Add(New SQLiteParameter("category"))
             sqlCommandUpDateNonMatch.Prepare()
