@@ -38,10 +38,11 @@ Friend NotInheritable Class BuildInfo
     End Function
 
     Private Shared Function ReadLinkerTimestamp(ByVal assPath As String) As DateTime
-        ' nBuffer and nOffset are the 32-bit field at offset 60 and the step added to it. For
-        ' example, if that field is 128, the seconds are read at 136.
-        Dim nBuffer As Integer = 60
-        Dim nOffset As Integer = 8
+        ' The PE header's offset is the 32-bit field at nPeHeaderOffset (60), and the time stamp
+        ' lies nTimestampOffset (8) past it. For example, if that field is 128, the seconds are
+        ' read at 136.
+        Dim nPeHeaderOffset As Integer = 60
+        Dim nTimestampOffset As Integer = 8
         Dim lvBuffer As Byte() = New Byte(2047) {}
         Dim strm As System.IO.FileStream = Nothing
         Try
@@ -52,7 +53,7 @@ Friend NotInheritable Class BuildInfo
             If strm IsNot Nothing Then strm.Close()
         End Try
         Dim lvFileTime = New DateTime(1970, 1, 1, 0, 0, 0)
-        lvFileTime = lvFileTime.AddSeconds(BitConverter.ToInt32(lvBuffer, BitConverter.ToInt32(lvBuffer, nBuffer) + nOffset))
+        lvFileTime = lvFileTime.AddSeconds(BitConverter.ToInt32(lvBuffer, BitConverter.ToInt32(lvBuffer, nPeHeaderOffset) + nTimestampOffset))
         ' Only the whole-hour part of the offset is added, so an offset of +5:30 adds 5 hours.
         Return lvFileTime.AddHours(TimeZone.CurrentTimeZone.GetUtcOffset(lvFileTime).Hours)
     End Function

@@ -14,10 +14,9 @@ Friend NotInheritable Class DateHelper
             If Not String.IsNullOrEmpty(julianDateStr) Then
                 ' Characters 0-3 are the year, 4-5 the month and 6-7 the day. Shorter text,
                 ' non-digits or an impossible month or day throw and are logged.
-                Dim result = New Date(Convert.ToInt32(julianDateStr.Substring(0, 4)),
+                Return New Date(Convert.ToInt32(julianDateStr.Substring(0, 4)),
                                       Convert.ToInt32(julianDateStr.Substring(4, 2)),
                                       Convert.ToInt32(julianDateStr.Substring(6, 2)))
-                Return result
             End If
         Catch ex As Exception
             AppLog2.Log.LogMessage(1, "Julian string to DateTime convert error! Input value: {0}          exception: {1}", julianDateStr, ex.ToString())
@@ -30,14 +29,12 @@ Friend NotInheritable Class DateHelper
         Try
             If Not String.IsNullOrEmpty(dt) Then
                 ' Parsing follows the current culture's date format.
-                Dim dtpost = Convert.ToDateTime(dt)
-                Return dtpost.ToString("yyyyMMdd")
+                Return Convert.ToDateTime(dt).ToString("yyyyMMdd")
             End If
         Catch ex As Exception
             AppLog2.Log.LogMessage(1, "Convert datetime to string error! Input value: {0}        exception: {1}", dt, ex.ToString())
         End Try
-        Dim dtnow = DateAndTime.Now
-        Return dtnow.ToString("yyyyMMdd")
+        Return DateAndTime.Now.ToString("yyyyMMdd")
     End Function
 
     Public Shared Function IsValidDate(s As String) As Boolean

@@ -20,7 +20,7 @@ Public Class EncryptionTests
         Assert.Equal("230015070A", sHex)
         Assert.Equal("Hello", Encoding.ASCII.GetString(Encryption.DecryptB(sHex, pwd)))
         Assert.Empty(Encryption.DecryptB("zz", pwd))
-        Assert.Equal("000AFF", Encryption.ByteH(New Byte() {0, 10, 255}))
+        Assert.Equal("000AFF", Encryption.BytesToHex(New Byte() {0, 10, 255}))
         Dim sDefault As String = Encryption.EncryptB(Encoding.ASCII.GetBytes("secret"), Encoding.ASCII.GetBytes("DEFAULT_PASSWORD_PLACEHOLDER"))
         Assert.Equal("secret", Encryption.DecryptBWithDefaultPassword(sDefault))
     End Sub

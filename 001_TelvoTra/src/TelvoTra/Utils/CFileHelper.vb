@@ -14,9 +14,7 @@ Public Class CFileHelper
         End While
 
         If Path.IsPathRooted(stRelativePath) Then Throw New ArgumentException(StringTable.GetString(1630969001) + stRelativePath)
-        Dim stTemp As String = Path.Combine(stBasePath, stRelativePath)
-
-        Return stTemp
+        Return Path.Combine(stBasePath, stRelativePath)
     End Function
 
     ''' <summary>
@@ -55,9 +53,7 @@ Public Class CFileHelper
     End Function
 
     Friend Shared Function GetTempDirectory() As String
-        Dim stAppPath As String = CombinePath(AppLog.GetAppDataPath(), StringTable.GetString(1630936150))
-
-        Return stAppPath
+        Return CombinePath(AppLog.GetAppDataPath(), StringTable.GetString(1630936150))
     End Function
 
     Friend Shared Function CreateTempSubdirectory(ByVal stSubDir As String) As String
@@ -462,7 +458,7 @@ Public Class CFileHelper
     Private Function ComputeFileHash(ByVal stFile As String) As Byte()
         Dim fs As New FileStream(stFile, FileMode.Open)
         Dim hasher As New MD5CryptoServiceProvider
-        Dim hash As Byte() = hasher.ComputeHash(fs)
+        hasher.ComputeHash(fs)
         fs.Close()
 
         Return hasher.Hash

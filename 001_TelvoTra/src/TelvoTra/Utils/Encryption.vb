@@ -87,14 +87,12 @@ Public Class Encryption
             btTemp(i) = CByte(nDecChar)
         Next
 
-        Dim sHex As String = ByteH(btTemp)
-
-        Return sHex
+        Return BytesToHex(btTemp)
     End Function
 
 
     'convert data to string
-    Public Shared Function ByteH(ByVal btA() As Byte) As String
+    Public Shared Function BytesToHex(ByVal btA() As Byte) As String
         Dim sHex As String = String.Empty
         Dim sTemp As String
 
