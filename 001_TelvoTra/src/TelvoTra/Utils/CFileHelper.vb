@@ -88,9 +88,9 @@ Public Class CFileHelper
     End Function
 
     Friend Function CreateArchiveWithOptions(ByVal stArchiveFile As String, ByVal stFiles As String(), ByVal stOptions As String) As Boolean
-        Dim bo As New ProcessingOptions
+        Dim progress As New ProcessingOptions
         Dim bSuccess As Boolean = True
-        Dim uniEncoding As New ASCIIEncoding
+        Dim ascii As New ASCIIEncoding
         Dim nCmbFiles As Integer = 0
         Dim bCancel As Boolean = False
 
@@ -107,16 +107,16 @@ Public Class CFileHelper
                     nNumBlocks += Convert.ToInt32(rfInfo.Length / 4096)
                 End If
             Next
-            bo.SetTotal(Convert.ToInt32(nNumBlocks))
+            progress.SetTotal(Convert.ToInt32(nNumBlocks))
 
             Using fsTarget As FileStream = File.Create(stArchiveFile)
                 'Write total files
                 Dim stTemp As String = String.Format(StringTable.GetString(1630969165), nCmbFiles)
-                fsTarget.Write(uniEncoding.GetBytes(stTemp.ToCharArray), 0, stTemp.Length)
+                fsTarget.Write(ascii.GetBytes(stTemp.ToCharArray), 0, stTemp.Length)
 
                 For Each stFile In stFiles
                     If Not String.IsNullOrEmpty(stFile) Then
-                        WriteFileToArchive(stFile, fsTarget, bo, bCancel)
+                        WriteFileToArchive(stFile, fsTarget, progress, bCancel)
                     End If
                     If bCancel Then Exit For 'exit loop
                 Next
@@ -164,7 +164,7 @@ Public Class CFileHelper
 
         Try
             Dim stFileLen As String = Hex(dbInfo.Length)
-            Dim uniEncoding As ASCIIEncoding = New ASCIIEncoding
+            Dim ascii As ASCIIEncoding = New ASCIIEncoding
             Dim objMD5Hasher As MD5 = MD5.Create()
 
             If m_Log.LogLevel = 3 Then m_Log.LogMessage(3, StringTable.GetString(1630986950), stFile)
@@ -175,7 +175,7 @@ Public Class CFileHelper
                 Throw New Exception(String.Format(StringTable.GetString(1630986987), stFile))
             End If
             Dim stTemp As String = String.Format(StringTable.GetString(1630986930), stFileLen)
-            stream.Write(uniEncoding.GetBytes(stTemp.ToCharArray), 0, stTemp.Length)
+            stream.Write(ascii.GetBytes(stTemp.ToCharArray), 0, stTemp.Length)
             Using dbfs As FileStream = dbInfo.OpenRead()
                 Dim bytBuf(4095) As Byte
                 Dim nNumBytes As Integer
@@ -216,24 +216,24 @@ Public Class CFileHelper
 
     Friend Function ExtractArchiveEntry(ByRef stVersion As String, ByVal stArchiveFile As String, ByVal stDestDir As String, ByVal stOptions As String) As String
         Dim stDbbFile As String = String.Empty
-        Dim uniEncoding As ASCIIEncoding = New ASCIIEncoding
+        Dim ascii As ASCIIEncoding = New ASCIIEncoding
         Dim stTemp As String = String.Empty
         Dim bCancel As Boolean = False
 
         Try
-            Dim bo As ProcessingOptions = New ProcessingOptions
+            Dim progress As ProcessingOptions = New ProcessingOptions
             Dim DbbFileInfo = New FileInfo(stArchiveFile)
 
-            bo.SetTotal(Convert.ToInt32(DbbFileInfo.Length / 4096))
+            progress.SetTotal(Convert.ToInt32(DbbFileInfo.Length / 4096))
 
             Using dbbFileReader As FileStream = DbbFileInfo.OpenRead
                 Dim bytBuf(2) As Byte
                 dbbFileReader.Read(bytBuf, 0, bytBuf.Length)
 
-                Dim nTotalFiles As Integer = Convert.ToInt32(uniEncoding.GetString(bytBuf).Trim())
+                Dim nTotalFiles As Integer = Convert.ToInt32(ascii.GetString(bytBuf).Trim())
 
                 For i As Integer = 0 To nTotalFiles - 1
-                    stTemp = ExtractVersionedFile(i = 0, stVersion, dbbFileReader, stDestDir, bo, bCancel)
+                    stTemp = ExtractVersionedFile(i = 0, stVersion, dbbFileReader, stDestDir, progress, bCancel)
 
                     If String.IsNullOrEmpty(stTemp) Or bCancel Then
                         stDbbFile = String.Empty
@@ -268,7 +268,7 @@ Public Class CFileHelper
     End Function
 
     Private Function ExtractVersionedFile(ByVal bFirstFile As Boolean, ByRef stVersion As String, ByVal stream As Stream, ByVal stDestDir As String, ByVal progress As ProcessingOptions, ByRef bCancel As Boolean) As String
-        Dim uniEncoding As ASCIIEncoding = New ASCIIEncoding
+        Dim ascii As ASCIIEncoding = New ASCIIEncoding
         Dim bytBuf As Byte() = New Byte(254) {}
 
         stream.Read(bytBuf, 0, bytBuf.Length)
@@ -277,7 +277,7 @@ Public Class CFileHelper
 
         bytBuf = New Byte(9) {}
         stream.Read(bytBuf, 0, bytBuf.Length)
-        stFileLen = uniEncoding.GetString(bytBuf).Trim
+        stFileLen = ascii.GetString(bytBuf).Trim
         Dim nFileLen As Integer = System.Convert.ToInt32(stFileLen, 16)
 
         Dim fileHashByte(15) As Byte
@@ -341,24 +341,24 @@ Public Class CFileHelper
 
     Friend Function ExtractArchiveToPath(ByVal stPrefix As String, ByVal stArchiveFile As String, ByVal stDestDir As String, ByVal stOptions As String) As String
         Dim stDbbFile As String = String.Empty
-        Dim uniEncoding As ASCIIEncoding = New ASCIIEncoding
+        Dim ascii As ASCIIEncoding = New ASCIIEncoding
         Dim stTemp As String = String.Empty
         Dim bCancel As Boolean = False
 
         Try
-            Dim bo As ProcessingOptions = New ProcessingOptions
+            Dim progress As ProcessingOptions = New ProcessingOptions
             Dim DbbFileInfo = New FileInfo(stArchiveFile)
 
-            bo.SetTotal(Convert.ToInt32(DbbFileInfo.Length / 4096))
+            progress.SetTotal(Convert.ToInt32(DbbFileInfo.Length / 4096))
 
             Using dbbFileReader As FileStream = DbbFileInfo.OpenRead
                 Dim bytBuf(2) As Byte
                 dbbFileReader.Read(bytBuf, 0, bytBuf.Length)
 
-                Dim nTotalFiles As Integer = Convert.ToInt32(uniEncoding.GetString(bytBuf).Trim())
+                Dim nTotalFiles As Integer = Convert.ToInt32(ascii.GetString(bytBuf).Trim())
 
                 For i As Integer = 0 To nTotalFiles - 1
-                    stTemp = ExtractFile(stPrefix, dbbFileReader, stDestDir, bo, bCancel)
+                    stTemp = ExtractFile(stPrefix, dbbFileReader, stDestDir, progress, bCancel)
 
                     If String.IsNullOrEmpty(stTemp) Or bCancel Then
                         stDbbFile = String.Empty
@@ -379,7 +379,7 @@ Public Class CFileHelper
     End Function
 
     Private Function ExtractFile(ByVal stPrefix As String, ByVal stream As Stream, ByVal stDestDir As String, ByVal progress As ProcessingOptions, ByRef bCancel As Boolean) As String
-        Dim uniEncoding As ASCIIEncoding = New ASCIIEncoding
+        Dim ascii As ASCIIEncoding = New ASCIIEncoding
         'Get file name
         Dim bytBuf As Byte() = New Byte(254) {}
         stream.Read(bytBuf, 0, bytBuf.Length)
@@ -387,7 +387,7 @@ Public Class CFileHelper
         'Get file length
         bytBuf = New Byte(9) {}
         stream.Read(bytBuf, 0, bytBuf.Length)
-        Dim stFileLen As String = uniEncoding.GetString(bytBuf).Trim
+        Dim stFileLen As String = ascii.GetString(bytBuf).Trim
         Dim nFileLen As Integer = System.Convert.ToInt32(stFileLen, 16)
 
         'Copy file
