@@ -91,7 +91,7 @@ Interface IImageArchive
     ''' <summary>
     ''' Scale And Rotate
     ''' </summary>
-    Function GetScaleAndRotate(ByVal sFile As String, ByRef imageData As gi, ByRef [error] As String) As Boolean
+    Function GetScaleAndRotate(ByVal sFile As String, ByRef imageData As ImageData, ByRef [error] As String) As Boolean
 
     ''' <summary>
     ''' pages and nPages are ByRef, so the implementation can hand them back to the caller.

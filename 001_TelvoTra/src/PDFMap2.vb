@@ -6,7 +6,7 @@ Partial Friend NotInheritable Class PdfContentAnalyzer
     ''' <summary>
     ''' Shared, so it is created once when the class is first used and all analyzers write to it.
     ''' </summary>
-    Private Shared m_Log As New TelvoTra.Utils.Log(TelvoTra.Utils.AppLog.GetLogFilePath(StringTable.fpr(1630940377)), RegistryHelper.GetBuildNumber(), StringTable.fpr(1630940402))
+    Private Shared m_Log As New TelvoTra.Utils.Log(TelvoTra.Utils.AppLog.GetLogFilePath(StringTable.fpr(1630940377)), RegistryHelper.GetLogLevel(), StringTable.fpr(1630940402))
 
     Public Sub New()
         Initialize(False)

@@ -9,7 +9,7 @@ Public NotInheritable Class RegistryHelper
     End Function
 
     ''' <summary>The log level set for the current user (0 to 3).</summary>
-    Public Shared Function GetBuildNumber() As Integer
+    Public Shared Function GetLogLevel() As Integer
         Return TelvoTra.Utils.RegistrySettings.GetLogLevel()
     End Function
 

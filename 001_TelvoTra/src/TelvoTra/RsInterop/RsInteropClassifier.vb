@@ -67,7 +67,7 @@ Namespace TelvoTra.RsInterop
         ''' </summary>
         Private Shared s_classifyingThread As Thread = Nothing
 
-        Private Log As Log = New Log(AppLog.GetLogFilePath(My.Resources.CLASSIFIER_DEFAULT_LOG_FILE), RegistryHelper.GetBuildNumber(), My.Resources.CLASSIFIER_DEFAULT_LANGUAGE_AND_CODEPAGE)
+        Private Log As Log = New Log(AppLog.GetLogFilePath(My.Resources.CLASSIFIER_DEFAULT_LOG_FILE), RegistryHelper.GetLogLevel(), My.Resources.CLASSIFIER_DEFAULT_LANGUAGE_AND_CODEPAGE)
         Private m_DBPackAndActInstance As ExpertClassifier
         Dim m_bIsExpert As Boolean = False
         Dim m_sLanguageAndCodepage As String = My.Resources.CLASSIFIER_DEFAULT_LANGUAGE_AND_CODEPAGE

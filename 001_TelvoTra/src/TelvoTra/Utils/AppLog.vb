@@ -7,7 +7,7 @@ Public Class AppLog
     Inherits CLog
 
     Public Sub New(ByVal sName As String, ByVal sArea As String)
-        MyBase.New(sName, GetLogFilePath(sArea), RegistryHelper.GetBuildNumber())
+        MyBase.New(sName, GetLogFilePath(sArea), RegistryHelper.GetLogLevel())
     End Sub
 
     ''' <summary>The data folder of the installed edition; Expert wins when both are installed.</summary>

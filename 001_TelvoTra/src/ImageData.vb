@@ -1,3 +1,3 @@
 ''' <summary>The image data IImageArchive.GetScaleAndRotate hands back; nothing reads a member of it.</summary>
-Public Class gi
+Public Class ImageData
 End Class
