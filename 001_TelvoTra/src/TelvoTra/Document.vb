@@ -41,8 +41,8 @@ Namespace TelvoTra
 
 #Region "CTOR"
 
-        Friend Sub New(ByVal parantArchive As Archive, ByVal nId As Integer, ByVal parentId As Integer, ByVal sName As String, ByVal sIsoDate As String, ByVal nPageCount As Integer, ByVal bIsGraphical As Boolean, ByVal sFileExt As String, ByVal bIsReadOnly As Boolean)
-            Initialize(parantArchive, nId, parentId, sName, sIsoDate, nPageCount, bIsGraphical, sFileExt, bIsReadOnly)
+        Friend Sub New(ByVal parentArchive As Archive, ByVal nId As Integer, ByVal parentId As Integer, ByVal sName As String, ByVal sIsoDate As String, ByVal nPageCount As Integer, ByVal bIsGraphical As Boolean, ByVal sFileExt As String, ByVal bIsReadOnly As Boolean)
+            Initialize(parentArchive, nId, parentId, sName, sIsoDate, nPageCount, bIsGraphical, sFileExt, bIsReadOnly)
         End Sub
 
 #End Region
@@ -195,8 +195,8 @@ Namespace TelvoTra
 
 #Region "Shared Section"
 
-        Private Sub Initialize(ByVal parantArchive As Archive, ByVal nId As Integer, ByVal nParentId As Integer, ByVal sName As String, ByVal sIsoDate As String, ByVal nPageCount As Integer, ByVal bIsGraphical As Boolean, ByVal sFileExt As String, ByVal bIsReadOnly As Boolean)
-            m_oParentArchive = parantArchive
+        Private Sub Initialize(ByVal parentArchive As Archive, ByVal nId As Integer, ByVal nParentId As Integer, ByVal sName As String, ByVal sIsoDate As String, ByVal nPageCount As Integer, ByVal bIsGraphical As Boolean, ByVal sFileExt As String, ByVal bIsReadOnly As Boolean)
+            m_oParentArchive = parentArchive
             m_nId = nId
             m_bIsReadOnly = bIsReadOnly
             m_sName = sName
@@ -384,23 +384,22 @@ Namespace TelvoTra
             Get
                 Dim nCount As Integer = m_Dict.Count
                 ' With nCount 0 this is an empty array, and the copy and sort below do nothing.
-                Dim appo As Document() = New Document(nCount - 1) {}
-                Dim sba As DocumentComparer = New DocumentComparer()
-                Dim sw As New Stopwatch
-                sw = Stopwatch.StartNew
+                Dim items As Document() = New Document(nCount - 1) {}
+                Dim comparer As DocumentComparer = New DocumentComparer()
+                Dim sw As Stopwatch = Stopwatch.StartNew
                 AppLog2.Log.LogMessage(Log.MessageType.Info, "SortedItems: {0}, {1}", sortBy.ToString, sortOrder.ToString)
                 If sortBy <> SortByEnum.SortByNothing Then
-                    sba.SetSortBy(0, sortBy)
+                    comparer.SetSortBy(0, sortBy)
                 End If
                 If sortBy <> SortByEnum.SortByNothing Then
-                    sba.SetSortOrder(0, sortOrder)
+                    comparer.SetSortOrder(0, sortOrder)
                 End If
                 AppLog2.Log.LogMessage(Log.MessageType.Info, "Array size: {0}", nCount.ToString)
-                m_Dict.Values.CopyTo(appo, 0)
-                AppLog2.Log.LogMessage(Log.MessageType.Info, "Items copied, lenght: {0}", appo.Length.ToString)
-                Array.Sort(appo, 0, nCount, sba)
+                m_Dict.Values.CopyTo(items, 0)
+                AppLog2.Log.LogMessage(Log.MessageType.Info, "Items copied, lenght: {0}", items.Length.ToString)
+                Array.Sort(items, 0, nCount, comparer)
                 AppLog2.Log.LogMessage(Log.MessageType.Info, "Items sorted, elapsed ms: {0}", sw.ElapsedMilliseconds.ToString)
-                Return appo
+                Return items
             End Get
         End Property
 

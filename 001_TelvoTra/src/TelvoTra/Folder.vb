@@ -40,7 +40,7 @@ Namespace TelvoTra
 
 #Region "Private Region"
 
-        Private m_oFolderColelction As FolderCollection
+        Private m_oFolderCollection As FolderCollection
         Private m_oDocumentCollection As DocumentCollection
 
         ''' <summary>
@@ -48,8 +48,8 @@ Namespace TelvoTra
         ''' call queries again.
         ''' </summary>
         Private Function SubfolderCount() As Integer
-            m_oFolderColelction = m_oParentArchive.Provider.GetSubfolders(m_nId)
-            Return m_oFolderColelction.Count
+            m_oFolderCollection = m_oParentArchive.Provider.GetSubfolders(m_nId)
+            Return m_oFolderCollection.Count
         End Function
         ''' <summary>
         ''' Loads the folder's documents from the provider into the cache; the count is a
@@ -103,10 +103,10 @@ Namespace TelvoTra
         <System.Web.Script.Serialization.ScriptIgnore()> _
         Public ReadOnly Property SubFolders() As FolderCollection
             Get
-                If m_oFolderColelction Is Nothing Then
+                If m_oFolderCollection Is Nothing Then
                     SubfolderCount()
                 End If
-                Return m_oFolderColelction
+                Return m_oFolderCollection
             End Get
         End Property
         ''' <summary>
@@ -203,7 +203,7 @@ Namespace TelvoTra
             m_nParentId = parentId
             ' Dropping the cached collections makes SubFolders and Documents query again after a
             ' reload.
-            m_oFolderColelction = Nothing
+            m_oFolderCollection = Nothing
             m_oDocumentCollection = Nothing
         End Sub
 
@@ -366,23 +366,22 @@ Namespace TelvoTra
         Public ReadOnly Property SortedItems(ByVal sortBy As SortByEnum, ByVal sortOrder As SortOrderEnum) As ICollection(Of Folder)
             Get
                 Dim nCount As Integer = m_Dict.Count
-                Dim appo As Folder() = New Folder(nCount - 1) {}
-                Dim sba As FolderComparer = New FolderComparer()
-                Dim sw As New Stopwatch
-                sw = Stopwatch.StartNew
+                Dim items As Folder() = New Folder(nCount - 1) {}
+                Dim comparer As FolderComparer = New FolderComparer()
+                Dim sw As Stopwatch = Stopwatch.StartNew
                 AppLog2.Log.LogMessage(Log.MessageType.Info, "SortedItems: {0}, {1}", sortBy.ToString, sortOrder.ToString)
                 If sortBy <> SortByEnum.SortByNothing Then
-                    sba.SetSortBy(0, sortBy)
+                    comparer.SetSortBy(0, sortBy)
                 End If
                 If sortBy <> SortByEnum.SortByNothing Then
-                    sba.SetSortOrder(0, sortOrder)
+                    comparer.SetSortOrder(0, sortOrder)
                 End If
                 AppLog2.Log.LogMessage(Log.MessageType.Info, "Array size: {0}", nCount.ToString)
-                m_Dict.Values.CopyTo(appo, 0)
-                AppLog2.Log.LogMessage(Log.MessageType.Info, "Items copied, lenght: {0}", appo.Length.ToString)
-                Array.Sort(appo, 0, nCount, sba)
+                m_Dict.Values.CopyTo(items, 0)
+                AppLog2.Log.LogMessage(Log.MessageType.Info, "Items copied, lenght: {0}", items.Length.ToString)
+                Array.Sort(items, 0, nCount, comparer)
                 AppLog2.Log.LogMessage(Log.MessageType.Info, "Items sorted, elapsed ms: {0}", sw.ElapsedMilliseconds.ToString)
-                Return appo
+                Return items
             End Get
         End Property
 
