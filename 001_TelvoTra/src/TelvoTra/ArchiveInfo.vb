@@ -12,7 +12,7 @@ Namespace TelvoTra
     Public Class ArchiveInfo
 
         Private m_Archive As Archive
-        Private m_nDocunmentCount As Integer
+        Private m_nDocumentCount As Integer
         Private m_nPageCount As Integer
         Private m_nFolderCount As Integer
 
@@ -33,7 +33,7 @@ Namespace TelvoTra
         End Property
         Public ReadOnly Property DocumentCount() As Integer
             Get
-                Return m_nDocunmentCount
+                Return m_nDocumentCount
             End Get
         End Property
         Public ReadOnly Property PageCount() As Integer
@@ -54,7 +54,7 @@ Namespace TelvoTra
         End Property
 
         Public Sub Refresh()
-            m_Archive.Provider.GetArchiveInformation(m_nDocunmentCount, m_nPageCount, m_nFolderCount)
+            m_Archive.Provider.GetArchiveInformation(m_nDocumentCount, m_nPageCount, m_nFolderCount)
         End Sub
 
     End Class
