@@ -17,7 +17,7 @@ Namespace TelvoTra
         ''' <summary>
         ''' Each COM object owns one ArchiveClient, and every method below forwards to it.
         ''' </summary>
-        Private objDbFilterInterop As New ArchiveClient()
+        Private objArchiveClient As New ArchiveClient()
 
         Public Const ClassId As String = "306ea29c-e147-43e3-b5da-db0f8b982bf3"
         Public Const InterfaceId As String = "02c711eb-3b64-49ba-94cc-f01489e4a58e"
@@ -38,7 +38,7 @@ Namespace TelvoTra
 
             ' The result code comes back from ArchiveClient unchanged; this class neither checks
             ' nor maps it.
-            Dim nRetVal As Integer = objDbFilterInterop.RenameDB(sOldDBName, sNewDBName)
+            Dim nRetVal As Integer = objArchiveClient.RenameDB(sOldDBName, sNewDBName)
 
             AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Rename returned '{0}'", nRetVal)
 
@@ -57,7 +57,7 @@ Namespace TelvoTra
 
             AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Deleting folder from database '{0}', folder id = '{1}'", sDatabaseName, nId)
 
-            Dim nRetVal As Integer = objDbFilterInterop.DeleteFolder(sDatabaseName, nId)
+            Dim nRetVal As Integer = objArchiveClient.DeleteFolder(sDatabaseName, nId)
 
             AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "DeleteFolder returned: '{0}'", nRetVal)
 
@@ -75,7 +75,7 @@ Namespace TelvoTra
 
             AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Deleting document from database '{0}', folder id = '{1}'", sDatabaseName, nId)
 
-            Dim nRetVal As Integer = objDbFilterInterop.DeleteDocument(sDatabaseName, nId)
+            Dim nRetVal As Integer = objArchiveClient.DeleteDocument(sDatabaseName, nId)
 
             AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "DeleteDocument returned: '{0}'", nRetVal)
 
@@ -91,7 +91,7 @@ Namespace TelvoTra
 
             AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Stopping scheduler")
 
-            Dim bRetVal As Boolean = objDbFilterInterop.StopScheduler()
+            Dim bRetVal As Boolean = objArchiveClient.StopScheduler()
 
             AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "StopScheduler returned: '{0}'", bRetVal)
 
@@ -107,7 +107,7 @@ Namespace TelvoTra
 
             AppLog2.Log.LogMessage(TelvoTra.Utils.Log.MessageType.Info, "Disconnecting from the database")
 
-            objDbFilterInterop.Disconnect()
+            objArchiveClient.Disconnect()
 
         End Sub
 
