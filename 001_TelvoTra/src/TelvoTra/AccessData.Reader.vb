@@ -23,7 +23,7 @@ Namespace TelvoTra
                     If _innerReader IsNot Nothing Then
                         _innerReader.Dispose()
                     End If
-                    If _myHandle AndAlso ownConnection IsNot Nothing Then
+                    If _ownsConnection AndAlso ownConnection IsNot Nothing Then
                         ownConnection.Dispose()
                     End If
                 End If

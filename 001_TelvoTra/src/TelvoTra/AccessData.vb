@@ -15,7 +15,7 @@ Public Class AccessData
         Private _innerReader As OleDb.OleDbDataReader
         Private ownConnection As OleDbConnection
 
-        Private _myHandle As Boolean
+        Private _ownsConnection As Boolean
         Private disposedValue As Boolean
 
 #Region "Internals"
