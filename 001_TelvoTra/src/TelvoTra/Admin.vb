@@ -3,9 +3,9 @@ Imports TelvoTra.Data
 Namespace TelvoTra
 Public Class Admin
 
-    Private _docs As Archive
-    Friend Sub New(ByVal doc As Archive)
-        _docs = doc
+    Private _archive As Archive
+    Friend Sub New(ByVal archive As Archive)
+        _archive = archive
     End Sub
 
 
@@ -13,8 +13,8 @@ Public Class Admin
         Dim userNames As New List(Of String)
         ' If the index database is not loaded, the error is logged and an empty list is returned
         ' rather than an exception thrown.
-        If _docs.Cache.Database.IsIndexingDBLoaded Then
-            Using userReader As IDataReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.GetUsersQuery01)
+        If _archive.Cache.Database.IsIndexingDBLoaded Then
+            Using userReader As IDataReader = _archive.Cache.Database.RunQuery(GlobalQueryEnum.GetUsersQuery01)
                 While (userReader.Read())
                     Dim username As String = DataReaderHelpers.ReadStringOrEmpty(1, userReader)
                     userNames.Add(username)
@@ -32,7 +32,7 @@ Public Class Admin
         ' this list is created read-only.
         retList.Add(New UserGroup(0, "Public", deleteFlag:=True))
 
-        Using userReader As IDataReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.GetUserGroups01)
+        Using userReader As IDataReader = _archive.Cache.Database.RunQuery(GlobalQueryEnum.GetUserGroups01)
             While (userReader.Read())
                 retList.Add(New UserGroup(DataReaderHelpers.ReadInt32Value(0, userReader), DataReaderHelpers.ReadStringOrEmpty(1, userReader), deleteFlag:=True))
             End While
@@ -50,16 +50,16 @@ Public Class Admin
 
         Dim retGroups As New List(Of UserGroup)
         If ids.Count > 0 Then
-            Dim dtUsers As New Dictionary(Of Integer, UserGroup)
+            Dim groupsById As New Dictionary(Of Integer, UserGroup)
             For Each ug As UserGroup In userGroupsAll
                 ' Dictionary.Add throws if userGroupsAll holds two groups with the same GroupId.
-                dtUsers.Add(ug.GroupId, ug)
+                groupsById.Add(ug.GroupId, ug)
             Next
 
             Dim currentUg As UserGroup = Nothing
             For Each gid As Integer In ids
                 currentUg = Nothing
-                If dtUsers.TryGetValue(gid, currentUg) Then
+                If groupsById.TryGetValue(gid, currentUg) Then
                     retGroups.Add(currentUg)
                 End If
             Next
@@ -77,7 +77,7 @@ Public Class Admin
                 Return New UserGroup(0, "Public", deleteFlag:=True)
             End If
 
-            Using userReader As IDataReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.GetUserGroups02, nGroupId.ToString)
+            Using userReader As IDataReader = _archive.Cache.Database.RunQuery(GlobalQueryEnum.GetUserGroups02, nGroupId.ToString)
                 If (userReader.Read()) Then
                     ' A group fetched on its own is editable (deleteFlag False), unlike the same
                     ' group in the GetUserGroups list.
@@ -124,14 +124,14 @@ Public Class Admin
         Dim _userReader As IDataReader = Nothing
         Try
             Dim userGroupsAll As List(Of UserGroup) = GetUserGroups()
-            If (_docs.Cache.Database.IsIndexingDBLoaded) Then
+            If (_archive.Cache.Database.IsIndexingDBLoaded) Then
                 If (String.IsNullOrEmpty(sUserName)) Then
-                    _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery02)
+                    _userReader = _archive.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery02)
                 Else
-                    _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery01, sUserName)
+                    _userReader = _archive.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery01, sUserName)
                 End If
-            ElseIf (sUserName.Equals(_docs.Cache.Database.UserName)) Then
-                _userReader = _docs.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery01, sUserName)
+            ElseIf (sUserName.Equals(_archive.Cache.Database.UserName)) Then
+                _userReader = _archive.Cache.Database.RunQuery(GlobalQueryEnum.UsersQuery01, sUserName)
             Else
                 AppLog2.Log.LogMessage(1, "Database access error")
             End If
@@ -158,7 +158,7 @@ Public Class Admin
 
                     FlagParser.GetAppLicenseLockDetails(sUserName, DataReaderHelpers.ReadStringOrEmpty(8, _userReader), _appLicenseIsLocked, _appLicenseLockHostName)
 
-                    _ud = New UserDetails(_docs, id, sUserName, sEmail, _ignoreIpAdd, _ignoreMacAdd, _webSession, _lockIpAddress, _lockUserName, _lockHostName, _appLicenseIsLocked, _userGroups, _bIsAdmin, False)
+                    _ud = New UserDetails(_archive, id, sUserName, sEmail, _ignoreIpAdd, _ignoreMacAdd, _webSession, _lockIpAddress, _lockUserName, _lockHostName, _appLicenseIsLocked, _userGroups, _bIsAdmin, False)
 
                     _users.Add(_ud)
                 End While
@@ -183,7 +183,7 @@ Public Class Admin
 
     Public Class UserDetails
 
-        Private _docs As Archive
+        Private _archive As Archive
         Private _userId As Integer
         Private _username As String
         Private _email As String
@@ -238,7 +238,7 @@ Public Class Admin
 
                 ' The cached address changes only when exactly one row is updated. Otherwise the
                 ' old value stays, the failure is logged and no exception is raised.
-                If (_docs.Cache.Database.ExecuteNonQuery(GlobalNonQueryEnum.UpdateUserEmail01, _username, value) = 1) Then
+                If (_archive.Cache.Database.ExecuteNonQuery(GlobalNonQueryEnum.UpdateUserEmail01, _username, value) = 1) Then
                     _email = value
                 Else
                     AppLog2.Log.LogMessage(1, "Error updating email address for '{0}'", _username)
@@ -327,7 +327,7 @@ Public Class Admin
         End Sub
 
         Private Sub Init(ByVal doc As Archive, ByVal nId As Integer, ByVal username As String, ByVal email As String, ByVal bAppLicense As Boolean, ByVal bWebLicense As Boolean, ByVal webSession As String, ByVal appLicenseLockAddress As String, ByVal appLicenseLockUserName As String, ByVal appLicenseLockHostname As String, ByVal bOcrInUse As Boolean, ByVal userGroups As List(Of UserGroup), ByVal bAdmin As Boolean)
-            _docs = doc
+            _archive = doc
             _userId = nId
             _username = username
             _email = email
