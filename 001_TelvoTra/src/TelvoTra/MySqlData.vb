@@ -76,7 +76,7 @@ Namespace TelvoTra
         Public ReadOnly Property Connection As IDbConnection Implements IDatabase.Connection
             Get
                 If UseConnectionPooling Then
-                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630982170), New Object() {})
+                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630982170))
 
                     Return CreateConnection(ServerName, DatabaseName, UserName, Password)
                 End If
@@ -95,8 +95,7 @@ Namespace TelvoTra
                             conn.Close()
                         End Using
                     Catch ex As Exception
-                        AppLog2.Log.LogMessage(1, StringTable.GetString(1630997956), New Object() {DatabaseName, ServerName, UserName, ex.ToString})
-                    Finally
+                        AppLog2.Log.LogMessage(1, StringTable.GetString(1630997956), DatabaseName, ServerName, UserName, ex.ToString)
                     End Try
                 Else
                     bReturn = CheckConnection(m_connection)
@@ -110,7 +109,7 @@ Namespace TelvoTra
                 Return m_useConnectionPool
             End Get
             Set(ByVal Value As Boolean)
-                AppLog2.Log.LogMessage(2, StringTable.GetString(1631005520), New Object() {Value})
+                AppLog2.Log.LogMessage(2, StringTable.GetString(1631005520), Value)
                 m_useConnectionPool = Value
             End Set
         End Property
@@ -126,8 +125,7 @@ Namespace TelvoTra
 #Region "Function"
 
         Private Shared Function CreateConnectionString(ServerName As String, DatabaseName As String, Username As String, Password As String) As String
-            Dim strConnection As String = String.Format(StringTable.GetString(1630997941), ServerName, DatabaseName, Username, Password)
-            Return strConnection
+            Return String.Format(StringTable.GetString(1630997941), ServerName, DatabaseName, Username, Password)
         End Function
 
         Private Shared Function CreateConnection(ServerName As String, DatabaseName As String, Username As String, Password As String) As OdbcConnection
@@ -139,14 +137,14 @@ Namespace TelvoTra
         Private Shared Sub CloseConnection(ByRef con As OdbcConnection)
             Try
                 If con IsNot Nothing Then
-                    AppLog2.Log.LogMessage(3, StringTable.GetString(1630982434), New Object() {con.State})
+                    AppLog2.Log.LogMessage(3, StringTable.GetString(1630982434), con.State)
                     If CheckConnection(con) Then con.Close()
                     con = Nothing
                 Else
-                    AppLog2.Log.LogMessage(3, StringTable.GetString(1630983873), New Object() {})
+                    AppLog2.Log.LogMessage(3, StringTable.GetString(1630983873))
                 End If
             Catch ex As Exception
-                AppLog2.Log.LogMessage(1, StringTable.GetString(1630983916), New Object() {ex})
+                AppLog2.Log.LogMessage(1, StringTable.GetString(1630983916), ex)
             End Try
 
         End Sub
@@ -173,7 +171,7 @@ Namespace TelvoTra
                 End If
             Catch ex As Exception
                 m_lastSystemError = ex.ToString
-                AppLog2.Log.LogMessage(1, StringTable.GetString(1630997784), New Object() {DatabaseName, ServerName, UserName, m_lastSystemError})
+                AppLog2.Log.LogMessage(1, StringTable.GetString(1630997784), DatabaseName, ServerName, UserName, m_lastSystemError)
                 Dim message = ex.Message
                 If message.ToLower.Contains(StringTable.GetString(1631004896)) Then
                     result = ConnectResultEnum.InvalidUserNamePassword
@@ -196,9 +194,9 @@ Namespace TelvoTra
 
         Public Function TestConnection() As ConnectResultEnum Implements IDatabase.TestConnection
             Dim con As OdbcConnection = Nothing
-            Dim [return] As ConnectResultEnum = InternalConnect(con)
+            Dim result As ConnectResultEnum = InternalConnect(con)
             CloseConnection(con)
-            Return [return]
+            Return result
         End Function
 
         Public Sub Disconnect() Implements IDatabase.Disconnect
@@ -221,7 +219,7 @@ Namespace TelvoTra
             Public Shadows Sub Close() Implements IDataReader.Close
 
                 If reader Is Nothing Then
-                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630982372), New Object() {})
+                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630982372))
                 Else
                     reader.Close()
                 End If
@@ -252,7 +250,7 @@ Namespace TelvoTra
                     Return reader.Read
                 End If
 
-                AppLog2.Log.LogMessage(1, StringTable.GetString(1630982275), New Object() {})
+                AppLog2.Log.LogMessage(1, StringTable.GetString(1630982275))
                 Return False
             End Function
 
@@ -385,35 +383,35 @@ Namespace TelvoTra
             If UseConnectionPooling Then
                 Dim wrapper As DataReaderWrapper = Nothing
                 Try
-                    AppLog2.Log.LogMessage(2, StringTable.GetString(1631004851), New Object() {})
+                    AppLog2.Log.LogMessage(2, StringTable.GetString(1631004851))
                     wrapper = New DataReaderWrapper
                     Dim con As OdbcConnection = CreateConnection(ServerName, DatabaseName, UserName, Password)
                     wrapper.Create(sql, con, m_sequentialAccess, True)
                     Return wrapper
                 Catch ex As Exception
-                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630983777), New Object() {ex.ToString})
+                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630983777), ex.ToString)
                     Throw New SystemException(StringTable.GetString(1630983692))
                 End Try
             Else
                 If CheckConnection(m_connection) Then
-                    Dim shred As OdbcDataReader = Nothing
+                    Dim dataReader As OdbcDataReader = Nothing
 
                     Try
-                        AppLog2.Log.LogMessage(2, StringTable.GetString(1630983752), New Object() {})
+                        AppLog2.Log.LogMessage(2, StringTable.GetString(1630983752))
                         Dim comm As OdbcCommand = New OdbcCommand(sql, m_connection)
                         If Me.m_sequentialAccess Then
-                            shred = comm.ExecuteReader(CommandBehavior.SequentialAccess)
+                            dataReader = comm.ExecuteReader(CommandBehavior.SequentialAccess)
                         Else
-                            shred = comm.ExecuteReader()
+                            dataReader = comm.ExecuteReader()
                         End If
                     Catch ex As Exception
-                        AppLog2.Log.LogMessage(1, StringTable.GetString(1630983777), New Object() {ex.ToString})
+                        AppLog2.Log.LogMessage(1, StringTable.GetString(1630983777), ex.ToString)
                         Throw New SystemException(StringTable.GetString(1630983692))
                     End Try
 
-                    Return shred
+                    Return dataReader
                 Else
-                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630983714), New Object() {})
+                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630983714))
                     Return Nothing
 
                 End If
@@ -424,7 +422,7 @@ Namespace TelvoTra
 
         Public Function ExecuteNonQuery(nonQuery As GlobalNonQueryEnum, ParamArray args() As Object) As Integer Implements IDatabase.ExecuteNonQuery
             Dim sSql As String = String.Empty
-            Dim i As Integer = -1
+            Dim rowsAffected As Integer = -1
 
             If (Me.m_replaceSingleQuotes) Then
                 For index As Integer = 0 To args.GetUpperBound(0)
@@ -448,8 +446,8 @@ Namespace TelvoTra
             End Select
 
             If String.IsNullOrEmpty(sSql) Then
-                AppLog2.Log.LogMessage(1, StringTable.GetString(1630984058), New Object() {nonQuery.ToString})
-                Return i
+                AppLog2.Log.LogMessage(1, StringTable.GetString(1630984058), nonQuery.ToString)
+                Return rowsAffected
             End If
 
             sSql = String.Format(sSql, args)
@@ -457,34 +455,34 @@ Namespace TelvoTra
             Dim sw = Stopwatch.StartNew
             If UseConnectionPooling Then
                 Try
-                    AppLog2.Log.LogMessage(3, StringTable.GetString(1631006319), New Object() {})
+                    AppLog2.Log.LogMessage(3, StringTable.GetString(1631006319))
                     Using con As OdbcConnection = CreateConnection(ServerName, DatabaseName, UserName, Password)
                         Using comm As OdbcCommand = New OdbcCommand(sSql, con)
-                            i = comm.ExecuteNonQuery()
+                            rowsAffected = comm.ExecuteNonQuery()
                         End Using
                         con.Close()
                     End Using
                 Catch ex As Exception
-                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630983939), New Object() {ex.ToString})
+                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630983939), ex.ToString)
                     Throw New SystemException(StringTable.GetString(1630983978))
                 End Try
             Else
                 If CheckConnection(m_connection) Then
                     Try
                         Using comm As OdbcCommand = New OdbcCommand(sSql, m_connection)
-                            i = comm.ExecuteNonQuery()
+                            rowsAffected = comm.ExecuteNonQuery()
                         End Using
                     Catch ex As Exception
-                        AppLog2.Log.LogMessage(1, StringTable.GetString(1630983939), New Object() {ex.ToString})
+                        AppLog2.Log.LogMessage(1, StringTable.GetString(1630983939), ex.ToString)
                         Throw New SystemException(StringTable.GetString(1630983978))
                     End Try
                 Else
-                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630983412), New Object() {})
+                    AppLog2.Log.LogMessage(1, StringTable.GetString(1630983412))
                 End If
             End If
 
-            AppLog2.Log.LogMessage(2, String.Format(StringTable.GetString(1630983302), sw.ElapsedMilliseconds.ToString, i), New Object() {})
-            Return i
+            AppLog2.Log.LogMessage(2, String.Format(StringTable.GetString(1630983302), sw.ElapsedMilliseconds.ToString, rowsAffected))
+            Return rowsAffected
         End Function
 
         Private Function RemoveSingleQuotes(s As String) As String
@@ -607,11 +605,11 @@ Namespace TelvoTra
             End Select
 
             If String.IsNullOrEmpty(sSql) Then
-                AppLog2.Log.LogMessage(1, StringTable.GetString(1631003499), New Object() {query.ToString})
+                AppLog2.Log.LogMessage(1, StringTable.GetString(1631003499), query.ToString)
             Else
                 Dim sw = Stopwatch.StartNew
                 reader = RunQuerySQL(String.Format(sSql, args))
-                AppLog2.Log.LogMessage(2, String.Format(StringTable.GetString(1631003440), sw.ElapsedMilliseconds.ToString), New Object() {})
+                AppLog2.Log.LogMessage(2, String.Format(StringTable.GetString(1631003440), sw.ElapsedMilliseconds.ToString))
             End If
 
             Return reader
