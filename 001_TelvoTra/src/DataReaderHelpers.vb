@@ -38,7 +38,7 @@ Friend NotInheritable Class DataReaderHelpers
                 Return r.GetString(ordinal)
             End If
         Catch ex As Exception
-            AppLog2.Log.LogMessage(1, StringTable.fpr(1631017881), ordinal.ToString, ex.Message.ToString)
+            AppLog2.Log.LogMessage(1, StringTable.fpr(1631017881), ordinal.ToString, ex.Message)
         End Try
 
         Return String.Empty
@@ -94,7 +94,7 @@ Friend NotInheritable Class DataReaderHelpers
             If Not sdr.IsDBNull(ordinal) Then
                 Dim bufferSize As Integer = 131072
                 Dim outByte(bufferSize) As Byte
-                Dim msResume As New MemoryStream
+                Dim msBlob As New MemoryStream
 
                 If isBigData Then
                     Dim startIndex As Integer = 0
@@ -104,11 +104,11 @@ Friend NotInheritable Class DataReaderHelpers
                     Do
                         retval = Convert.ToInt32(sdr.GetBytes(ordinal, startIndex, outByte, 0, bufferSize))
                         startIndex += retval
-                        msResume.Write(outByte, 0, retval)
+                        msBlob.Write(outByte, 0, retval)
                     Loop While (retval = bufferSize)
 
-                    buff = msResume.ToArray
-                    msResume.Dispose()
+                    buff = msBlob.ToArray
+                    msBlob.Dispose()
                 Else
                     ' Calling GetBytes with no buffer returns the total length. Example: 5 bytes
                     ' gives buff(4).
@@ -118,8 +118,6 @@ Friend NotInheritable Class DataReaderHelpers
             End If
         Catch ex As Exception
             AppLog2.Log.LogMessage(1, StringTable.fpr(1631017210), ex.ToString)
-        Finally
-
         End Try
 
         Return buff.Length

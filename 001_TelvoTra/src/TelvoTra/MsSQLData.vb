@@ -188,10 +188,9 @@ Partial Public Class MsSQLData
             ByVal sUserName As String, _
             ByVal sPassword As String) As String
 
-        Dim oConn As String = String.Format("Server={0};Database={1};User ID={2};Password={3};Trusted_Connection=False;Connection Timeout=20", _
+        Return String.Format("Server={0};Database={1};User ID={2};Password={3};Trusted_Connection=False;Connection Timeout=20", _
                 sServerName, sDatabase, _
                 sUserName, sPassword)
-        Return oConn
 
     End Function
 
