@@ -1,7 +1,7 @@
 ''' <summary>The kinds of database a DatabaseProvider connects to.</summary>
 Public Enum DBType
-    Access0 = 0
-    SQLServer1 = 1
-    Sqlite3 = 3
-    Oracle4 = 4
+    Access = 0
+    SQLServer = 1
+    Sqlite = 3
+    Oracle = 4
 End Enum

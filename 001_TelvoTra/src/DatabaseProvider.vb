@@ -73,13 +73,13 @@ Friend MustInherit Partial Class DatabaseProvider
         ' SQL Server and Oracle share one text, SQLite and Access show nothing, and any other kind
         ' gets the fallback text.
         Select Case GetState()
-            Case DBType.SQLServer1
+            Case DBType.SQLServer
                 Return StringTable.fpr(1630969038)
-            Case DBType.Oracle4
+            Case DBType.Oracle
                 Return StringTable.fpr(1630969038)
-            Case DBType.Sqlite3
+            Case DBType.Sqlite
                 Return String.Empty
-            Case DBType.Access0
+            Case DBType.Access
                 Return String.Empty
             Case Else
                 Return StringTable.fpr(1630969075)
@@ -89,11 +89,11 @@ Friend MustInherit Partial Class DatabaseProvider
     Public Function GetStateDetail() As String
         ' Access has no case of its own here and falls to the fallback text.
         Select Case Status
-            Case DBType.SQLServer1
+            Case DBType.SQLServer
                 Return StringTable.fpr(1630969056)
-            Case DBType.Oracle4
+            Case DBType.Oracle
                 Return StringTable.fpr(1630969056)
-            Case DBType.Sqlite3
+            Case DBType.Sqlite
                 Return StringTable.fpr(1630968981)
             Case Else
                 Return StringTable.fpr(1630968964)
