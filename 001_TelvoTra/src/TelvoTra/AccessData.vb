@@ -459,7 +459,7 @@ Public Class AccessData
         ''' <returns>number of affected rows</returns>
         Public Function ExecuteNonQuery(ByVal nonQuery As GlobalNonQueryEnum, ByVal ParamArray args() As Object) As Integer Implements IDatabase.ExecuteNonQuery
 
-            Dim sSqlString As String = [String].Empty
+            Dim sSqlString As String = String.Empty
             Dim rowsaffected As Integer = -1
 
             'kickout all crazy utf8 sequences or other disturbing characters
@@ -502,7 +502,7 @@ Public Class AccessData
                     args = New Object() {args(1), args(2), args(0)} ' the ? bind by position: width, height, id
 
             End Select
-            If [String].IsNullOrEmpty(sSqlString) Then
+            If String.IsNullOrEmpty(sSqlString) Then
                 Log.LogMessage(1, "AccessData - sSQL String is null, cannot execute nonquery '{0}'", nonQuery.ToString())
                 Return rowsaffected
             End If
@@ -551,7 +551,7 @@ Public Class AccessData
         ''' <param name="args">Parameter for the sql string</param>
         ''' <returns>Data reader where the result is stored</returns>
         Public Function RunQuery(ByVal query As GlobalQueryEnum, ByVal ParamArray args() As Object) As IDataReader Implements Data.IDatabase.RunQuery
-            Dim sSqlString As String = [String].Empty
+            Dim sSqlString As String = String.Empty
             Dim dr As IDataReader = Nothing
 
             If Me.makeSingleLine = True Then
@@ -752,7 +752,7 @@ Public Class AccessData
                     sSqlString = My.Resources.InfoPageCount
 
             End Select
-            If [String].IsNullOrEmpty(sSqlString) Then
+            If String.IsNullOrEmpty(sSqlString) Then
                 Log.LogMessage(1, "AccessData - sSQL String is null, cannot execute query '{0}'", query.ToString())
                 Return dr
             End If
