@@ -717,7 +717,7 @@ Partial Public Class MsSQLData
 
         End Sub
 
-        Public Shadows Sub Close() Implements System.Data.IDataReader.Close
+        Public Sub Close() Implements System.Data.IDataReader.Close
             If Me.oReader Is Nothing Then
                 AppLog2.Log.LogMessage(1, "SQLDataReader.close_01")
             Else
@@ -725,27 +725,27 @@ Partial Public Class MsSQLData
             End If
         End Sub
 
-        Public Shadows ReadOnly Property Depth() As Integer Implements System.Data.IDataReader.Depth
+        Public ReadOnly Property Depth() As Integer Implements System.Data.IDataReader.Depth
             Get
                 Return Me.oReader.Depth
             End Get
         End Property
 
-        Public Shadows Function GetSchemaTable() As System.Data.DataTable Implements System.Data.IDataReader.GetSchemaTable
+        Public Function GetSchemaTable() As System.Data.DataTable Implements System.Data.IDataReader.GetSchemaTable
             Return Me.oReader.GetSchemaTable
         End Function
 
-        Public Shadows ReadOnly Property IsClosed() As Boolean Implements System.Data.IDataReader.IsClosed
+        Public ReadOnly Property IsClosed() As Boolean Implements System.Data.IDataReader.IsClosed
             Get
                 Return Me.oReader.IsClosed
             End Get
         End Property
 
-        Public Shadows Function NextResult() As Boolean Implements System.Data.IDataReader.NextResult
+        Public Function NextResult() As Boolean Implements System.Data.IDataReader.NextResult
             Return Me.oReader.NextResult
         End Function
 
-        Public Shadows Function Read() As Boolean Implements System.Data.IDataReader.Read
+        Public Function Read() As Boolean Implements System.Data.IDataReader.Read
             If Me.oReader IsNot Nothing Then
                 Return Me.oReader.Read
             End If
@@ -753,115 +753,115 @@ Partial Public Class MsSQLData
             Return False
         End Function
 
-        Public Shadows ReadOnly Property RecordsAffected() As Integer Implements System.Data.IDataReader.RecordsAffected
+        Public ReadOnly Property RecordsAffected() As Integer Implements System.Data.IDataReader.RecordsAffected
             Get
                 Return Me.oReader.RecordsAffected
             End Get
         End Property
 
-        Public Shadows ReadOnly Property FieldCount() As Integer Implements System.Data.IDataRecord.FieldCount
+        Public ReadOnly Property FieldCount() As Integer Implements System.Data.IDataRecord.FieldCount
             Get
                 Return Me.oReader.FieldCount
             End Get
         End Property
 
-        Public Shadows Function GetBoolean(ByVal i As Integer) As Boolean Implements System.Data.IDataRecord.GetBoolean
+        Public Function GetBoolean(ByVal i As Integer) As Boolean Implements System.Data.IDataRecord.GetBoolean
             Return Me.oReader.GetBoolean(i)
         End Function
 
-        Public Shadows Function GetByte(ByVal i As Integer) As Byte Implements System.Data.IDataRecord.GetByte
+        Public Function GetByte(ByVal i As Integer) As Byte Implements System.Data.IDataRecord.GetByte
             Return Me.oReader.GetByte(i)
         End Function
 
-        Public Shadows Function GetBytes(ByVal i As Integer, ByVal fieldOffset As Long, ByVal buffer() As Byte, ByVal bufferoffset As Integer, ByVal length As Integer) As Long Implements System.Data.IDataRecord.GetBytes
+        Public Function GetBytes(ByVal i As Integer, ByVal fieldOffset As Long, ByVal buffer() As Byte, ByVal bufferoffset As Integer, ByVal length As Integer) As Long Implements System.Data.IDataRecord.GetBytes
             Return Me.oReader.GetBytes(i, fieldOffset, buffer, bufferoffset, length)
         End Function
 
-        Public Shadows Function GetChar(ByVal i As Integer) As Char Implements System.Data.IDataRecord.GetChar
+        Public Function GetChar(ByVal i As Integer) As Char Implements System.Data.IDataRecord.GetChar
             Dim chArray(0) As Char
             Me.oReader.GetChars(i, 0, chArray, 0, 1)
             Return chArray(0)
         End Function
 
-        Public Shadows Function GetChars(ByVal i As Integer, ByVal fieldOffset As Long, ByVal buffer() As Char, ByVal bufferoffset As Integer, ByVal length As Integer) As Long Implements System.Data.IDataRecord.GetChars
+        Public Function GetChars(ByVal i As Integer, ByVal fieldOffset As Long, ByVal buffer() As Char, ByVal bufferoffset As Integer, ByVal length As Integer) As Long Implements System.Data.IDataRecord.GetChars
             Return Me.oReader.GetChars(i, fieldOffset, buffer, bufferoffset, length)
         End Function
 
-        Public Shadows Function GetData(ByVal i As Integer) As System.Data.IDataReader Implements System.Data.IDataRecord.GetData
+        Public Function GetData(ByVal i As Integer) As System.Data.IDataReader Implements System.Data.IDataRecord.GetData
             Return CType(Me.oReader, System.Data.IDataRecord).GetData(i)
         End Function
 
-        Public Shadows Function GetDataTypeName(ByVal i As Integer) As String Implements System.Data.IDataRecord.GetDataTypeName
+        Public Function GetDataTypeName(ByVal i As Integer) As String Implements System.Data.IDataRecord.GetDataTypeName
             Return Me.oReader.GetDataTypeName(i)
         End Function
 
-        Public Shadows Function GetDateTime(ByVal i As Integer) As Date Implements System.Data.IDataRecord.GetDateTime
+        Public Function GetDateTime(ByVal i As Integer) As Date Implements System.Data.IDataRecord.GetDateTime
             Return Me.oReader.GetDateTime(i)
         End Function
 
-        Public Shadows Function GetDecimal(ByVal i As Integer) As Decimal Implements System.Data.IDataRecord.GetDecimal
+        Public Function GetDecimal(ByVal i As Integer) As Decimal Implements System.Data.IDataRecord.GetDecimal
             Return Me.oReader.GetDecimal(i)
         End Function
 
-        Public Shadows Function GetDouble(ByVal i As Integer) As Double Implements System.Data.IDataRecord.GetDouble
+        Public Function GetDouble(ByVal i As Integer) As Double Implements System.Data.IDataRecord.GetDouble
             Return Me.oReader.GetDouble(i)
         End Function
 
-        Public Shadows Function GetFieldType(ByVal i As Integer) As System.Type Implements System.Data.IDataRecord.GetFieldType
+        Public Function GetFieldType(ByVal i As Integer) As System.Type Implements System.Data.IDataRecord.GetFieldType
             Return Me.oReader.GetFieldType(i)
         End Function
 
-        Public Shadows Function GetFloat(ByVal i As Integer) As Single Implements System.Data.IDataRecord.GetFloat
+        Public Function GetFloat(ByVal i As Integer) As Single Implements System.Data.IDataRecord.GetFloat
             Return Me.oReader.GetFloat(i)
         End Function
 
-        Public Shadows Function GetGuid(ByVal i As Integer) As System.Guid Implements System.Data.IDataRecord.GetGuid
+        Public Function GetGuid(ByVal i As Integer) As System.Guid Implements System.Data.IDataRecord.GetGuid
             Return Me.oReader.GetGuid(i)
         End Function
 
-        Public Shadows Function GetInt16(ByVal i As Integer) As Short Implements System.Data.IDataRecord.GetInt16
+        Public Function GetInt16(ByVal i As Integer) As Short Implements System.Data.IDataRecord.GetInt16
             Return Me.oReader.GetInt16(i)
         End Function
 
-        Public Shadows Function GetInt32(ByVal i As Integer) As Integer Implements System.Data.IDataRecord.GetInt32
+        Public Function GetInt32(ByVal i As Integer) As Integer Implements System.Data.IDataRecord.GetInt32
             Return Me.oReader.GetInt32(i)
         End Function
 
-        Public Shadows Function GetInt64(ByVal i As Integer) As Long Implements System.Data.IDataRecord.GetInt64
+        Public Function GetInt64(ByVal i As Integer) As Long Implements System.Data.IDataRecord.GetInt64
             Return Me.oReader.GetInt64(i)
         End Function
 
-        Public Shadows Function GetName(ByVal i As Integer) As String Implements System.Data.IDataRecord.GetName
+        Public Function GetName(ByVal i As Integer) As String Implements System.Data.IDataRecord.GetName
             Return Me.oReader.GetName(i)
         End Function
 
-        Public Shadows Function GetOrdinal(ByVal name As String) As Integer Implements System.Data.IDataRecord.GetOrdinal
+        Public Function GetOrdinal(ByVal name As String) As Integer Implements System.Data.IDataRecord.GetOrdinal
             Return Me.oReader.GetOrdinal(name)
         End Function
 
-        Public Shadows Function GetString(ByVal i As Integer) As String Implements System.Data.IDataRecord.GetString
+        Public Function GetString(ByVal i As Integer) As String Implements System.Data.IDataRecord.GetString
             Return Me.oReader.GetString(i)
         End Function
 
-        Public Shadows Function GetValue(ByVal i As Integer) As Object Implements System.Data.IDataRecord.GetValue
+        Public Function GetValue(ByVal i As Integer) As Object Implements System.Data.IDataRecord.GetValue
             Return Me.oReader.GetValue(i)
         End Function
 
-        Public Shadows Function GetValues(ByVal values() As Object) As Integer Implements System.Data.IDataRecord.GetValues
+        Public Function GetValues(ByVal values() As Object) As Integer Implements System.Data.IDataRecord.GetValues
             Return Me.oReader.GetValues(values)
         End Function
 
-        Public Shadows Function IsDBNull(ByVal i As Integer) As Boolean Implements System.Data.IDataRecord.IsDBNull
+        Public Function IsDBNull(ByVal i As Integer) As Boolean Implements System.Data.IDataRecord.IsDBNull
             Return Me.oReader.IsDBNull(i)
         End Function
 
-        Public Shadows ReadOnly Property Item(ByVal i As Integer) As Object Implements System.Data.IDataRecord.Item
+        Public ReadOnly Property Item(ByVal i As Integer) As Object Implements System.Data.IDataRecord.Item
             Get
                 Return Me.oReader.Item(i)
             End Get
         End Property
 
-        Public Shadows ReadOnly Property Item(ByVal name As String) As Object Implements System.Data.IDataRecord.Item
+        Public ReadOnly Property Item(ByVal name As String) As Object Implements System.Data.IDataRecord.Item
             Get
                 Return Me.oReader.Item(name)
             End Get

@@ -216,7 +216,7 @@ Namespace TelvoTra
             Public Sub New()
             End Sub
 
-            Public Shadows Sub Close() Implements IDataReader.Close
+            Public Sub Close() Implements IDataReader.Close
 
                 If reader Is Nothing Then
                     AppLog2.Log.LogMessage(1, StringTable.GetString(1630982372))
@@ -254,7 +254,7 @@ Namespace TelvoTra
                 Return False
             End Function
 
-            Public Shadows ReadOnly Property RecordsAffected() As Integer Implements IDataReader.RecordsAffected
+            Public ReadOnly Property RecordsAffected() As Integer Implements IDataReader.RecordsAffected
                 Get
                     Return reader.RecordsAffected
                 End Get
